@@ -1,0 +1,5 @@
+''' <summary>
+''' Declares no members, so an instance carries no state or behaviour.
+''' </summary>
+Public Class ReportPresetX
+End Class

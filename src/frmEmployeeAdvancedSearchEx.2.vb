@@ -1,0 +1,5 @@
+Partial Class frmEmployeeAdvancedSearchEx
+
+    Inherits System.Windows.Forms.Form
+
+End Class

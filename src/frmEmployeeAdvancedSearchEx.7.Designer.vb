@@ -1,0 +1,57 @@
+Partial Class frmEmployeeAdvancedSearchEx
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tsmSortByCode As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmSortByName As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmPrintScreen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbClearFields As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbPerformSearch As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbSaveSettings As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbDeleteSettings As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbSortByCode As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbSortByName As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbExit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbPrintScreen As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tscmbSavedSearches As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents TeltanorLabel1 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents txtName As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents mskBirthDateMDStart As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskBirthDateMDEnd As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskLongBaseDateMDEnd As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskLongBaseDateMDStart As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskAnnBaseDateMDEnd As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskAnnBaseDateMDStart As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskFederalExemptionRangeFrom As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskFederalExemptionRangeTo As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskStateExemptionRangeFrom As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskStateExemptionRangeTo As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskCityExemptionRangeTo As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskCityExemptionRangeFrom As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskCountyExemptionRangeTo As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskCountyExemptionRangeFrom As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskLocalExemptionRangeTo As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents mskLocalExemptionRangeFrom As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents cmbEmpTypeOP As TELTANORSystem.GUI.Controls.TELTANORComboBox
+    Friend WithEvents ucEmpType As ucEmpTypes
+    Friend WithEvents cmbRepCodeOP As TELTANORSystem.GUI.Controls.TELTANORComboBox
+    Friend WithEvents ucRepCode As ucReportCodes
+    Friend WithEvents ucLeaveGrp As ucLeaveGroups
+    Friend WithEvents cmbLeaveGrpOP As TELTANORSystem.GUI.Controls.TELTANORComboBox
+    Friend WithEvents ucTerminationReason As ucTerminationReason
+    Friend WithEvents cmbTerminationReasonOP As TELTANORSystem.GUI.Controls.TELTANORComboBox
+    Friend WithEvents ucBargainingUnit As ucBargainingUnit
+    Friend WithEvents cmbBargainingUnitOP As TELTANORSystem.GUI.Controls.TELTANORComboBox
+    Friend WithEvents ucEthnicCode As ucEthnicCode
+    Friend WithEvents cmbEthnicCodeOP As TELTANORSystem.GUI.Controls.TELTANORComboBox
+    Friend WithEvents ucRetSys As ucRetSys
+    Friend WithEvents ucPayCode As ucPayCode
+    Friend WithEvents cmbRetSysOP As TELTANORSystem.GUI.Controls.TELTANORComboBox
+    Friend WithEvents cmbPayCodeOP As TELTANORSystem.GUI.Controls.TELTANORComboBox
+End Class

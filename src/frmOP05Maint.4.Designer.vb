@@ -1,0 +1,4 @@
+Partial Class frmOP05Maint
+    Inherits System.Windows.Forms.Form
+
+End Class
