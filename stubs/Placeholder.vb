@@ -1,0 +1,4 @@
+Namespace TELTANORSystem
+    Friend Module Placeholder
+    End Module
+End Namespace
