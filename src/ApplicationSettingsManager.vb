@@ -1,12 +1,12 @@
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.IO
-Imports QSSSystem.QSSNetBase
+Imports TELTANORSystem.TELTANORNetBase
 
 <Serializable()> _
 Friend NotInheritable Class ApplicationSettingsManager
 
     Private Shared _BFormatter As New BinaryFormatter
-    Private Shared _SerializationFolder As String = QSSGlobal.QSSPathDataQCCUser & "\Data\"
+    Private Shared _SerializationFolder As String = TELTANORGlobal.TELTANORPathDataQCCUser & "\Data\"
     Private Shared ReadOnly _SaveName As String = "ApplicationSettingsManager"
     Private Shared ReadOnly _SaveNameG As String = "ApplicationSettingsManagerG"
     Private Shared ReadOnly _SaveNameD As String = "ApplicationSettingsManagerD"

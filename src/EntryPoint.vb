@@ -3,13 +3,13 @@
 Imports System.Text
 Imports System.Threading
 
-Imports QSSSystem
-Imports QSSSystem.QSSNetBase
-Imports QSSSystem.ConstantsAndStructures
-Imports QSSSystem.Databases
+Imports TELTANORSystem
+Imports TELTANORSystem.TELTANORNetBase
+Imports TELTANORSystem.ConstantsAndStructures
+Imports TELTANORSystem.Databases
 Imports System.Windows.Forms
 
-Imports QSSSystem.QSSNetBase.QSSGlobal
+Imports TELTANORSystem.TELTANORNetBase.TELTANORGlobal
 
 #End Region
 
@@ -171,11 +171,11 @@ Module EntryPoint
 
 
 #Region "Global Variables, Constants, Enums and Structures "
-    Friend _QSSStartup As New QSSNetBase.QSSStartup
+    Friend _QSSStartup As New TELTANORNetBase.QSSStartup
     Friend _mainForm As frmMain = New frmMain
 
-    Friend _TaskInformation As QSSSystem.ConstantsAndStructures.QSSDataStructures.ServerTaskInfo
-    Friend _MySocketProxy As QSSNetBase.QSSSocketProxy
+    Friend _TaskInformation As TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures.ServerTaskInfo
+    Friend _MySocketProxy As TELTANORNetBase.TELTANORSocketProxy
 
     ''' <summary>
     ''' This dictionary is filled once in GetUserSecurity, keyed by the request names EMPMASK,
@@ -189,15 +189,15 @@ Module EntryPoint
                                             ByVal e As System.UnhandledExceptionEventArgs)
         Try
             Dim theException As Exception = CType(e.ExceptionObject, Exception)
-            Dim theExceptionDetail As String = QSSNetBase.QSSExceptionManager.GetExceptionDetail(theException)
+            Dim theExceptionDetail As String = TELTANORNetBase.QSSExceptionManager.GetExceptionDetail(theException)
             Dim theAlertMessage As String =
             "An exception has occurred in the program. " & vbNewLine & vbNewLine &
             "Would you like to let QSS know about this?" & vbNewLine & vbNewLine
             ' The exception is logged before any dialog appears, so it is recorded even if every
             ' question is answered No.
-            QSSNetBase.QSSExceptionManager.LogException(theException, False)
+            TELTANORNetBase.QSSExceptionManager.LogException(theException, False)
             If MsgBox(theAlertMessage, MsgBoxStyle.Critical Or MsgBoxStyle.YesNo, Nothing) = MsgBoxResult.Yes Then
-                QSSNetBase.QSSExceptionManager.EmailException(theException)
+                TELTANORNetBase.QSSExceptionManager.EmailException(theException)
                 If MsgBox("Would you like to see the exception information?",
                            MsgBoxStyle.Information Or MsgBoxStyle.YesNo, Nothing) = MsgBoxResult.Yes Then
                     MsgBox("Exception Information:" & vbNewLine & vbNewLine & theExceptionDetail & vbNewLine,
@@ -222,13 +222,13 @@ Module EntryPoint
                                          ByVal e As Threading.ThreadExceptionEventArgs)
         Try
             Dim theException As Exception = e.Exception
-            Dim theExceptionDetail As String = QSSNetBase.QSSExceptionManager.GetExceptionDetail(theException)
+            Dim theExceptionDetail As String = TELTANORNetBase.QSSExceptionManager.GetExceptionDetail(theException)
             Dim theAlertMessage As String =
             "An exception has occurred in the program. " & vbNewLine & vbNewLine &
             "Would you like to let QSS know about this?" & vbNewLine & vbNewLine
-            QSSNetBase.QSSExceptionManager.LogException(theException, False)
+            TELTANORNetBase.QSSExceptionManager.LogException(theException, False)
             If MsgBox(theAlertMessage, MsgBoxStyle.Critical Or MsgBoxStyle.YesNo, Nothing) = MsgBoxResult.Yes Then
-                QSSNetBase.QSSExceptionManager.EmailException(theException)
+                TELTANORNetBase.QSSExceptionManager.EmailException(theException)
                 If MsgBox("Would you like to see the exception information?",
                            MsgBoxStyle.Information Or MsgBoxStyle.YesNo, Nothing) = MsgBoxResult.Yes Then
                     MsgBox("Exception Information:" & vbNewLine & vbNewLine & theExceptionDetail & vbNewLine,
@@ -265,7 +265,7 @@ Module EntryPoint
 
     Friend _ReportForm As New frmReport
 
-    Friend _QStartup As New QSSNetBase.QSSStartup
+    Friend _QStartup As New TELTANORNetBase.QSSStartup
 
 
 #End Region
@@ -278,15 +278,15 @@ Module EntryPoint
         Dim modid As String = ""
         ' The exception handlers are attached first so failures during connection and loading are
         ' also reported.
-        AddHandler AppDomain.CurrentDomain.UnhandledException, AddressOf QSSNetBase.QSSExceptionManager.QSSUnhandledApplicationExceptionHandler
-        AddHandler Application.ThreadException, AddressOf QSSNetBase.QSSExceptionManager.QSSThreadExceptionHandler
+        AddHandler AppDomain.CurrentDomain.UnhandledException, AddressOf QSSUnhandledExceptionHandler
+        AddHandler Application.ThreadException, AddressOf QSSThreadExceptionHandler
         ' With arguments, CmdLineDictionary holds only the parsed pairs. If parsing fails, it is
         ' left as it was and no modid is read.
         If cmdArgs.Length > 0 Then
 
             'Here we parse the cmdArgs into a Dictionary(Of String, String) in QSSGlobal.CmdLineDictionary
             'so it can be access as a Global var.
-            If QSSNetBase.QSSCommandLineParser.ParseCmdLineString(Join(cmdArgs, " ")) Then
+            If TELTANORNetBase.QSSCommandLineParser.ParseCmdLineString(Join(cmdArgs, " ")) Then
                 CmdLineDictionary = QSSCommandLineParser.GetCmdLineKeyPairs
 
                 'If the modid parameter was used then we parse that and call a special routine
@@ -301,26 +301,26 @@ Module EntryPoint
 
             'Since we did not get any port or server, time to improvise.
             'we will default to the QSS set port and server then.
-            CmdLineDictionary.Add("PORT", QSSGlobal.GetQSSStringRes("PORT"))
+            CmdLineDictionary.Add("PORT", TELTANORGlobal.GetTELTANORStringRes("PORT"))
             ' These defaults apply only when there are no arguments at all. SetupJobMenuSocket
             ' later reads the PORT entry.
-            CmdLineDictionary.Add("SID", QSSGlobal.GetQSSStringRes("SID"))
+            CmdLineDictionary.Add("SID", TELTANORGlobal.GetTELTANORStringRes("SID"))
         End If
 
         'Here we instruct all the HookUpHandlers what the form's Close button does in their own Window Tasks 
-        QSSClass.RegisterMainForm(CType(_mainForm, Form))
+        TELTANORClass.RegisterMainForm(CType(_mainForm, Form))
 
         'Here we instruct all the HookUpHandlers what the Settings property page do. 
-        QSSGlobal.RegisterTerminator(_mainForm)
+        TELTANORGlobal.RegisterTerminator(_mainForm)
 
         'RegisterSocketCallBack here
-        QSSGlobal.RegisterSocketCallBack(_SCB)
-        QSSGlobal.RegisterXDSCallBack(_XDSCB)
-        QSSGlobal.RegisterServerTimerCallBack(_STCB)
-        QSSGlobal.RegisterClientServerStatusCallBack(_SSCB)
+        TELTANORGlobal.RegisterSocketCallBack(_SCB)
+        TELTANORGlobal.RegisterXDSCallBack(_XDSCB)
+        TELTANORGlobal.RegisterServerTimerCallBack(_STCB)
+        TELTANORGlobal.RegisterClientServerStatusCallBack(_SSCB)
 
-        QSSGlobal.ApplicationFriendlyName = "ACA Management"
-        QSSGlobal.UpdateProgressIcon(QSSGlobal.GetQSSIcon("icoCONTACT24"))
+        TELTANORGlobal.ApplicationFriendlyName = "ACA Management"
+        TELTANORGlobal.UpdateProgressIcon(TELTANORGlobal.GetTELTANORIcon("icoCONTACT24"))
 
         'Here we call the QSSGlobal.QSSStartup routine to connect now to the server
         QSSStartup.QSSStartUp(False, 9, -1)
@@ -358,11 +358,11 @@ Module EntryPoint
 
         'Here we also want to tack on the form loading and handling before the ShowProgress and ShowForm
         'methods are fired.
-        QSSStartup.GetSettings(QSSClass.UserName, "HRE", "NETACA", "GENERAL", Nothing, False, False)
+        QSSStartup.GetSettings(TELTANORClass.UserName, "HRE", "NETACA", "GENERAL", Nothing, False, False)
 
         Application.DoEvents()
 
-        QSSGlobal.ShowProgress(ApplicationFriendlyName, "Requested XDS for Settings. Waiting for reply...",
+        TELTANORGlobal.ShowProgress(ApplicationFriendlyName, "Requested XDS for Settings. Waiting for reply...",
                          84, True, False, 0)
 
         ' DoEvents keeps the message loop running so the settings callback can arrive and set
@@ -374,14 +374,14 @@ Module EntryPoint
 
         Application.DoEvents()
 
-        QSSGlobal.ShowProgress(ApplicationFriendlyName, "Settings received. Requesting UserSec from XDS..",
+        TELTANORGlobal.ShowProgress(ApplicationFriendlyName, "Settings received. Requesting UserSec from XDS..",
                                90, True, False, 0)
 
         'Here we get the UserSecurity with the server, in this case, QCC
         GetUserSecurity()
         Application.DoEvents()
 
-        QSSGlobal.ShowProgress(ApplicationFriendlyName, "Received User Security...",
+        TELTANORGlobal.ShowProgress(ApplicationFriendlyName, "Received User Security...",
                          93, True, False, 0)
 
 
@@ -390,7 +390,7 @@ Module EntryPoint
 
         Application.DoEvents()
 
-        QSSGlobal.ShowProgress(ApplicationFriendlyName,
+        TELTANORGlobal.ShowProgress(ApplicationFriendlyName,
                                "Requested XDS for master files. Waiting for reply...",
                                96,
                                True, False, 0)
@@ -411,7 +411,7 @@ Module EntryPoint
         ' lowered to R without global write access. AllAccess is checked last, so it restores W
         ' even after that downgrade.
         __GlobalSecurityFlag = QSSXDSProxy.SecurityRetrieveAccessFlag("QPERSONNEL", "NETACA", "", True)
-        If Not QSSNetBase.QSSGlobal.GlobalWriteAccess Then __GlobalSecurityFlag = "R"
+        If Not TELTANORNetBase.TELTANORGlobal.GlobalWriteAccess Then __GlobalSecurityFlag = "R"
 
         If UserSecurityManager.USERSEC_ACAQSS.AllAccess Then __GlobalSecurityFlag = "W"
 
@@ -587,7 +587,7 @@ ReadyToStartApp:
 
     Friend Sub ShowAbout()
 
-        QSSSystem.GUI.GlobalDialogs.QSSAbout.LaunchAbout()
+        TELTANORSystem.GUI.GlobalDialogs.QSSAbout.LaunchAbout()
 
     End Sub
 
@@ -595,28 +595,28 @@ ReadyToStartApp:
 
         Dim variableName As String = Nothing
 
-        variableName = QSSClass.ProcessRequestForUSERSEC(EMPMASK, 1, 70)
+        variableName = TELTANORClass.ProcessRequestForUSERSEC(EMPMASK, 1, 70)
 
         Dim theSB_EMPMASK As New StringBuilder(variableName)
 
-        variableName = QSSClass.ProcessRequestForUSERSEC(GUIEMPID, 1, 70)
+        variableName = TELTANORClass.ProcessRequestForUSERSEC(GUIEMPID, 1, 70)
 
         Dim theSB_GUIEMPID As New StringBuilder(variableName)
 
-        variableName = QSSClass.ProcessRequestForUSERSEC(GETEMX, 1, 70)
+        variableName = TELTANORClass.ProcessRequestForUSERSEC(GETEMX, 1, 70)
 
         Dim theSB_GETEMX As New StringBuilder(variableName)
 
 #Region "Sec Grp 1 for PositionMaint"
 
-        variableName = QSSClass.ProcessRequestForUSERSEC(POSCTL, 1, 70)
+        variableName = TELTANORClass.ProcessRequestForUSERSEC(POSCTL, 1, 70)
 
         Dim theSB_POSCTL As New StringBuilder(variableName)
 
 #End Region
 
 
-        variableName = QSSClass.ProcessRequestForUSERSEC(CHGDIS0, 1, 70)
+        variableName = TELTANORClass.ProcessRequestForUSERSEC(CHGDIS0, 1, 70)
 
         variableName = Trim(variableName)
 
@@ -624,15 +624,15 @@ ReadyToStartApp:
 
         ' Each half is forced to exactly 50 characters. This keeps the CHGDIS1 part starting at
         ' index 50 of the combined string, however long the raw reply was.
-        variableName = QSSNetBase.CoreRoutines.GetFixedLengthString(variableName, FiftyChars, " "c, True)
+        variableName = TELTANORNetBase.CoreRoutines.GetFixedLengthString(variableName, FiftyChars, " "c, True)
 
         Dim theSB_CHGDIS As New StringBuilder(variableName)
 
-        variableName = QSSClass.ProcessRequestForUSERSEC(CHGDIS1, 1, 70)
+        variableName = TELTANORClass.ProcessRequestForUSERSEC(CHGDIS1, 1, 70)
 
         variableName = Trim(variableName)
 
-        variableName = QSSNetBase.CoreRoutines.GetFixedLengthString(variableName, FiftyChars, " "c, True)
+        variableName = TELTANORNetBase.CoreRoutines.GetFixedLengthString(variableName, FiftyChars, " "c, True)
 
         theSB_CHGDIS = theSB_CHGDIS.Append(variableName)
 
@@ -643,7 +643,7 @@ ReadyToStartApp:
             ' For example, district 57 sets index 56, which is the seventh character of the
             ' CHGDIS1 half. A district number that is non-numeric or past the 100 characters is
             ' ignored by the empty Catch.
-            theSB_CHGDIS.Item(CInt(QSSClass.UserDiNo) - 1) = "Y"c
+            theSB_CHGDIS.Item(CInt(TELTANORClass.UserDiNo) - 1) = "Y"c
 
         Catch ex As Exception
 
@@ -856,77 +856,77 @@ ReadyToStartApp:
             With .imgTree
 
                 'TREE_SUBMENU = 0
-                .Images.Add(TREE_SUBMENU.ToString, GetQSSIcon("icoCHILDMENU16"))
+                .Images.Add(TREE_SUBMENU.ToString, GetTELTANORIcon("icoCHILDMENU16"))
                 '            TREE_SUBMENU_D  = 1
                 .Images.Add(TREE_SUBMENU_D.ToString, _
-                            GetQSSIcon("icoCHILDMENU16_D"))
+                            GetTELTANORIcon("icoCHILDMENU16_D"))
 
                 '            TREE_LOCKED  = 2
                 .Images.Add(TREE_LOCKED.ToString, _
-                            GetQSSIcon("icoDOCLOCKED16"))
+                            GetTELTANORIcon("icoDOCLOCKED16"))
 
                 '            TREE_LOCKED_D  = 3
                 .Images.Add(TREE_LOCKED_D.ToString, _
-                            GetQSSIcon("icoDOCLOCKED16_D"))
+                            GetTELTANORIcon("icoDOCLOCKED16_D"))
 
 
                 '            TREE_NOACCESS  = 4
                 .Images.Add(TREE_NOACCESS.ToString, _
-                            GetQSSIcon("icoDOCNOACCESS16"))
+                            GetTELTANORIcon("icoDOCNOACCESS16"))
 
                 '            TREE_NOACCESS_D  = 5
                 .Images.Add(TREE_NOACCESS_D.ToString, _
-                            GetQSSIcon("icoDOCNOACCESS16_D"))
+                            GetTELTANORIcon("icoDOCNOACCESS16_D"))
 
                 '            TREE_REGULAR  = 6
                 .Images.Add(TREE_REGULAR.ToString, _
-                            GetQSSIcon("icoQSSJOBMENU16"))
+                            GetTELTANORIcon("icoQSSJOBMENU16"))
 
                 '            TREE_REGULAR_D  = 7
                 .Images.Add(TREE_REGULAR_D.ToString, _
-                            GetQSSIcon("icoQSSJOBMENU16_D"))
+                            GetTELTANORIcon("icoQSSJOBMENU16_D"))
 
 
                 '            TREE_SELECTED  = 8
                 .Images.Add(TREE_SELECTED.ToString, _
-                            GetQSSIcon("icoDOCRIGHTGREEN16"))
+                            GetTELTANORIcon("icoDOCRIGHTGREEN16"))
 
 
                 '            TREE_SELECTED_D  = 9
                 .Images.Add(TREE_SELECTED_D.ToString, _
-                            GetQSSIcon("icoDOCRIGHTGREEN16_D"))
+                            GetTELTANORIcon("icoDOCRIGHTGREEN16_D"))
 
 
                 '            TREE_EXPAND  = 10
                 .Images.Add(TREE_EXPAND.ToString, _
-                            GetQSSIcon("icoEXPANDBRANCHES16"))
+                            GetTELTANORIcon("icoEXPANDBRANCHES16"))
 
 
                 '            TREE_EXPAND_D  = 11
                 .Images.Add(TREE_EXPAND_D.ToString, _
-                            GetQSSIcon("icoEXPANDBRANCHES16_D"))
+                            GetTELTANORIcon("icoEXPANDBRANCHES16_D"))
 
 
                 '            TREE_COLLAPSE  = 12
                 .Images.Add(TREE_COLLAPSE.ToString, _
-                            GetQSSIcon("icoCOLLAPSEBRANCHES16"))
+                            GetTELTANORIcon("icoCOLLAPSEBRANCHES16"))
 
                 '            TREE_COLLAPSE_D  = 13
                 .Images.Add(TREE_COLLAPSE_D.ToString, _
-                            GetQSSIcon("icoCOLLAPSEBRANCHES16_D"))
+                            GetTELTANORIcon("icoCOLLAPSEBRANCHES16_D"))
 
                 '            TREE_MACRONODE  = 14 
                 .Images.Add(TREE_MACRONODE.ToString, _
-                            GetQSSIcon("icoEXECUTE16"))
+                            GetTELTANORIcon("icoEXECUTE16"))
 
             End With
 
             With .imgOther
 
-                .Images.Add("SEARCH4PEOPLE", QSSNetBase.QSSGlobal.GetQSSIcon("search"))
-                .Images.Add("BYEXTREF", QSSNetBase.QSSGlobal.GetQSSIcon("icoPASTE24"))
-                .Images.Add("BYSSN", QSSNetBase.QSSGlobal.GetQSSIcon("icoCREATERAWNOGROUP24"))
-                .Images.Add("BYEXTREF", QSSNetBase.QSSGlobal.GetQSSIcon("icoFONT24"))
+                .Images.Add("SEARCH4PEOPLE", TELTANORNetBase.TELTANORGlobal.GetTELTANORIcon("search"))
+                .Images.Add("BYEXTREF", TELTANORNetBase.TELTANORGlobal.GetTELTANORIcon("icoPASTE24"))
+                .Images.Add("BYSSN", TELTANORNetBase.TELTANORGlobal.GetTELTANORIcon("icoCREATERAWNOGROUP24"))
+                .Images.Add("BYEXTREF", TELTANORNetBase.TELTANORGlobal.GetTELTANORIcon("icoFONT24"))
 
             End With
 
@@ -987,7 +987,7 @@ ReadyToStartApp:
         Dim percentCompleted As Integer = CInt(CurrentItem / TotalItems * 100)
 
         ' setup the datatable picker to build the dataset needed by the combo
-        Dim dpSetup As New QSSNetBase.SettingsMFDataTable
+        Dim dpSetup As New TELTANORNetBase.SettingsMFDataTable
         With dpSetup
             .SelectionParms = selectionParms
             .targetObject = New PERPAY.DISTRICT(Nothing)
@@ -1072,7 +1072,7 @@ ReadyToStartApp:
     End Sub
 
 
-    Private Sub _XDSCB_DoneGettingSettings(ByVal sender As System.Object, ByVal settingsEntry() As QSSNetBase.QSSXDSProxy.SettingsEntryNET) Handles _XDSCB.DoneGettingSettings
+    Private Sub _XDSCB_DoneGettingSettings(ByVal sender As System.Object, ByVal settingsEntry() As TELTANORNetBase.QSSXDSProxy.SettingsEntryNET) Handles _XDSCB.DoneGettingSettings
 
         'Here we put all the values of the settings which are needed in ShowForm()
 
@@ -1293,17 +1293,17 @@ ReadyToStartApp:
 
     Private Sub _SCB_NotifyProcessCommand( _
            ByVal sender As Object, _
-           ByRef MH As QSSNetBase.QSSSocketProxy.MessageHeaderNET, _
+           ByRef MH As TELTANORNetBase.TELTANORSocketProxy.MessageHeaderNET, _
            ByVal strInfo As String, _
-           ByVal ServerReqStatus As QSSNetBase.QSSSocketProxy.ServerRequestStatus) Handles _SCB.NotifyProcessCommand
+           ByVal ServerReqStatus As TELTANORNetBase.TELTANORSocketProxy.ServerRequestStatus) Handles _SCB.NotifyProcessCommand
 
     End Sub
 
     Private Sub _SCB_NotifyReceiveComplete( _
            ByVal sender As Object, _
-           ByRef MH As QSSNetBase.QSSSocketProxy.MessageHeaderNET, _
+           ByRef MH As TELTANORNetBase.TELTANORSocketProxy.MessageHeaderNET, _
            ByVal strInfo As String, _
-           ByVal ServerReqStatus As QSSNetBase.QSSSocketProxy.ServerRequestStatus) Handles _SCB.NotifyReceiveComplete
+           ByVal ServerReqStatus As TELTANORNetBase.TELTANORSocketProxy.ServerRequestStatus) Handles _SCB.NotifyReceiveComplete
 
     End Sub
 
@@ -1697,11 +1697,11 @@ ReadyToStartApp:
 
             Else
 
-                empsearchSpec.District = QSSClass.UserDiNo
+                empsearchSpec.District = TELTANORClass.UserDiNo
 
             End If
 
-            empsearchSpec.FiscalYear = QSSClass.UserYear
+            empsearchSpec.FiscalYear = TELTANORClass.UserYear
             ' The search value is sent padded to 40 characters. A 6-character key gets 34 trailing
             ' spaces.
             empsearchSpec.Value = empKey.PadRight(40)
@@ -1725,6 +1725,9 @@ ReadyToStartApp:
                 End If
             End If
         End If
+
+        ' The node is clicked on the main window once it is shown, as the tree would do.
+        _mainForm.StartUpLinkNode = theLinkNodeMatchingMF : startUpForm = _mainForm
 
         ' Application.Run is reached only when startUpForm has been assigned.
         If Not startUpForm Is Nothing Then
@@ -1759,7 +1762,7 @@ Exiting:
 
     End Sub
 
-    Private Sub SetLinkNodeSecFlag(ByRef LN As LinkNode)
+    Friend Sub SetLinkNodeSecFlag(ByRef LN As LinkNode)
         'here the security hierarchy applies. handle the application level of read vs write.
         'we will ignore the SX flag here, since this routine is used to ensure the security of the
         'link node which will lead to the form, if an app(link?) node is outside of the RCM, then
@@ -1832,19 +1835,19 @@ Exiting:
 
     Private Sub SetupJobMenuSocket()
 
-        QSSGlobal.ShowProgress(ApplicationFriendlyName, "Connecting JobMenu socket 1...", 20, True, False, 0)
+        TELTANORGlobal.ShowProgress(ApplicationFriendlyName, "Connecting JobMenu socket 1...", 20, True, False, 0)
 
-        QSSGlobal.RegisterSocketCallBack(_SCBJobMenu)
-        QSSGlobal.RegisterServerTimerCallBack(_STCBJobMenu)
-        QSSGlobal.RegisterClientServerStatusCallBack(_SSCBJobMenu)
+        TELTANORGlobal.RegisterSocketCallBack(_SCBJobMenu)
+        TELTANORGlobal.RegisterServerTimerCallBack(_STCBJobMenu)
+        TELTANORGlobal.RegisterClientServerStatusCallBack(_SSCBJobMenu)
 
-        QSSGlobal.ShowProgress(ApplicationFriendlyName, "Connecting JobMenu socket 2...", 30, True, False, 0)
+        TELTANORGlobal.ShowProgress(ApplicationFriendlyName, "Connecting JobMenu socket 2...", 30, True, False, 0)
 
         'Here we're getting the Port and Server of QCC from ModuleList
-        Dim theQCCPort As String = QSSClass.GetServerPortFromModuleName("QSYSTEM", "JOBMENU", CmdLineDictionary("PORT"))
+        Dim theQCCPort As String = TELTANORClass.GetServerPortFromModuleName("QSYSTEM", "JOBMENU", CmdLineDictionary("PORT"))
         ' CmdLineDictionary must already hold PORT at this point. The command-line port and
         ' QSSClass.Server are passed as the third arguments to these lookups.
-        Dim theQCCServer As String = QSSClass.GetServerIPFromModuleName("QSYSTEM", "JOBMENU", QSSClass.Server)
+        Dim theQCCServer As String = TELTANORClass.GetServerIPFromModuleName("QSYSTEM", "JOBMENU", TELTANORClass.Server)
         'Here we setup the TaskInfo for QCC which can be a combination of App, Module and Task
         ' listed in QSSNetBase.TaskType
         Dim myTaskCodeQCC As String = "QCC"
@@ -1853,7 +1856,7 @@ Exiting:
 
         ' taskInfoQCC is used for the connection, and a separate instance with the same three
         ' codes is then set as the socket's TaskInfo.
-        Dim taskInfoQCC As New QSSDataStructures.ServerTaskInfo(myTaskCodeQCC, myModuleCodeQCC, myGeneralTaskCodeQCC)
+        Dim taskInfoQCC As New TELTANORDataStructures.ServerTaskInfo(myTaskCodeQCC, myModuleCodeQCC, myGeneralTaskCodeQCC)
 
         ' A failure while connecting is swallowed. Startup then continues without the JobMenu
         ' socket, and _SocketProxyJobMenu may stay Nothing.
@@ -1862,7 +1865,7 @@ Exiting:
             'TaskInfo for QCC and the Server and Port of QCC
 
             'from ModuleList already
-            QSSGlobal.ShowProgress(ApplicationFriendlyName, _
+            TELTANORGlobal.ShowProgress(ApplicationFriendlyName, _
                                    "Connecting JobMenu socket 3..." & _
                                    "Server>" & theQCCServer & "<" & _
                                    "TI.tasPort>" & theQCCPort & "<" & _
@@ -1873,20 +1876,20 @@ Exiting:
 
             ' The JobMenu callbacks were registered above, before this socket is created and
             ' handed _SCBJobMenu.
-            _SocketProxyJobMenu = QSSSocketProxy.GetAdditionalSocket("JOBMENUSOCKET", taskInfoQCC, theQCCServer, theQCCPort, _SCBJobMenu)
+            _SocketProxyJobMenu = TELTANORSocketProxy.GetAdditionalSocket("JOBMENUSOCKET", taskInfoQCC, theQCCServer, theQCCPort, _SCBJobMenu)
 
-            QSSGlobal.ShowProgress(ApplicationFriendlyName, "Connecting JobMenu socket 4...", 40, True, False, 0)
+            TELTANORGlobal.ShowProgress(ApplicationFriendlyName, "Connecting JobMenu socket 4...", 40, True, False, 0)
 
             'Here we set _TaskInformationQCC and we will set the taskinfo into _ServerProxyQCC  using the 2nd constructor
             'of SetCommsKeyResponse()
-            _TaskInformationJobMenu = New QSSDataStructures.ServerTaskInfo(myTaskCodeQCC, myModuleCodeQCC, myGeneralTaskCodeQCC)
+            _TaskInformationJobMenu = New TELTANORDataStructures.ServerTaskInfo(myTaskCodeQCC, myModuleCodeQCC, myGeneralTaskCodeQCC)
 
-            QSSGlobal.ShowProgress(ApplicationFriendlyName, "Connecting JobMenu socket 5...", 40, True, False, 0)
+            TELTANORGlobal.ShowProgress(ApplicationFriendlyName, "Connecting JobMenu socket 5...", 40, True, False, 0)
             'Here we are setting the SocketProxy for this socket with the specific TaskInfo by 
             'directly initializing the property's namesake variable in QSSApplicationBase
             _SocketProxyJobMenu.TaskInfo = _TaskInformationJobMenu
 
-            QSSGlobal.ShowProgress(ApplicationFriendlyName,
+            TELTANORGlobal.ShowProgress(ApplicationFriendlyName,
                                    "JobMenu socket connected ",
                                    50, True, False, 0)
 
@@ -1901,11 +1904,11 @@ Exiting:
 
     End Sub
 
-    Private Sub _HRSCB_NotifyProcessCommand(ByVal sender As Object, ByRef MH As QSSNetBase.QSSSocketProxy.MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As QSSNetBase.QSSSocketProxy.ServerRequestStatus) Handles _SCBJobMenu.NotifyProcessCommand
+    Private Sub _HRSCB_NotifyProcessCommand(ByVal sender As Object, ByRef MH As TELTANORNetBase.TELTANORSocketProxy.MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As TELTANORNetBase.TELTANORSocketProxy.ServerRequestStatus) Handles _SCBJobMenu.NotifyProcessCommand
 
     End Sub
 
-    Private Sub _HRSCB_NotifyReceiveComplete(ByVal sender As Object, ByRef MH As QSSNetBase.QSSSocketProxy.MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As QSSNetBase.QSSSocketProxy.ServerRequestStatus) Handles _SCBJobMenu.NotifyReceiveComplete
+    Private Sub _HRSCB_NotifyReceiveComplete(ByVal sender As Object, ByRef MH As TELTANORNetBase.TELTANORSocketProxy.MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As TELTANORNetBase.TELTANORSocketProxy.ServerRequestStatus) Handles _SCBJobMenu.NotifyReceiveComplete
 
     End Sub
 
@@ -1916,8 +1919,8 @@ Exiting:
     Friend WithEvents _SCBJobMenu As New MySocketCallBack
     Friend WithEvents _STCBJobMenu As New MyServerTimerCallBack
     Friend WithEvents _SSCBJobMenu As New MyServerStatusCallBack
-    Friend _SocketProxyJobMenu As QSSSocketProxy
-    Friend _TaskInformationJobMenu As QSSSystem.ConstantsAndStructures.QSSDataStructures.ServerTaskInfo
+    Friend _SocketProxyJobMenu As TELTANORSocketProxy
+    Friend _TaskInformationJobMenu As TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures.ServerTaskInfo
 
 #End Region
 

@@ -1,4 +1,4 @@
-Imports QSSSystem.QSSNetBase
+Imports TELTANORSystem.TELTANORNetBase
 
 Partial Friend Class UserSecurityManager
 
@@ -297,7 +297,7 @@ Partial Friend Class UserSecurityManager
             Dim tmpChar As String = Nothing
 
             ' Padding to 48 guarantees that every slot read below exists.
-            resultString = QSSSystem.QSSNetBase.QSSClass.ProcessRequestForUSERSEC("EIDCTL", 1, 70).PadRight(48, " "c)
+            resultString = TELTANORSystem.TELTANORNetBase.TELTANORClass.ProcessRequestForUSERSEC("EIDCTL", 1, 70).PadRight(48, " "c)
 
 
             ''Parse c1 - manage SSN settings

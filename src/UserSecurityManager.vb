@@ -1,8 +1,8 @@
-Imports QSSSystem.QSSNetBase
+Imports TELTANORSystem.TELTANORNetBase
 Imports System.Text
-Imports QSSSystem.QSSNetBase.CoreRoutines
-Imports QSSSystem.ConstantsAndStructures.GlobalConstants
-Imports QSSSystem.ConstantsAndStructures.QSSDataStructures
+Imports TELTANORSystem.TELTANORNetBase.CoreRoutines
+Imports TELTANORSystem.ConstantsAndStructures.GlobalConstants
+Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 
 Partial Friend NotInheritable Class UserSecurityManager
 
@@ -45,7 +45,7 @@ Partial Friend NotInheritable Class UserSecurityManager
                 ' All three must be "W" or True: the module's own access flag, the session-wide
                 ' __GlobalSecurityFlag and GlobalWriteAccess. If any one is off, the node is
                 ' read-only even when the module allows writing.
-                node.Writable = (wFlag = "W" AndAlso __GlobalSecurityFlag = "W" AndAlso QSSSystem.QSSNetBase.QSSGlobal.GlobalWriteAccess)
+                node.Writable = (wFlag = "W" AndAlso __GlobalSecurityFlag = "W" AndAlso TELTANORSystem.TELTANORNetBase.TELTANORGlobal.GlobalWriteAccess)
             ElseIf node.IsTask Then
                 Dim eFlag As String = QSSXDSProxy.SecurityRetrieveEnabledFlag("QPAYROLL", modOrTskName, "", True)
                 Dim wFlag As String = QSSXDSProxy.SecurityRetrieveAccessFlag("QPAYROLL", modOrTskName, "", True)
@@ -53,7 +53,7 @@ Partial Friend NotInheritable Class UserSecurityManager
                 waitMessage &= " - eFlag: " & eFlag & " - wFlag: " & wFlag
 
                 node.Enabled = (eFlag = "Y")
-                node.Writable = (wFlag = "W" AndAlso __GlobalSecurityFlag = "W" AndAlso QSSSystem.QSSNetBase.QSSGlobal.GlobalWriteAccess)
+                node.Writable = (wFlag = "W" AndAlso __GlobalSecurityFlag = "W" AndAlso TELTANORSystem.TELTANORNetBase.TELTANORGlobal.GlobalWriteAccess)
             Else
                 ' A node that is neither a module nor a task is a grouping node. It is always
                 ' enabled and never writable, and no flag lookup is made for it.
@@ -935,7 +935,7 @@ Partial Friend NotInheritable Class UserSecurityManager
             End Try
         End Sub
 
-        Public Shared Function GetForDistrict(ByRef SearchSocket As QSSSocketProxy, ByVal theDistrict As String) As USERSEC_PP02DE
+        Public Shared Function GetForDistrict(ByRef SearchSocket As TELTANORSocketProxy, ByVal theDistrict As String) As USERSEC_PP02DE
             ' The busy flags are Shared, so only one request can be pending across the whole
             ' application. A second caller gets an empty structure, not the CA defaults.
             If _IsSearching = True OrElse _IsProcessing = True Then
@@ -979,8 +979,8 @@ Partial Friend NotInheritable Class UserSecurityManager
             _IsSearching = False
             _IsProcessing = False
         End Sub
-        Private Shared Sub ProcessGetForDistrict(ByVal sender As Object, ByRef MH As QSSSocketProxy.MessageHeaderNET, _
-        ByVal strInfo As String, ByVal ServerReqStatus As QSSSocketProxy.ServerRequestStatus)
+        Private Shared Sub ProcessGetForDistrict(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, _
+        ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
             ' Detaching first stops a late second notification from running this again.
             RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessGetForDistrict
             RemoveHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout

@@ -1,7 +1,7 @@
-Imports QSSSystem.GUI.Controls
-Imports QSSSystem.Databases.PERPAY
-Imports QSSSystem.QSSNetBase
-Imports QSSSystem.ConstantsAndStructures.QSSEnumerations
+Imports TELTANORSystem.GUI.Controls
+Imports TELTANORSystem.Databases.PERPAY
+Imports TELTANORSystem.TELTANORNetBase
+Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 
 Partial Public Class frmEmployeeAdvancedSearch
     Inherits System.Windows.Forms.Form
@@ -89,30 +89,30 @@ Partial Public Class frmEmployeeAdvancedSearch
 #Region " Form Visual Initialization "
     Private Sub SetupToolbar()
         With Me
-            .tsbExit.Image = QSSGlobal.GetQSSIcon("icoEXITS24").ToBitmap
-            .tsbClearFields.Image = QSSGlobal.GetQSSIcon("icoERASE24").ToBitmap
-            .tsbPerformSearch.Image = QSSGlobal.GetQSSIcon("icoBINOCULR24").ToBitmap
-            .tsbSaveSettings.Image = QSSGlobal.GetQSSIcon("icoDISJ24").ToBitmap
-            .tsbDeleteSettings.Image = QSSGlobal.GetQSSIcon("icoDELETE24").ToBitmap
+            .tsbExit.Image = TELTANORGlobal.GetTELTANORIcon("icoEXITS24").ToBitmap
+            .tsbClearFields.Image = TELTANORGlobal.GetTELTANORIcon("icoERASE24").ToBitmap
+            .tsbPerformSearch.Image = TELTANORGlobal.GetTELTANORIcon("icoBINOCULR24").ToBitmap
+            .tsbSaveSettings.Image = TELTANORGlobal.GetTELTANORIcon("icoDISJ24").ToBitmap
+            .tsbDeleteSettings.Image = TELTANORGlobal.GetTELTANORIcon("icoDELETE24").ToBitmap
 
-            .tsbSortByCode.Image = QSSGlobal.GetQSSIcon("icoORDERAS24").ToBitmap
-            .tsbSortByName.Image = QSSGlobal.GetQSSIcon("icoFONTSML24").ToBitmap
-            .tsbPrintScreen.Image = QSSGlobal.GetQSSIcon("icoPRINTSCREEN24").ToBitmap
+            .tsbSortByCode.Image = TELTANORGlobal.GetTELTANORIcon("icoORDERAS24").ToBitmap
+            .tsbSortByName.Image = TELTANORGlobal.GetTELTANORIcon("icoFONTSML24").ToBitmap
+            .tsbPrintScreen.Image = TELTANORGlobal.GetTELTANORIcon("icoPRINTSCREEN24").ToBitmap
         End With
     End Sub
 
     Private Sub SetUpMenuIcons()
         With Me
-            .Icon = QSSGlobal.GetQSSIcon("icoCONTACT24")
-            .tsmExit.Image = QSSGlobal.GetQSSIcon("icoEXITS16").ToBitmap
-            .tsmClearFields.Image = QSSGlobal.GetQSSIcon("icoERASE16").ToBitmap
-            .tsmPerformSearch.Image = QSSGlobal.GetQSSIcon("icoBINOCULR16").ToBitmap
-            .tsmSaveSettings.Image = QSSGlobal.GetQSSIcon("icoDISJ16").ToBitmap
-            .tsmDeleteSettings.Image = QSSGlobal.GetQSSIcon("icoDELETE16").ToBitmap
+            .Icon = TELTANORGlobal.GetTELTANORIcon("icoCONTACT24")
+            .tsmExit.Image = TELTANORGlobal.GetTELTANORIcon("icoEXITS16").ToBitmap
+            .tsmClearFields.Image = TELTANORGlobal.GetTELTANORIcon("icoERASE16").ToBitmap
+            .tsmPerformSearch.Image = TELTANORGlobal.GetTELTANORIcon("icoBINOCULR16").ToBitmap
+            .tsmSaveSettings.Image = TELTANORGlobal.GetTELTANORIcon("icoDISJ16").ToBitmap
+            .tsmDeleteSettings.Image = TELTANORGlobal.GetTELTANORIcon("icoDELETE16").ToBitmap
 
-            .tsmSortByCode.Image = QSSGlobal.GetQSSIcon("icoORDERAS16").ToBitmap
-            .tsmSortByName.Image = QSSGlobal.GetQSSIcon("icoFONTSML16").ToBitmap
-            .tsmPrintScreen.Image = QSSGlobal.GetQSSIcon("icoPRINTSCREEN16").ToBitmap
+            .tsmSortByCode.Image = TELTANORGlobal.GetTELTANORIcon("icoORDERAS16").ToBitmap
+            .tsmSortByName.Image = TELTANORGlobal.GetTELTANORIcon("icoFONTSML16").ToBitmap
+            .tsmPrintScreen.Image = TELTANORGlobal.GetTELTANORIcon("icoPRINTSCREEN16").ToBitmap
         End With
     End Sub
 #End Region
@@ -143,19 +143,19 @@ Partial Public Class frmEmployeeAdvancedSearch
     Friend Sub ClearForm()
         Dim c As Control
         For Each c In getAllControlsOnForm(Me)
-            If c.GetType() Is GetType(QSSDateTimePicker) Then
+            If c.GetType() Is GetType(TELTANORDateTimePicker) Then
                 Try
-                    DirectCast(c, QSSDateTimePicker).ClearDate()
+                    DirectCast(c, TELTANORDateTimePicker).ClearDate()
                 Catch ex As Exception
                 End Try
-            ElseIf c.GetType() Is GetType(QSSTextBox) Then
+            ElseIf c.GetType() Is GetType(TELTANORTextBox) Then
                 Try
-                    DirectCast(c, QSSTextBox).Text = Nothing
+                    DirectCast(c, TELTANORTextBox).Text = Nothing
                 Catch ex As Exception
                 End Try
-            ElseIf c.GetType() Is GetType(QSSComboBox) Then
+            ElseIf c.GetType() Is GetType(TELTANORComboBox) Then
                 Try
-                    Dim cmb As QSSComboBox = DirectCast(c, QSSComboBox)
+                    Dim cmb As TELTANORComboBox = DirectCast(c, TELTANORComboBox)
                     ' The district combo is skipped because the loaded masterfiles are filtered
                     ' for the selected district.
                     If cmb.Name = Me.qcbDistricts.Name Then
@@ -188,7 +188,7 @@ Partial Public Class frmEmployeeAdvancedSearch
     End Sub
 #End Region
     Private Sub tsmPrintScreen_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        QSSFormPrinter.PrintForm(Me, True, True)
+        TELTANORFormPrinter.PrintForm(Me, True, True)
     End Sub
 
     Private Sub tsmExit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -224,9 +224,9 @@ Partial Public Class frmEmployeeAdvancedSearch
     End Sub
 
     Private Sub frmEmployeeAdvancedSearch_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        _SSManager = New QSSStatusStripManager(Me)
-        _SSManager.SetUpStatusStrips(True, True, True, False, False, True, True, True, True, QSSStatusStripMode.Standard, DATA_FORM_MODE.DM_View)
-        ChangeDatePickerStyle(Me, QSSDatePickerStyle.Hybrid)
+        _SSManager = New TELTANORStatusStripManager(Me)
+        _SSManager.SetUpStatusStrips(True, True, True, False, False, True, True, True, True, TELTANORStatusStripMode.Standard, DATA_FORM_MODE.DM_View)
+        ChangeDatePickerStyle(Me, TELTANORDatePickerStyle.Hybrid)
         ' Reset before synchronizing, so the wait loop below waits for this load's callback rather
         ' than an earlier one.
         Me._MasterfilesReceived = False
@@ -354,7 +354,7 @@ Partial Public Class frmEmployeeAdvancedSearch
         Dim shx As Integer
         shx = 0
 
-        Dim de As Dictionary(Of String, QSSSystem.QSSNetBase.IMasterfileRetriever).Enumerator
+        Dim de As Dictionary(Of String, TELTANORSystem.TELTANORNetBase.IMasterfileRetriever).Enumerator
         de = _DistrictsDictionary.GetEnumerator
 
         ' Only districts the user holds USERSEC_CHGDIS access to are kept. The array grows by one
@@ -404,10 +404,10 @@ Partial Public Class frmEmployeeAdvancedSearch
 
         ClearMessage()
 
-        Dim xdsCallBack As QSSSystem.QSSNetBase.IXDSCallBack = EntryPoint._XDSCB
+        Dim xdsCallBack As TELTANORSystem.TELTANORNetBase.IXDSCallBack = EntryPoint._XDSCB
 
         ' The application-wide XDS callback is registered last, after the form's data is in place.
-        QSSGlobal.RegisterXDSCallBack(xdsCallBack)
+        TELTANORGlobal.RegisterXDSCallBack(xdsCallBack)
     End Sub
 
     ''' <summary>

@@ -1,12 +1,12 @@
 Imports FenvaZo.Employee
-Imports QSSSystem.ConstantsAndStructures.QSSDataStructures
-Imports QSSSystem.Databases
-Imports QSSSystem.Databases.PERPAY
-Imports QSSSystem.GUI
-Imports QSSSystem.GUI.Controls
-Imports QSSSystem.QSSNetBase
-Imports QSSSystem.QSSNetBase.QSSGlobal
-Imports QSSSystem.QSSNetBase.QSSSocketProxy
+Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
+Imports TELTANORSystem.Databases
+Imports TELTANORSystem.Databases.PERPAY
+Imports TELTANORSystem.GUI
+Imports TELTANORSystem.GUI.Controls
+Imports TELTANORSystem.TELTANORNetBase
+Imports TELTANORSystem.TELTANORNetBase.TELTANORGlobal
+Imports TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy
 
 
 Partial Public Class frmEmployeeAdvancedSearchEx
@@ -22,7 +22,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call.
-        LogonDist = QSSClass.UserDiNo
+        LogonDist = TELTANORClass.UserDiNo
         SelectedDist = LogonDist
 
         SortMode = MasterfileSortMode.ByCode
@@ -35,7 +35,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         SetupToolbar()
         SetUpMenuIcons()
 
-        qdtDatePaid.Style = CType(1, QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSDatePickerStyle)
+        qdtDatePaid.Style = CType(1, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORDatePickerStyle)
 
         ' The non-XDS code tables get their columns before ClearForm runs.
         InitNonXDSDataTables()
@@ -113,8 +113,8 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         For Each aControl As Control In ControlsRepresentingDistDepedentFiles
             ' This is an exact type test. A subclass of QSSComboBox or QSSDateTimePicker falls
             ' through to the Else branch.
-            If aControl.GetType Is GetType(QSSComboBox) Then
-                With CType(aControl, QSSComboBox)
+            If aControl.GetType Is GetType(TELTANORComboBox) Then
+                With CType(aControl, TELTANORComboBox)
                     If Not enable Then
                         ' When disabled, the combo resets to its first entry, so a criterion that
                         ' can no longer be edited does not keep a selected value.
@@ -123,8 +123,8 @@ Partial Public Class frmEmployeeAdvancedSearchEx
                     .Editable = enable
                     .BaseCombo.TabStop = enable
                 End With
-            ElseIf aControl.GetType Is GetType(QSSDateTimePicker) Then
-                With CType(aControl, QSSDateTimePicker)
+            ElseIf aControl.GetType Is GetType(TELTANORDateTimePicker) Then
+                With CType(aControl, TELTANORDateTimePicker)
                     ' The date is cleared on enable as well as on disable, unlike the combos,
                     ' which only reset when disabled.
                     .ClearDate()
@@ -376,8 +376,8 @@ Partial Public Class frmEmployeeAdvancedSearchEx
     Private _leavegroupcdt As New DataTable(GetType(M_ABT_LV_GROUP).Name & "_c")
     Private _emptypecdt As New DataTable(GetType(M_EMP_TYPE).Name & "_c")
     Private _jobcatcdt As New DataTable(GetType(M_JOB_CAT).Name & "_c")
-    Private _payloccdt As New DataTable(GetType(QSSSystem.Databases.PERPAY.LOCATION).Name & "_pc")
-    Private _workloccdt As New DataTable(GetType(QSSSystem.Databases.PERPAY.LOCATION).Name & "_wc")
+    Private _payloccdt As New DataTable(GetType(TELTANORSystem.Databases.PERPAY.LOCATION).Name & "_pc")
+    Private _workloccdt As New DataTable(GetType(TELTANORSystem.Databases.PERPAY.LOCATION).Name & "_wc")
     Private _controlgrpcdt As New DataTable(GetType(M_CONTROL_GROUP).Name & "_c")
     Private _reportcodecdt As New DataTable(GetType(M_REPORT_CODE).Name & "_c")
     Private _bargunitcdt As New DataTable(GetType(M_BARG_UNIT).Name & "_c")
@@ -400,7 +400,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
     ''' <summary>
     ''' The user's year is captured when the form instance is created.
     ''' </summary>
-    Private _currFY As String = QSSClass.UserYear
+    Private _currFY As String = TELTANORClass.UserYear
     ''' <summary>
     ''' The search flags are shared, so all instances of the form see the same request state.
     ''' </summary>
@@ -431,8 +431,8 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         _IsProcessing = False
     End Sub
 
-    Protected Friend Sub ProcessGetJobCodes(ByVal sender As Object, ByRef MH As QSSSocketProxy.MessageHeaderNET, _
-                        ByVal strInfo As String, ByVal ServerReqStatus As QSSSocketProxy.ServerRequestStatus)
+    Protected Friend Sub ProcessGetJobCodes(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, _
+                        ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
         ' The handler detaches itself first, so each request is processed once and a later receive
         ' does not re-run this parse.
         RemoveHandler _SCB.NotifyReceiveComplete, New MySocketCallBack.NotifyReceiveCompleteEventHandler(AddressOf ProcessGetJobCodes)
@@ -479,7 +479,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         _IsProcessing = False
     End Sub
 
-    Protected Friend Sub GetJobCodesEx(ByRef SearchSocket As QSSSocketProxy, _
+    Protected Friend Sub GetJobCodesEx(ByRef SearchSocket As TELTANORSocketProxy, _
                                         ByVal Key As String)
         Dim TmpUserId As String = Key
         _SCB.Caching = MySocketCallBack.CACHING_MODE.CACHE_RECORDS

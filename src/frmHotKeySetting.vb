@@ -134,7 +134,7 @@ Public Class frmHotKeySetting
     End Sub
     Private Sub frmHotKeySetting_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call LoadKeys()
-        Me.Icon = QSSSystem.QSSNetBase.QSSGlobal.GetQSSIcon("icoCONTACT24")
+        Me.Icon = TELTANORSystem.TELTANORNetBase.TELTANORGlobal.GetTELTANORIcon("icoCONTACT24")
     End Sub
 
     Private Function ValidateHotKey(ByVal hk As KeyCombination) As Boolean

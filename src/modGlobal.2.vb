@@ -11,7 +11,7 @@ Partial Module modGlobal
     ''' <summary>
     ''' The question is worded so that Yes means stay. ConfirmClose depends on that wording.
     ''' </summary>
-    Public Const __C_SAVE_CHANGES_MSG As String = "This data has been changed." & vbCrLf & "Do you wish to stay here so you can save your changes?"
+    ' Declared in modGlobal.vb as well (same text); that one is built: Public Const __C_SAVE_CHANGES_MSG As String = "This data has been changed." & vbCrLf & "Do you wish to stay here so you can save your changes?"
 
     ''' <summary>
     ''' Returns True if the given district number can be changed

@@ -77,6 +77,32 @@ Partial Module modGlobal
     Friend _SalScheduleMode As PlacementMode
 
     ''' <summary>
+    ''' Salary placement: Standard ("1") or Enhanced ("2") in the salary schedule request.
+    ''' </summary>
+    Friend Enum PlacementMode
+        Standard
+        Enhanced
+    End Enum
+    ''' <summary>
+    ''' Employee hatch palette: Windows colours or the arbitrary 16-colour set.
+    ''' </summary>
+    Friend Enum ColorMode
+        WindowsColors
+        ArbitraryColors
+    End Enum
+    ''' <summary>
+    ''' One salary schedule as GetAllSalarySchedules reads it from the server record.
+    ''' </summary>
+    Friend Structure SalarySchedule
+        Public District As String
+        Public Year As String
+        Public ScheduleNumber As String
+        Public ModelNumber As String
+        Public Name As String
+        Public Type As String
+    End Structure
+
+    ''' <summary>
     ''' These start at the picker's ZERO_DATE rather than NULL_DATE. Test them against the same
     ''' constant they were initialised with.
     ''' </summary>

@@ -23,16 +23,16 @@ Partial Class ucEthnicCode
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.lblRange = New System.Windows.Forms.Label()
-        Me.qtbCode10 = New QSSSystem.GUI.Controls.QSSTextBox()
-        Me.qtbCode9 = New QSSSystem.GUI.Controls.QSSTextBox()
-        Me.qtbCode8 = New QSSSystem.GUI.Controls.QSSTextBox()
-        Me.qtbCode7 = New QSSSystem.GUI.Controls.QSSTextBox()
-        Me.qtbCode6 = New QSSSystem.GUI.Controls.QSSTextBox()
-        Me.qtbCode5 = New QSSSystem.GUI.Controls.QSSTextBox()
-        Me.qtbCode4 = New QSSSystem.GUI.Controls.QSSTextBox()
-        Me.qtbCode3 = New QSSSystem.GUI.Controls.QSSTextBox()
-        Me.qtbCode2 = New QSSSystem.GUI.Controls.QSSTextBox()
-        Me.qtbCode1 = New QSSSystem.GUI.Controls.QSSTextBox()
+        Me.qtbCode10 = New TELTANORSystem.GUI.Controls.TELTANORTextBox()
+        Me.qtbCode9 = New TELTANORSystem.GUI.Controls.TELTANORTextBox()
+        Me.qtbCode8 = New TELTANORSystem.GUI.Controls.TELTANORTextBox()
+        Me.qtbCode7 = New TELTANORSystem.GUI.Controls.TELTANORTextBox()
+        Me.qtbCode6 = New TELTANORSystem.GUI.Controls.TELTANORTextBox()
+        Me.qtbCode5 = New TELTANORSystem.GUI.Controls.TELTANORTextBox()
+        Me.qtbCode4 = New TELTANORSystem.GUI.Controls.TELTANORTextBox()
+        Me.qtbCode3 = New TELTANORSystem.GUI.Controls.TELTANORTextBox()
+        Me.qtbCode2 = New TELTANORSystem.GUI.Controls.TELTANORTextBox()
+        Me.qtbCode1 = New TELTANORSystem.GUI.Controls.TELTANORTextBox()
         Me.btnPayCodeSelections = New System.Windows.Forms.Button()
         Me.lblEmployer = New System.Windows.Forms.Label()
         Me.SuspendLayout()
@@ -55,13 +55,13 @@ Partial Class ucEthnicCode
         Me.qtbCode10.AssociateLabelAutoSize = False
         Me.qtbCode10.AssociateLabelHighlightOnFocus = False
         Me.qtbCode10.AssociateLabelPadding = 0
-        Me.qtbCode10.AssociateLabelPosition = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSCaptionlabelPosition.qsscbDefault
+        Me.qtbCode10.AssociateLabelPosition = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORCaptionlabelPosition.qsscbDefault
         Me.qtbCode10.AssociateLabelText = Nothing
         Me.qtbCode10.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.qtbCode10.BackColorOnFocus = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(248, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.qtbCode10.BackColorOnUnEditable = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(205, Byte), Integer))
         Me.qtbCode10.ChangeBackColorOnFocus = True
-        Me.qtbCode10.ContentSpec = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSTextSpec.qssNone
+        Me.qtbCode10.ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.qssNone
         Me.qtbCode10.Editable = True
         Me.qtbCode10.EnforceLowerCase = False
         Me.qtbCode10.EnforceNormalCase = False
@@ -81,13 +81,13 @@ Partial Class ucEthnicCode
         Me.qtbCode9.AssociateLabelAutoSize = False
         Me.qtbCode9.AssociateLabelHighlightOnFocus = False
         Me.qtbCode9.AssociateLabelPadding = 0
-        Me.qtbCode9.AssociateLabelPosition = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSCaptionlabelPosition.qsscbDefault
+        Me.qtbCode9.AssociateLabelPosition = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORCaptionlabelPosition.qsscbDefault
         Me.qtbCode9.AssociateLabelText = Nothing
         Me.qtbCode9.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.qtbCode9.BackColorOnFocus = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(248, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.qtbCode9.BackColorOnUnEditable = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(205, Byte), Integer))
         Me.qtbCode9.ChangeBackColorOnFocus = True
-        Me.qtbCode9.ContentSpec = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSTextSpec.qssNone
+        Me.qtbCode9.ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.qssNone
         Me.qtbCode9.Editable = True
         Me.qtbCode9.EnforceLowerCase = False
         Me.qtbCode9.EnforceNormalCase = False
@@ -107,13 +107,13 @@ Partial Class ucEthnicCode
         Me.qtbCode8.AssociateLabelAutoSize = False
         Me.qtbCode8.AssociateLabelHighlightOnFocus = False
         Me.qtbCode8.AssociateLabelPadding = 0
-        Me.qtbCode8.AssociateLabelPosition = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSCaptionlabelPosition.qsscbDefault
+        Me.qtbCode8.AssociateLabelPosition = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORCaptionlabelPosition.qsscbDefault
         Me.qtbCode8.AssociateLabelText = Nothing
         Me.qtbCode8.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.qtbCode8.BackColorOnFocus = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(248, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.qtbCode8.BackColorOnUnEditable = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(205, Byte), Integer))
         Me.qtbCode8.ChangeBackColorOnFocus = True
-        Me.qtbCode8.ContentSpec = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSTextSpec.qssNone
+        Me.qtbCode8.ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.qssNone
         Me.qtbCode8.Editable = True
         Me.qtbCode8.EnforceLowerCase = False
         Me.qtbCode8.EnforceNormalCase = False
@@ -133,13 +133,13 @@ Partial Class ucEthnicCode
         Me.qtbCode7.AssociateLabelAutoSize = False
         Me.qtbCode7.AssociateLabelHighlightOnFocus = False
         Me.qtbCode7.AssociateLabelPadding = 0
-        Me.qtbCode7.AssociateLabelPosition = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSCaptionlabelPosition.qsscbDefault
+        Me.qtbCode7.AssociateLabelPosition = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORCaptionlabelPosition.qsscbDefault
         Me.qtbCode7.AssociateLabelText = Nothing
         Me.qtbCode7.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.qtbCode7.BackColorOnFocus = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(248, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.qtbCode7.BackColorOnUnEditable = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(205, Byte), Integer))
         Me.qtbCode7.ChangeBackColorOnFocus = True
-        Me.qtbCode7.ContentSpec = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSTextSpec.qssNone
+        Me.qtbCode7.ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.qssNone
         Me.qtbCode7.Editable = True
         Me.qtbCode7.EnforceLowerCase = False
         Me.qtbCode7.EnforceNormalCase = False
@@ -159,13 +159,13 @@ Partial Class ucEthnicCode
         Me.qtbCode6.AssociateLabelAutoSize = False
         Me.qtbCode6.AssociateLabelHighlightOnFocus = False
         Me.qtbCode6.AssociateLabelPadding = 0
-        Me.qtbCode6.AssociateLabelPosition = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSCaptionlabelPosition.qsscbDefault
+        Me.qtbCode6.AssociateLabelPosition = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORCaptionlabelPosition.qsscbDefault
         Me.qtbCode6.AssociateLabelText = Nothing
         Me.qtbCode6.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.qtbCode6.BackColorOnFocus = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(248, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.qtbCode6.BackColorOnUnEditable = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(205, Byte), Integer))
         Me.qtbCode6.ChangeBackColorOnFocus = True
-        Me.qtbCode6.ContentSpec = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSTextSpec.qssNone
+        Me.qtbCode6.ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.qssNone
         Me.qtbCode6.Editable = True
         Me.qtbCode6.EnforceLowerCase = False
         Me.qtbCode6.EnforceNormalCase = False
@@ -185,13 +185,13 @@ Partial Class ucEthnicCode
         Me.qtbCode5.AssociateLabelAutoSize = False
         Me.qtbCode5.AssociateLabelHighlightOnFocus = False
         Me.qtbCode5.AssociateLabelPadding = 0
-        Me.qtbCode5.AssociateLabelPosition = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSCaptionlabelPosition.qsscbDefault
+        Me.qtbCode5.AssociateLabelPosition = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORCaptionlabelPosition.qsscbDefault
         Me.qtbCode5.AssociateLabelText = Nothing
         Me.qtbCode5.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.qtbCode5.BackColorOnFocus = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(248, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.qtbCode5.BackColorOnUnEditable = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(205, Byte), Integer))
         Me.qtbCode5.ChangeBackColorOnFocus = True
-        Me.qtbCode5.ContentSpec = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSTextSpec.qssNone
+        Me.qtbCode5.ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.qssNone
         Me.qtbCode5.Editable = True
         Me.qtbCode5.EnforceLowerCase = False
         Me.qtbCode5.EnforceNormalCase = False
@@ -211,13 +211,13 @@ Partial Class ucEthnicCode
         Me.qtbCode4.AssociateLabelAutoSize = False
         Me.qtbCode4.AssociateLabelHighlightOnFocus = False
         Me.qtbCode4.AssociateLabelPadding = 0
-        Me.qtbCode4.AssociateLabelPosition = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSCaptionlabelPosition.qsscbDefault
+        Me.qtbCode4.AssociateLabelPosition = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORCaptionlabelPosition.qsscbDefault
         Me.qtbCode4.AssociateLabelText = Nothing
         Me.qtbCode4.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.qtbCode4.BackColorOnFocus = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(248, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.qtbCode4.BackColorOnUnEditable = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(205, Byte), Integer))
         Me.qtbCode4.ChangeBackColorOnFocus = True
-        Me.qtbCode4.ContentSpec = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSTextSpec.qssNone
+        Me.qtbCode4.ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.qssNone
         Me.qtbCode4.Editable = True
         Me.qtbCode4.EnforceLowerCase = False
         Me.qtbCode4.EnforceNormalCase = False
@@ -237,13 +237,13 @@ Partial Class ucEthnicCode
         Me.qtbCode3.AssociateLabelAutoSize = False
         Me.qtbCode3.AssociateLabelHighlightOnFocus = False
         Me.qtbCode3.AssociateLabelPadding = 0
-        Me.qtbCode3.AssociateLabelPosition = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSCaptionlabelPosition.qsscbDefault
+        Me.qtbCode3.AssociateLabelPosition = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORCaptionlabelPosition.qsscbDefault
         Me.qtbCode3.AssociateLabelText = Nothing
         Me.qtbCode3.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.qtbCode3.BackColorOnFocus = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(248, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.qtbCode3.BackColorOnUnEditable = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(205, Byte), Integer))
         Me.qtbCode3.ChangeBackColorOnFocus = True
-        Me.qtbCode3.ContentSpec = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSTextSpec.qssNone
+        Me.qtbCode3.ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.qssNone
         Me.qtbCode3.Editable = True
         Me.qtbCode3.EnforceLowerCase = False
         Me.qtbCode3.EnforceNormalCase = False
@@ -263,13 +263,13 @@ Partial Class ucEthnicCode
         Me.qtbCode2.AssociateLabelAutoSize = False
         Me.qtbCode2.AssociateLabelHighlightOnFocus = False
         Me.qtbCode2.AssociateLabelPadding = 0
-        Me.qtbCode2.AssociateLabelPosition = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSCaptionlabelPosition.qsscbDefault
+        Me.qtbCode2.AssociateLabelPosition = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORCaptionlabelPosition.qsscbDefault
         Me.qtbCode2.AssociateLabelText = Nothing
         Me.qtbCode2.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.qtbCode2.BackColorOnFocus = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(248, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.qtbCode2.BackColorOnUnEditable = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(205, Byte), Integer))
         Me.qtbCode2.ChangeBackColorOnFocus = True
-        Me.qtbCode2.ContentSpec = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSTextSpec.qssNone
+        Me.qtbCode2.ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.qssNone
         Me.qtbCode2.Editable = True
         Me.qtbCode2.EnforceLowerCase = False
         Me.qtbCode2.EnforceNormalCase = False
@@ -289,13 +289,13 @@ Partial Class ucEthnicCode
         Me.qtbCode1.AssociateLabelAutoSize = False
         Me.qtbCode1.AssociateLabelHighlightOnFocus = False
         Me.qtbCode1.AssociateLabelPadding = 0
-        Me.qtbCode1.AssociateLabelPosition = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSCaptionlabelPosition.qsscbDefault
+        Me.qtbCode1.AssociateLabelPosition = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORCaptionlabelPosition.qsscbDefault
         Me.qtbCode1.AssociateLabelText = Nothing
         Me.qtbCode1.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.qtbCode1.BackColorOnFocus = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(248, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.qtbCode1.BackColorOnUnEditable = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(205, Byte), Integer))
         Me.qtbCode1.ChangeBackColorOnFocus = True
-        Me.qtbCode1.ContentSpec = QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSTextSpec.qssNone
+        Me.qtbCode1.ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.qssNone
         Me.qtbCode1.Editable = True
         Me.qtbCode1.EnforceLowerCase = False
         Me.qtbCode1.EnforceNormalCase = False
@@ -349,16 +349,16 @@ Partial Class ucEthnicCode
 
     End Sub
     Friend WithEvents lblRange As Label
-    Friend WithEvents qtbCode10 As QSSSystem.GUI.Controls.QSSTextBox
-    Friend WithEvents qtbCode9 As QSSSystem.GUI.Controls.QSSTextBox
-    Friend WithEvents qtbCode8 As QSSSystem.GUI.Controls.QSSTextBox
-    Friend WithEvents qtbCode7 As QSSSystem.GUI.Controls.QSSTextBox
-    Friend WithEvents qtbCode6 As QSSSystem.GUI.Controls.QSSTextBox
-    Friend WithEvents qtbCode5 As QSSSystem.GUI.Controls.QSSTextBox
-    Friend WithEvents qtbCode4 As QSSSystem.GUI.Controls.QSSTextBox
-    Friend WithEvents qtbCode3 As QSSSystem.GUI.Controls.QSSTextBox
-    Friend WithEvents qtbCode2 As QSSSystem.GUI.Controls.QSSTextBox
-    Friend WithEvents qtbCode1 As QSSSystem.GUI.Controls.QSSTextBox
+    Friend WithEvents qtbCode10 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbCode9 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbCode8 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbCode7 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbCode6 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbCode5 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbCode4 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbCode3 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbCode2 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbCode1 As TELTANORSystem.GUI.Controls.TELTANORTextBox
     Friend WithEvents btnPayCodeSelections As Button
     Friend WithEvents lblEmployer As Label
 End Class

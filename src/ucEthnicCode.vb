@@ -72,7 +72,7 @@ Public Class ucEthnicCode
             For i As Integer = 1 To _Count
                 Dim strKey As String = "qtbCode" & i.ToString
                 If Controls.ContainsKey(strKey) Then
-                    CType(Me.Controls(strKey), QSSSystem.GUI.Controls.QSSTextBox).Visible = True
+                    CType(Me.Controls(strKey), TELTANORSystem.GUI.Controls.TELTANORTextBox).Visible = True
                 End If
             Next i
 
@@ -82,7 +82,7 @@ Public Class ucEthnicCode
             For i As Integer = _Count + 1 To 10
                 Dim strKey As String = "qtbCode" & i.ToString
                 If Controls.ContainsKey(strKey) Then
-                    CType(Me.Controls(strKey), QSSSystem.GUI.Controls.QSSTextBox).Visible = False
+                    CType(Me.Controls(strKey), TELTANORSystem.GUI.Controls.TELTANORTextBox).Visible = False
                 End If
             Next i
         End Set
@@ -93,7 +93,7 @@ Public Class ucEthnicCode
         Dim values(Count - 1) As String
         For i As Integer = 1 To 10
             Dim strKey As String = "qtbCode" & i.ToString
-            If Controls.ContainsKey(strKey) Then CType(Me.Controls(strKey), QSSSystem.GUI.Controls.QSSTextBox).Clear()
+            If Controls.ContainsKey(strKey) Then CType(Me.Controls(strKey), TELTANORSystem.GUI.Controls.TELTANORTextBox).Clear()
         Next i
     End Sub
     Public Sub SetValues(ByVal values() As String)
@@ -107,7 +107,7 @@ Public Class ucEthnicCode
             For i As Integer = 1 To values.Length
                 Dim strKey As String = "qtbCode" & i.ToString
                 If Controls.ContainsKey(strKey) Then
-                    Dim currTxtBox As QSSSystem.GUI.Controls.QSSTextBox = CType(Me.Controls(strKey), QSSSystem.GUI.Controls.QSSTextBox)
+                    Dim currTxtBox As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls(strKey), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                     Dim value = values(i - 1)
                     currTxtBox.Text = value
                     If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then FormatNumericTextBox(currTxtBox)
@@ -127,13 +127,13 @@ Public Class ucEthnicCode
         For i As Integer = 1 To Count
             Dim strKey As String = "qtbCode" & i.ToString
             If Controls.ContainsKey(strKey) Then
-                Dim currTxtBox As QSSSystem.GUI.Controls.QSSTextBox = CType(Me.Controls(strKey), QSSSystem.GUI.Controls.QSSTextBox)
+                Dim currTxtBox As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls(strKey), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                 If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     values(i - 1) = FormatNumericTextBox(currTxtBox)
                 Else
                     ' Alphanumeric codes are brought to CurrCodeDef.Length with spaces, so every
                     ' entry has the same width.
-                    values(i - 1) = QSSSystem.QSSNetBase.CoreRoutines.GetFixedLengthString(CType(Me.Controls(strKey), QSSSystem.GUI.Controls.QSSTextBox).Text, CurrCodeDef.Length, " "c, True)
+                    values(i - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(CType(Me.Controls(strKey), TELTANORSystem.GUI.Controls.TELTANORTextBox).Text, CurrCodeDef.Length, " "c, True)
                 End If
             End If
         Next i
@@ -151,7 +151,7 @@ Public Class ucEthnicCode
     End Sub
 
     Private Sub TextBox_Enter(sender As Object, e As EventArgs) Handles qtbCode1.Enter, qtbCode2.Enter, qtbCode3.Enter, qtbCode4.Enter, qtbCode5.Enter, qtbCode6.Enter, qtbCode7.Enter, qtbCode8.Enter, qtbCode9.Enter, qtbCode10.Enter
-        Dim s As QSSSystem.GUI.Controls.QSSTextBox = TryCast(sender, QSSSystem.GUI.Controls.QSSTextBox)
+        Dim s As TELTANORSystem.GUI.Controls.TELTANORTextBox = TryCast(sender, TELTANORSystem.GUI.Controls.TELTANORTextBox)
         ' Selecting all lets a typed code replace the old one instead of being refused by
         ' MaxLength.
         If s IsNot Nothing Then s.SelectAll()
@@ -164,7 +164,7 @@ Public Class ucEthnicCode
         For i As Integer = 0 To s.Length - 1
             Dim strKey As String = "qtbCode" & (i + 1).ToString
             If Controls.ContainsKey(strKey) Then
-                Dim currTxtBox As QSSSystem.GUI.Controls.QSSTextBox = CType(Me.Controls(strKey), QSSSystem.GUI.Controls.QSSTextBox)
+                Dim currTxtBox As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls(strKey), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                 currTxtBox.Text = s(i)
                 If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then FormatNumericTextBox(currTxtBox)
             End If
@@ -179,11 +179,11 @@ Public Class ucEthnicCode
         For i As Integer = 1 To Count
             Dim strKey As String = "qtbCode" & i.ToString
             If Controls.ContainsKey(strKey) Then
-                Dim currTxtBox As QSSSystem.GUI.Controls.QSSTextBox = CType(Me.Controls(strKey), QSSSystem.GUI.Controls.QSSTextBox)
+                Dim currTxtBox As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls(strKey), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                 If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     s(i - 1) = FormatNumericTextBox(currTxtBox)
                 Else
-                    s(i - 1) = QSSSystem.QSSNetBase.CoreRoutines.GetFixedLengthString(currTxtBox.Text, CurrCodeDef.Length, " "c, True)
+                    s(i - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(currTxtBox.Text, CurrCodeDef.Length, " "c, True)
                 End If
             End If
         Next
@@ -191,7 +191,7 @@ Public Class ucEthnicCode
 
     Private Sub ucPayCode_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
-            Me.btnPayCodeSelections.Image = QSSSystem.QSSNetBase.QSSGlobal.GetQSSIcon("icoPROPS16").ToBitmap
+            Me.btnPayCodeSelections.Image = TELTANORSystem.TELTANORNetBase.TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap
             Me.btnPayCodeSelections.Text = ""
         Catch ex As Exception
         End Try
@@ -229,9 +229,9 @@ Public Class ucEthnicCode
             For j As Integer = 1 To 10
                 Dim strKey As String = "qtbCode" & j.ToString
                 If Controls.ContainsKey(strKey) Then
-                    Dim currtextbox As QSSSystem.GUI.Controls.QSSTextBox = CType(Me.Controls(strKey), QSSSystem.GUI.Controls.QSSTextBox)
+                    Dim currtextbox As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls(strKey), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                     currtextbox.TextAlign = CInt(IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, HorizontalAlignment.Left, HorizontalAlignment.Right))
-                    currtextbox.ContentSpec = CInt(IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSTextSpec.qssNone, QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSTextSpec.qssNone))
+                    currtextbox.ContentSpec = CInt(IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.qssNone, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.qssNone))
                     currtextbox.MaxLength = CInt(def.Length)
                 End If
             Next
@@ -245,7 +245,7 @@ Public Class ucEthnicCode
         ' Only visible boxes are reformatted.
         For i As Integer = 1 To Count
             Dim strKey As String = "qtbCode" & i.ToString
-            If Controls.ContainsKey(strKey) Then FormatNumericTextBox(CType(Me.Controls(strKey), QSSSystem.GUI.Controls.QSSTextBox))
+            If Controls.ContainsKey(strKey) Then FormatNumericTextBox(CType(Me.Controls(strKey), TELTANORSystem.GUI.Controls.TELTANORTextBox))
         Next
     End Sub
     ''' <summary>
@@ -254,7 +254,7 @@ Public Class ucEthnicCode
     Private Sub qtbCode1_Validated(sender As Object, e As EventArgs) Handles qtbCode1.Validated, qtbCode2.Validated, qtbCode3.Validated, qtbCode4.Validated, qtbCode5.Validated, qtbCode6.Validated, qtbCode7.Validated, qtbCode8.Validated, qtbCode9.Validated, qtbCode10.Validated
         On Error Resume Next
         If CurrCodeDef.Type <> frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then Exit Sub
-        Dim currTextBox As QSSSystem.GUI.Controls.QSSTextBox = CType(sender, QSSSystem.GUI.Controls.QSSTextBox)
+        Dim currTextBox As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(sender, TELTANORSystem.GUI.Controls.TELTANORTextBox)
         FormatNumericTextBox(currTextBox)
     End Sub
 
@@ -292,7 +292,7 @@ Public Class ucEthnicCode
             If selType = frmEmployeeAdvancedSearchEx.MasterfileCodeSelectionType.Range Then
                 Me.Size = newsize
                 For i As Integer = 2 To 10
-                    Dim currText As QSSSystem.GUI.Controls.QSSTextBox = TryCast(Me.Controls(boxPrefix & i.ToString), QSSSystem.GUI.Controls.QSSTextBox)
+                    Dim currText As TELTANORSystem.GUI.Controls.TELTANORTextBox = TryCast(Me.Controls(boxPrefix & i.ToString), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                     ' Stops at the first missing box, so any later boxes are not moved.
                     If currText Is Nothing Then Exit For
                     If i Mod 2 = 0 Then
@@ -326,7 +326,7 @@ Public Class ucEthnicCode
                 Next
             Else
                 For i As Integer = 2 To 10
-                    Dim currText As QSSSystem.GUI.Controls.QSSTextBox = TryCast(Me.Controls(boxPrefix & i.ToString), QSSSystem.GUI.Controls.QSSTextBox)
+                    Dim currText As TELTANORSystem.GUI.Controls.TELTANORTextBox = TryCast(Me.Controls(boxPrefix & i.ToString), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                     If currText Is Nothing Then Exit For
                     ' This restores the designer spacing of 37: box 2 at 154 through box 10 at
                     ' 450.

@@ -1,6 +1,6 @@
-Imports QSSSystem.QSSNetBase
-Imports QSSNetDatabases
-Imports QSSNetDatabases.ucMasterFileSelector
+Imports TELTANORSystem.TELTANORNetBase
+Imports TELTANORNetDatabases
+Imports TELTANORNetDatabases.ucMasterFileSelector
 
 Public Class ucPayName
 
@@ -69,7 +69,7 @@ Public Class ucPayName
             For idx As Integer = 1 To _Count
                 Dim s As String = "qtbCode" & idx.ToString()
                 If Controls.ContainsKey(s) Then
-                    CType(Controls(s), QSSSystem.GUI.Controls.QSSTextBox).Visible = True
+                    CType(Controls(s), TELTANORSystem.GUI.Controls.TELTANORTextBox).Visible = True
                 End If
             Next
 
@@ -78,7 +78,7 @@ Public Class ucPayName
             For idx As Integer = _Count + 1 To 10
                 Dim s As String = "qtbCode" & idx.ToString()
                 If Controls.ContainsKey(s) Then
-                    CType(Controls(s), QSSSystem.GUI.Controls.QSSTextBox).Visible = False
+                    CType(Controls(s), TELTANORSystem.GUI.Controls.TELTANORTextBox).Visible = False
                 End If
             Next
 
@@ -92,7 +92,7 @@ Public Class ucPayName
         For idx As Integer = 1 To 10
             Dim s As String = "qtbCode" & idx.ToString()
             If Controls.ContainsKey(s) Then
-                CType(Controls(s), QSSSystem.GUI.Controls.QSSTextBox).Clear()
+                CType(Controls(s), TELTANORSystem.GUI.Controls.TELTANORTextBox).Clear()
             End If
         Next
     End Sub
@@ -109,7 +109,7 @@ Public Class ucPayName
             For idx As Integer = 1 To values.Length
                 Dim sKey As String = "qtbCode" & idx.ToString()
                 If Controls.ContainsKey(sKey) Then
-                    Dim ctrl As QSSSystem.GUI.Controls.QSSTextBox = CType(Controls(sKey), QSSSystem.GUI.Controls.QSSTextBox)
+                    Dim ctrl As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Controls(sKey), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                     Dim value As String = values(idx - 1)
                     ctrl.Text = value
                     ''Format only a numeric value
@@ -137,7 +137,7 @@ Public Class ucPayName
         For idx As Integer = 1 To Me.Count
             Dim key As String = "qtbCode" & idx.ToString()
             If Controls.ContainsKey(key) Then
-                Dim ctrl As QSSSystem.GUI.Controls.QSSTextBox = CType(Controls(key), QSSSystem.GUI.Controls.QSSTextBox)
+                Dim ctrl As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Controls(key), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                 ''Pad only a numeric value
                 If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     result(idx - 1) = FormatNumericTextBox(ctrl)
@@ -170,7 +170,7 @@ Public Class ucPayName
 
     Private Sub TextBox_Enter(sender As Object, e As EventArgs) Handles qtbCode10.Enter, qtbCode1.Enter, qtbCode2.Enter, qtbCode3.Enter, qtbCode4.Enter, qtbCode5.Enter, qtbCode6.Enter, qtbCode7.Enter, qtbCode8.Enter,
         qtbCode9.Enter
-        Dim thebox As QSSSystem.GUI.Controls.QSSTextBox = TryCast(sender, QSSSystem.GUI.Controls.QSSTextBox)
+        Dim thebox As TELTANORSystem.GUI.Controls.TELTANORTextBox = TryCast(sender, TELTANORSystem.GUI.Controls.TELTANORTextBox)
         If thebox Is Nothing Then Return
         ' Selecting all on entry lets typed input replace the existing code.
         thebox.SelectAll()
@@ -191,7 +191,7 @@ Public Class ucPayName
         For idx As Integer = 0 To len
             Dim key As String = "qtbCode" & (idx + 1).ToString()
             If Controls.ContainsKey(key) Then
-                Dim ctrl As QSSSystem.GUI.Controls.QSSTextBox = CType(Controls(key), QSSSystem.GUI.Controls.QSSTextBox)
+                Dim ctrl As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Controls(key), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                 ctrl.Text = s(idx)
                 If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     FormatNumericTextBox(ctrl)
@@ -212,7 +212,7 @@ Public Class ucPayName
         For idx As Integer = 1 To Me.Count
             Dim key As String = "qtbCode" & idx.ToString()
             If Controls.ContainsKey(key) Then
-                Dim ctrl As QSSSystem.GUI.Controls.QSSTextBox = CType(Controls(key), QSSSystem.GUI.Controls.QSSTextBox)
+                Dim ctrl As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Controls(key), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                 If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     s(idx - 1) = FormatNumericTextBox(ctrl)
                 Else
@@ -225,7 +225,7 @@ Public Class ucPayName
 
     Private Sub ucPayCode_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
-            Me.btnPayCodeSelections.Image = QSSGlobal.GetQSSIcon("icoPROPS16").ToBitmap()
+            Me.btnPayCodeSelections.Image = TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap()
             ' The button shows only the icon. If loading it fails, the button keeps its designer
             ' look.
             Me.btnPayCodeSelections.Text = ""
@@ -268,10 +268,10 @@ Public Class ucPayName
             For idx As Integer = 1 To 10
                 Dim key As String = "qtbCode" & idx.ToString
                 If Controls.ContainsKey(key) Then
-                    Dim btn As QSSSystem.GUI.Controls.QSSTextBox = CType(Controls(key), QSSSystem.GUI.Controls.QSSTextBox)
+                    Dim btn As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Controls(key), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                     ' Numeric codes are right-aligned and alphanumeric codes left-aligned.
                     btn.TextAlign = CInt(IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, HorizontalAlignment.Left, HorizontalAlignment.Right))
-                    btn.ContentSpec = CInt(IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSTextSpec.AnyChar, QSSSystem.ConstantsAndStructures.QSSEnumerations.QSSTextSpec.AnyChar))
+                    btn.ContentSpec = CInt(IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.AnyChar, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.AnyChar))
                     ' The definition's length caps how many characters each box accepts. Setting
                     ' CurrCodeDef therefore overrides the designer limit of 6.
                     btn.MaxLength = def.Length
@@ -287,7 +287,7 @@ Public Class ucPayName
         For idx As Integer = 1 To Me.Count
             Dim key As String = "qtbCode" & idx.ToString()
             If Controls.ContainsKey(key) Then
-                FormatNumericTextBox(CType(Controls(key), QSSSystem.GUI.Controls.QSSTextBox))
+                FormatNumericTextBox(CType(Controls(key), TELTANORSystem.GUI.Controls.TELTANORTextBox))
             End If
         Next
     End Sub
@@ -296,7 +296,7 @@ Public Class ucPayName
     Private Sub qtbCode1_Validated(sender As Object, e As EventArgs) Handles qtbCode2.Validated, qtbCode1.Validated, qtbCode10.Validated, qtbCode9.Validated, qtbCode8.Validated, qtbCode7.Validated, qtbCode6.Validated, qtbCode5.Validated, qtbCode4.Validated, qtbCode3.Validated
         On Error Resume Next
         If CurrCodeDef.Type <> frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then Return
-        Dim thebox As QSSSystem.GUI.Controls.QSSTextBox = CType(sender, QSSSystem.GUI.Controls.QSSTextBox)
+        Dim thebox As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(sender, TELTANORSystem.GUI.Controls.TELTANORTextBox)
         ' Numeric text is reformatted each time the user leaves a box.
         FormatNumericTextBox(thebox)
     End Sub
@@ -352,7 +352,7 @@ Public Class ucPayName
                 For idx As Integer = 2 To Me.Count
                     ' The string indexer of Controls gives Nothing for a missing name, which the
                     ' next line checks.
-                    Dim textbox As QSSSystem.GUI.Controls.QSSTextBox = CType(Me.Controls(nameBox & idx.ToString), QSSSystem.GUI.Controls.QSSTextBox)
+                    Dim textbox As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls(nameBox & idx.ToString), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                     If textbox Is Nothing Then Exit For
                     If idx Mod 2 = 0 Then
                         ' In range mode boxes pair up as (1,2), (3,4) and so on, one pair per
@@ -404,7 +404,7 @@ Public Class ucPayName
                 Next
             Else
                 For idx As Integer = 2 To Me.Count
-                    Dim textbox As QSSSystem.GUI.Controls.QSSTextBox = CType(Me.Controls(nameBox & idx.ToString), QSSSystem.GUI.Controls.QSSTextBox)
+                    Dim textbox As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls(nameBox & idx.ToString), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                     If textbox Is Nothing Then Exit For
                     ' In single mode boxes sit side by side 82 pixels apart. Box 2 lands at 117 +
                     ' 82 = 199, matching its designer position.
