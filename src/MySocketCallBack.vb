@@ -2,10 +2,10 @@ Imports TELTANORSystem.TELTANORNetBase
 
 ''' <summary>
 ''' Receives every reply message of the socket proxy it is registered with. With CACHE_RECORDS the
-''' data blocks (status 02) are kept in Records, one block per element, and NotifyReceiveComplete is
-''' raised once with the final header (03 or 04). With NO_CACHING each message is passed on at once
-''' through NotifyProcessCommand. ResetRecords must be called before a cached request, so Records
-''' holds only its reply; with no data block Records(0) stays Nothing.
+''' data blocks (status 02) of a reply are gathered, and when its final message (03 or 04) comes
+''' they become Records, one block per element, and NotifyReceiveComplete is raised once with that
+''' final header. A reply without data blocks leaves Records = {Nothing}. With NO_CACHING each
+''' message is passed on at once through NotifyProcessCommand.
 ''' </summary>
 Public Class MySocketCallBack
     Implements ISocketCallBack
@@ -33,6 +33,12 @@ Public Class MySocketCallBack
     Public Property SuppressStatus As Boolean = False
 
     Private _Records() As String = {Nothing}
+    ''' <summary>
+    ''' Blocks of the reply still arriving. They become Records only when its final message comes,
+    ''' so a handler that sends the next request from NotifyReceiveComplete reads its own reply.
+    ''' </summary>
+    Private _Pending As New List(Of String)
+
     Public ReadOnly Property Records() As String()
         Get
             Return _Records
@@ -41,6 +47,7 @@ Public Class MySocketCallBack
 
     Public Sub ResetRecords()
         _Records = New String() {Nothing}
+        _Pending.Clear()
     End Sub
 
     Public Function CallbackNotifyProcessCommandEventHandlerCount() As Integer
@@ -55,15 +62,11 @@ Public Class MySocketCallBack
         End If
 
         If Trim(MH.strStatus) = "02" Then
-            ' A data block: kept in order, the first one replacing the empty Nothing entry.
-            If _Records(0) Is Nothing Then
-                _Records(0) = strInfo
-            Else
-                ReDim Preserve _Records(_Records.Length)
-                _Records(_Records.Length - 1) = strInfo
-            End If
-            If Not SuppressStatus Then ShowStatus("Receiving data (" & _Records.Length.ToString & ")...")
+            _Pending.Add(strInfo)
+            If Not SuppressStatus Then ShowStatus("Receiving data (" & _Pending.Count.ToString & ")...")
         Else
+            _Records = If(_Pending.Count = 0, New String() {Nothing}, _Pending.ToArray)
+            _Pending.Clear()
             If Not SuppressStatus Then ShowStatus(Nothing)
             RaiseEvent NotifyReceiveComplete(sender, MH, strInfo, status)
         End If

@@ -427,4 +427,37 @@ Partial Module modGlobal
         Return IsDistrictAllowed(theDistNo, False, False)
     End Function
 
+    ''' <summary>
+    ''' Search spec kinds: a primary search sends only the key fields, an advanced one the filters too.
+    ''' </summary>
+    Friend Enum enumSearchType
+        SEARCH_TYPE_PRIMARY
+        SEARCH_TYPE_ADVANCED
+    End Enum
+
+    ''' <summary>
+    ''' A two-digit year as four digits through the calendar's two-digit year window ("26" gives
+    ''' "2026"); a four-digit year is returned as given.
+    ''' </summary>
+    Friend Function getFullYear(ByVal year As String) As String
+        Dim y As String = Trim(year)
+        If y.Length <= 2 AndAlso IsNumeric(y) Then
+            Return System.Globalization.CultureInfo.CurrentCulture.Calendar.ToFourDigitYear(CInt(y)).ToString
+        End If
+        Return y
+    End Function
+
+    ''' <summary>
+    ''' Every control on the form, at any depth, parents before their children.
+    ''' </summary>
+    Friend Function getAllControlsOnForm(ByVal theForm As Control) As ArrayList
+        Dim theList As New ArrayList
+        If theForm Is Nothing Then Return theList
+        For Each c As Control In theForm.Controls
+            theList.Add(c)
+            theList.AddRange(getAllControlsOnForm(c))
+        Next
+        Return theList
+    End Function
+
 End Module
