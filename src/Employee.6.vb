@@ -235,6 +235,7 @@ Partial Public Class Employee
     Protected Friend Enum EMP_SEARCH_TYPE As Integer
         Simple
         Advanced
+        DISTRICT_ONLY
     End Enum
 
     Protected Friend Enum EMP_TERM_FLAG As Integer
