@@ -109,8 +109,8 @@ Namespace TELTANORSystem.StandIn
             If F(spec, 50, 1).Trim() <> "" AndAlso F(spec, 50, 1) <> F(r, 242, 1) Then Return False
             Dim codes = If(isEx, CodesEx, CodesOld)
             For i As Integer = 0 To codes.GetUpperBound(0)
-                Dim op = If(codes(i, 0) = 0, "EQ", F(spec, codes(i, 0), 2))
-                Dim wanted = Enumerable.Range(0, codes(i, 2)).Select(Function(k) N(F(spec, codes(i, 1) + k * codes(i, 3), codes(i, 3)))).Where(Function(v) v <> "").ToList()
+                Dim c = i, op = If(codes(c, 0) = 0, "EQ", F(spec, codes(c, 0), 2))
+                Dim wanted = Enumerable.Range(0, codes(c, 2)).Select(Function(k) N(F(spec, codes(c, 1) + k * codes(c, 3), codes(c, 3)))).Where(Function(v) v <> "").ToList()
                 If Not CodeOK(N(F(r, codes(i, 4), codes(i, 5))), op, wanted) Then Return False
             Next
             Dim dates = If(isEx, DatesEx, DatesOld)
