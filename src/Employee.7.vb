@@ -78,7 +78,15 @@ Partial Public Class Employee
     ''' <summary>The raw records GetEmployee read, kept beside the mapped fields.</summary>
     Public Property PPPerpayData As PER_PAY
     Public Property PPEXData As M_EMP_PP_EX
+    Private _EmerData As M_EMP_EMER_DATA
     Public Property PEmerData As M_EMP_EMER_DATA
+        Get
+            Return _EmerData
+        End Get
+        Set(ByVal value As M_EMP_EMER_DATA)
+            _EmerData = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' The 2-character district, a literal "0", then the SSN, the same key EMP_DATA.DI0SSNKey
