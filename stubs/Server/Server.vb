@@ -24,11 +24,16 @@ Namespace TELTANORSystem.StandIn
             Dim l = recs.Select(Function(r) If(r, "").PadRight(recSize).Substring(0, recSize)).ToList()
             If l.Count > 0 Then Data(String.Concat(l), recSize, l.Count)
         End Sub
+        ' The final header carries the record size of the data sent before it (callers split the records by it).
+        Private Function LastSize() As Integer
+            Dim d = Messages.LastOrDefault(Function(m) m.Status = "02")
+            Return If(d Is Nothing, 0, d.RecSize)
+        End Function
         Public Sub Done(Optional info As String = "")
-            Message("03", info, 0, 0)
+            Message("03", info, LastSize(), 0)
         End Sub
         Public Sub Fail(info As String)
-            Message("04", info, 0, 0)
+            Message("04", info, LastSize(), 0)
         End Sub
     End Class
 

@@ -1,0 +1,90 @@
+' Stand-in for the missing TELTANOR framework: the socket transport (callback interfaces, TELTANORSocketProxy) bound to the in-process stand-in server.
+Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
+
+Namespace TELTANORSystem.TELTANORNetBase
+
+    Public Interface ISocketCallBack
+        Sub ProcessMessage(sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, strInfo As String, status As TELTANORSocketProxy.ServerRequestStatus)
+        Sub ServerTimeout(sender As Object)
+        Sub ErrorInfo(sender As Object, errorNumber As Integer, info As String)
+    End Interface
+
+    Public Interface IXDSCallBack
+        Sub OnDoneGettingSettings(sender As Object, entries() As QSSXDSProxy.SettingsEntryNET)
+        Sub OnDoneGettingMF(sender As Object)
+    End Interface
+
+    Public Interface IServerTimerCallBack
+    End Interface
+
+    Public Interface IClientServerStatusCallBack
+    End Interface
+
+    Public Class TELTANORSocketProxy
+
+        Public Class MessageHeaderNET
+            Public strTask_App As String = "", strTask_Module As String = "", strTask_Task As String = ""
+            Public strCmd As String = "", strOption As String = "", strStatus As String = ""
+            Public strRec_Size As String = "0000", strNum_Recs As String = "0000"
+        End Class
+
+        ' Where a request stands: the status of the message being delivered and whether it is the last one.
+        Public Class ServerRequestStatus
+            Public Status As String = ""
+            Public Complete As Boolean
+            Public MessageNumber As Integer
+        End Class
+
+        Public Property Name As String = "MAINSOCKET"
+        Public Property TaskInfo As ServerTaskInfo
+        Public Property CommandInfo As ServerCommandInfo
+        Public Property ServerDataType As String = "QDBI"
+        Public Property MyCallBack As ISocketCallBack
+        Public Property ServerAddress As String = "127.0.0.1"
+        Public Property ServerPort As String = ""
+        Public Property ServerResponded As Boolean
+
+        Public Sub New(callback As ISocketCallBack)
+            MyCallBack = callback
+        End Sub
+
+        Public Sub SendCommand(cmd As ServerCommandInfo)
+            SendCommand(If(String.IsNullOrEmpty(cmd.TaskInfo.Task_App), TaskInfo, cmd.TaskInfo), cmd)
+        End Sub
+
+        ' Hands the request to the stand-in server and delivers every reply message, in order, to MyCallBack.
+        Public Sub SendCommand(task As ServerTaskInfo, cmd As ServerCommandInfo)
+            CommandInfo = cmd
+            Dim req As New StandIn.ServerRequest With {
+                .App = Trim(task.Task_App), .Module = Trim(task.Task_Module), .Task = Trim(task.Task_Task),
+                .Cmd = Trim(cmd.Command), .Option = Trim(cmd.Option), .Status = If(cmd.Status, "00"),
+                .Encrypt = If(cmd.EncryptFlag, "N"), .Message = If(cmd.Message, ""),
+                .RecordSize = If(String.IsNullOrEmpty(cmd.RecordSize), If(cmd.Message, "").Length.ToString("0000"), cmd.RecordSize),
+                .NumberOfRecords = If(String.IsNullOrEmpty(cmd.NumberOfRecords), "0001", cmd.NumberOfRecords),
+                .User = TELTANORClass.UserName}
+            Dim reply = StandIn.Server.Handle(req)
+            TELTANORGlobal.AddStatus(1, String.Format("{0} {1}/{2} {3}/{4} -> {5}", Name, req.App, req.Module, req.Cmd, req.Option,
+                                                      If(reply.Messages.Count = 0, "(none)", reply.Messages.Last().Status)))
+            ServerResponded = True
+            If MyCallBack Is Nothing Then Return
+            For i = 0 To reply.Messages.Count - 1
+                Dim m = reply.Messages(i)
+                Dim mh As New MessageHeaderNET With {
+                    .strTask_App = req.App, .strTask_Module = req.Module, .strTask_Task = req.Task,
+                    .strCmd = req.Cmd, .strOption = req.Option, .strStatus = m.Status,
+                    .strRec_Size = m.RecSize.ToString("0000"), .strNum_Recs = m.NumRecs.ToString("0000")}
+                MyCallBack.ProcessMessage(Me, mh, m.Info, New ServerRequestStatus With {
+                    .Status = m.Status, .Complete = (i = reply.Messages.Count - 1), .MessageNumber = i + 1})
+            Next
+        End Sub
+
+        Public Sub ResetServerRespondFlag(value As Boolean)
+            ServerResponded = Not value
+        End Sub
+
+        Public Shared Function GetAdditionalSocket(name As String, task As ServerTaskInfo, server As String, port As String, callback As ISocketCallBack) As TELTANORSocketProxy
+            Return New TELTANORSocketProxy(callback) With {.Name = name, .TaskInfo = task, .ServerAddress = server, .ServerPort = port}
+        End Function
+    End Class
+
+End Namespace
