@@ -5,11 +5,11 @@ Namespace TELTANORSystem.TELTANORNetBase
 
     Public Module TELTANORGlobal
 
-        Public Property SocketCallBack As ISocketCallBack
-        Public Property XDSCallBack As IXDSCallBack
-        Public Property ServerTimerCallBack As IServerTimerCallBack
-        Public Property ClientServerStatusCallBack As IClientServerStatusCallBack
-        Public Property Terminator As Object
+        Friend Property SocketCallBack As ISocketCallBack
+        Friend Property XDSCallBack As IXDSCallBack
+        Friend Property ServerTimerCallBack As IServerTimerCallBack
+        Friend Property ClientServerStatusCallBack As IClientServerStatusCallBack
+        Friend Property Terminator As Object
         Public Property ApplicationFriendlyName As String = "TELTANOR"
         Public Property GlobalWriteAccess As Boolean = True
         Public Property CmdLineDictionary As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
@@ -137,7 +137,7 @@ Namespace TELTANORSystem.TELTANORNetBase
         Public Property UserSite As String = ""
         Public Property UserYear As String = ""
         Public Property Server As String = "127.0.0.1"
-        Public Property MainForm As Form
+        Friend Property MainForm As Form
 
         Public Sub RegisterMainForm(f As Form)
             MainForm = f

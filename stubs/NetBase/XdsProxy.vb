@@ -70,8 +70,12 @@ Namespace TELTANORSystem.TELTANORNetBase
             parms("MF") = mf : parms("ALIAS") = [alias] : parms("KEY") = keyField
         End Sub
 
+        ' One record per stored line: New X(line), or X.FromString(line) for a type without that constructor.
         Private Shared Function Records(parms As Dictionary(Of String, Object), t As Type) As List(Of Object)
-            Return Store.Rows(TableOf(CStr(parms("MF")))).Select(Function(l) Activator.CreateInstance(t, New Object() {l})).ToList()
+            Dim byCtor = t.GetConstructor({GetType(String)}) IsNot Nothing
+            Return Store.Rows(TableOf(CStr(parms("MF")))).Select(Function(l) If(byCtor, Activator.CreateInstance(t, New Object() {l}),
+                t.InvokeMember("FromString", BindingFlags.InvokeMethod Or BindingFlags.Public Or BindingFlags.Static Or BindingFlags.FlattenHierarchy Or BindingFlags.OptionalParamBinding,
+                               Nothing, Nothing, New Object() {l}))).ToList()
         End Function
 
         Private Shared Function Field(record As Object, name As String) As String
