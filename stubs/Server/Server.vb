@@ -45,6 +45,11 @@ Namespace TELTANORSystem.StandIn
         Shared Sub New()
             ' each route file's RegisterRoutes is listed here
             XdsRoutes.RegisterRoutes()
+            AcaRoutes.RegisterRoutes()
+            UploadRoutes.RegisterRoutes()
+            CodeRoutes.RegisterRoutes()
+            ProsetRoutes.RegisterRoutes()
+            EmployeeRoutes.RegisterRoutes()
         End Sub
 
         Private Shared Function Key(app As String, [module] As String, cmd As String, opt As String) As String
