@@ -90,17 +90,6 @@ Partial Module modGlobal
         WindowsColors
         ArbitraryColors
     End Enum
-    ''' <summary>
-    ''' One salary schedule as GetAllSalarySchedules reads it from the server record.
-    ''' </summary>
-    Friend Structure SalarySchedule
-        Public District As String
-        Public Year As String
-        Public ScheduleNumber As String
-        Public ModelNumber As String
-        Public Name As String
-        Public Type As String
-    End Structure
 
     ''' <summary>
     ''' These start at the picker's ZERO_DATE rather than NULL_DATE. Test them against the same
