@@ -301,10 +301,10 @@ Module EntryPoint
 
             'Since we did not get any port or server, time to improvise.
             'we will default to the QSS set port and server then.
-            CmdLineDictionary.Add("PORT", TELTANORGlobal.GetTELTANORStringRes("PORT"))
+            CmdLineDictionary.Add("PORT", TELTANORGlobal.GetQSSStringRes("PORT"))
             ' These defaults apply only when there are no arguments at all. SetupJobMenuSocket
             ' later reads the PORT entry.
-            CmdLineDictionary.Add("SID", TELTANORGlobal.GetTELTANORStringRes("SID"))
+            CmdLineDictionary.Add("SID", TELTANORGlobal.GetQSSStringRes("SID"))
         End If
 
         'Here we instruct all the HookUpHandlers what the form's Close button does in their own Window Tasks 
@@ -643,7 +643,7 @@ ReadyToStartApp:
             ' For example, district 57 sets index 56, which is the seventh character of the
             ' CHGDIS1 half. A district number that is non-numeric or past the 100 characters is
             ' ignored by the empty Catch.
-            theSB_CHGDIS.Item(CInt(TELTANORClass.UserDiNo) - 1) = "Y"c
+            theSB_CHGDIS.Chars(CInt(TELTANORClass.UserDiNo) - 1) = "Y"c
 
         Catch ex As Exception
 

@@ -504,7 +504,7 @@ Partial Public NotInheritable Class GlobalServerCalls
                         For i = 1 To iNumRecsToReceive
 
                             Try
-                                With _holdTransInfoData.TranInfoTable()
+                                With _holdTransInfoData.TranInfoTable
                                     Dim drData As DataRow = .NewRow
 
                                     ' Offsets are relative to the record start and fields are kept

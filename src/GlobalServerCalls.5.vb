@@ -3,7 +3,7 @@ Imports TELTANORSystem.ConstantsAndStructures
 Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.TELTANORNetBase.CoreRoutines
-Imports UserSecurityManager
+Imports FenvaZo.UserSecurityManager
 
 Partial Public NotInheritable Class GlobalServerCalls
 

@@ -212,11 +212,11 @@ Partial Public NotInheritable Class GlobalServerCalls
         ''' The1095ALEData.ToString writes these modes as a letter in column 18: Add is "A", Change
         ''' is "U" and Delete is "D".
         ''' </summary>
-        Enum UploadMode
-            Add = 0
-            Change = 1
-            Delete = 2
-        End Enum
+        ' Declared again in GlobalServerCalls.7.vb (that one is built): Enum UploadMode
+        '     Add = 0
+        '     Change = 1
+        '     Delete = 2
+        ' End Enum
 
     End Class
 

@@ -521,8 +521,8 @@ Partial Public NotInheritable Class GlobalServerCalls
 		End Enum
 	End Class
 	Public Class AddChangeDeleteInfo
-		Property Succeeded As Boolean
-		Property ServerResponse As String
-		Property UpdatedInfo As Object
+		' Declared in full in GlobalServerCalls.10.vb (that one is built): Property Succeeded As Boolean
+		' Property ServerResponse As String
+		' Property UpdatedInfo As Object
 	End Class
 End Class

@@ -1138,7 +1138,7 @@ Partial Friend NotInheritable Class UserSecurityManager
         ''' layout can be parsed.
         ''' </summary>
         Public Sub New(ByVal key As String)
-            Me = New USERSEC_APUPDT
+            ' Me = New USERSEC_APUPDT  (VB cannot assign Me; a new structure already starts blank)
             Dim BufferString As String = ProcessRequestForUSERSEC(key, 1, 70)
             Me.FromString(BufferString)
         End Sub

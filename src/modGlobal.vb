@@ -449,4 +449,55 @@ Partial Module modGlobal
         Return theList
     End Function
 
+    ''' <summary>
+    ''' Cuts the blocks of a reply into records of reclen characters (the server sends them back to
+    ''' back). Empty blocks are skipped unless IncludeEmptyRecords is set; Nothing when none is left.
+    ''' </summary>
+    Friend Function SplitRecords(ByVal A() As String, ByVal reclen As Integer, Optional ByVal IncludeEmptyRecords As Boolean = False) As String()
+        If A Is Nothing OrElse reclen <= 0 Then Return Nothing
+        Dim theRecords As New List(Of String)
+        For Each block As String In A
+            If String.IsNullOrEmpty(block) Then
+                If IncludeEmptyRecords Then theRecords.Add(block)
+                Continue For
+            End If
+            For position As Integer = 1 To block.Length Step reclen
+                theRecords.Add(Mid(block, position, reclen))
+            Next
+        Next
+        If theRecords.Count = 0 Then Return Nothing
+        Return theRecords.ToArray
+    End Function
+
+    ''' <summary>
+    ''' An SSN as the nine digits the server keys on ("12345678" gives "012345678").
+    ''' </summary>
+    Friend Function PadSSN(ByVal ssn As String) As String
+        Return Trim(ssn).Replace("-", "").PadLeft(9, "0"c)
+    End Function
+
+    ''' <summary>
+    ''' The EID definitions (USERSEC EIDDEFnn), read through their shared members.
+    ''' </summary>
+    Friend ReadOnly Property EIDEFXX() As UserSecurityManager.USERSEC_EIDEFXX
+        Get
+            Return New UserSecurityManager.USERSEC_EIDEFXX
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The user's access spec for one EID (USERSEC EIDCTL); Nothing when the ID has none.
+    ''' </summary>
+    Friend Function EIDCTL(ByVal id As String) As UserSecurityManager.USERSEC_EIDACCESS_SPEC
+        Return UserSecurityManager.USERSEC_EIDCTL.Item(id)
+    End Function
+
+    ''' <summary>
+    ''' The district and reporting year shown in the middle of a screen's caption.
+    ''' </summary>
+    Friend Function GetDistrictString() As String
+        Dim theDistricts As New DistrictRecords
+        Return "District " & theDistricts(EntryPoint._mainForm.SelectedDistrict) & "  Year " & _GlobalYear
+    End Function
+
 End Module
