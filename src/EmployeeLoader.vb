@@ -27,7 +27,7 @@ Friend NotInheritable Class EmployeeLoader
     'Maintains a pool & state of Employee Objects currently displayed in dataforms
     Private Shared _DisplayedEmployees As Dictionary(Of String, Employee) = New Dictionary(Of String, Employee)
     'Maintains a pool of currently displayed Dataforms
-    Private Shared _DisplayedDataForms As Dictionary(Of String, IDataForm) = New Dictionary(Of String, IDataForm)
+    Private Shared _DisplayedDataForms As Dictionary(Of String, TELTANORNetBase.IDataForm) = New Dictionary(Of String, TELTANORNetBase.IDataForm)
     'Maintains the unique hatchcolor for each employee based on SSN
     Private Shared _HatchColorDictionary As New Dictionary(Of String, System.Drawing.Color)
 
@@ -143,8 +143,8 @@ Friend NotInheritable Class EmployeeLoader
     ''' </summary>
     Private Shared Sub GotoToolStripDropDownHandler(ByVal sender As Object, ByVal e As EventArgs)
         Dim tsi As ToolStripItem = CType(sender, ToolStripItem)
-        Dim callingDF As IDataForm = CType(tsi.OwnerItem.GetCurrentParent.GetContainerControl(), IDataForm)
-        Dim dfToActivate As IDataForm = GetDataFormForEmployee(CType(tsi.Tag, Employee), callingDF.Header)
+        Dim callingDF As TELTANORNetBase.IDataForm = CType(tsi.OwnerItem.GetCurrentParent.GetContainerControl(), TELTANORNetBase.IDataForm)
+        Dim dfToActivate As TELTANORNetBase.IDataForm = GetDataFormForEmployee(CType(tsi.Tag, Employee), callingDF.Header)
         SwapFormPos(CType(callingDF, System.Windows.Forms.Form), CType(dfToActivate, System.Windows.Forms.Form))
         ActivateDataForm(dfToActivate)
     End Sub
@@ -174,8 +174,8 @@ Friend NotInheritable Class EmployeeLoader
     ''' </summary>
     Private Shared Sub JumpToHandler(ByVal sender As Object, ByVal e As EventArgs)
         Dim tsi As ToolStripItem = CType(sender, ToolStripItem)
-        Dim callingDF As IDataForm = CType(tsi.OwnerItem.OwnerItem.GetCurrentParent.GetContainerControl(), IDataForm)
-        Dim dfToActivate As IDataForm = CType(tsi.Tag, IDataForm)
+        Dim callingDF As TELTANORNetBase.IDataForm = CType(tsi.OwnerItem.OwnerItem.GetCurrentParent.GetContainerControl(), TELTANORNetBase.IDataForm)
+        Dim dfToActivate As TELTANORNetBase.IDataForm = CType(tsi.Tag, TELTANORNetBase.IDataForm)
         SwapFormPos(CType(callingDF, System.Windows.Forms.Form), CType(dfToActivate, System.Windows.Forms.Form))
         ActivateDataForm(dfToActivate)
     End Sub
@@ -229,7 +229,7 @@ Friend NotInheritable Class EmployeeLoader
     ''' and its hatch colour are dropped, which frees the colour for GetUniqueHatchColor. Errors are
     ''' swallowed.
     ''' </summary>
-    Friend Shared Sub DataFormClosedHandler(ByVal sender As IDataForm, ByVal emp As Object, ByVal header As String)
+    Friend Shared Sub DataFormClosedHandler(ByVal sender As TELTANORNetBase.IDataForm, ByVal emp As Object, ByVal header As String)
 
         RemoveHandler sender.DataObjectChanged, AddressOf EmployeeChangedHandler
         RemoveHandler sender.DataFormClosed, AddressOf DataFormClosedHandler
@@ -264,7 +264,7 @@ Friend NotInheritable Class EmployeeLoader
     ''' Runs once: the shown handler detaches itself, then the changed and closed handlers are
     ''' attached for the form's lifetime.
     ''' </summary>
-    Friend Shared Sub DataFormShownHandler(ByVal sender As IDataForm, ByVal emp As Object, ByVal header As String)
+    Friend Shared Sub DataFormShownHandler(ByVal sender As TELTANORNetBase.IDataForm, ByVal emp As Object, ByVal header As String)
 
         RemoveHandler sender.DataFormShown, AddressOf DataFormShownHandler
         AddHandler sender.DataObjectChanged, AddressOf EmployeeChangedHandler
@@ -274,7 +274,7 @@ Friend NotInheritable Class EmployeeLoader
         UpdateJumpToCombo()
     End Sub
 
-    Friend Shared Sub EmployeeChangedHandler(ByVal sender As IDataForm, ByVal oldEmp As Object, ByVal newEmp As Object)
+    Friend Shared Sub EmployeeChangedHandler(ByVal sender As TELTANORNetBase.IDataForm, ByVal oldEmp As Object, ByVal newEmp As Object)
     End Sub
 
     ''' <summary>
@@ -283,7 +283,7 @@ Friend NotInheritable Class EmployeeLoader
     ''' other windows, or nowhere. Returns the destination employee, also when the user cancels.
     ''' </summary>
     Friend Shared Function GetFirstEmployee(ByVal requester As Object) As Employee
-        Dim currentForm As IDataForm = TryCast(requester, IDataForm)
+        Dim currentForm As TELTANORNetBase.IDataForm = TryCast(requester, TELTANORNetBase.IDataForm)
         Dim destinationEmployee As Employee
         Try
             ' Returns Nothing when the pool array was never built. An empty pool gives Nothing
@@ -380,7 +380,7 @@ Friend NotInheritable Class EmployeeLoader
 
                 Dim DFKeys() As String = Nothing
                 Dim glbDFKeys() As String = Nothing
-                Dim glbDFs() As IDataForm = Nothing
+                Dim glbDFs() As TELTANORNetBase.IDataForm = Nothing
                 Dim ctr As Integer = 0
 
                 ' Keys and forms are gathered here and changed in the next loop, because adding to
@@ -425,12 +425,12 @@ Friend NotInheritable Class EmployeeLoader
     ''' Every other registered form gets emp as its object, whatever employee it showed. Keys are
     ''' not rebuilt, so they keep the SSN they were registered with.
     ''' </summary>
-    Friend Shared Sub BroadcastNameChangeToOtherDataForms(ByVal callingForm As IDataForm, ByVal emp As Employee)
+    Friend Shared Sub BroadcastNameChangeToOtherDataForms(ByVal callingForm As TELTANORNetBase.IDataForm, ByVal emp As Employee)
         If _DisplayedDataForms Is Nothing OrElse _DisplayedDataForms.Count <= 0 Then
             Exit Sub
         Else
-            For Each kvp As KeyValuePair(Of String, IDataForm) In _DisplayedDataForms
-                Dim currDF As IDataForm = kvp.Value
+            For Each kvp As KeyValuePair(Of String, TELTANORNetBase.IDataForm) In _DisplayedDataForms
+                Dim currDF As TELTANORNetBase.IDataForm = kvp.Value
                 If currDF IsNot callingForm Then
                     currDF.CurrentDataObject = emp
                 End If
@@ -444,7 +444,7 @@ Friend NotInheritable Class EmployeeLoader
     ''' employee. requester is expected to be an IDataForm.
     ''' </summary>
     Friend Shared Function GetPreviousEmployee(ByVal requester As Object) As Employee
-        Dim currentForm As IDataForm = TryCast(requester, IDataForm)
+        Dim currentForm As TELTANORNetBase.IDataForm = TryCast(requester, TELTANORNetBase.IDataForm)
         If _EmployeePoolArray Is Nothing Then
             Return Nothing
         Else
@@ -529,7 +529,7 @@ Friend NotInheritable Class EmployeeLoader
 
                         Dim DFKeys() As String = Nothing
                         Dim glbDFKeys() As String = Nothing
-                        Dim glbDFs() As IDataForm = Nothing
+                        Dim glbDFs() As TELTANORNetBase.IDataForm = Nothing
                         Dim ctr As Integer = 0
 
                         For Each kvp In _DisplayedDataForms
@@ -570,7 +570,7 @@ Friend NotInheritable Class EmployeeLoader
     ''' 1 goes to index 2, and from index 2 it stays on index 2.
     ''' </summary>
     Friend Shared Function GetNextEmployee(ByVal requester As Object) As Employee
-        Dim currentForm As IDataForm = TryCast(requester, IDataForm)
+        Dim currentForm As TELTANORNetBase.IDataForm = TryCast(requester, TELTANORNetBase.IDataForm)
         If _EmployeePoolArray Is Nothing Then
             Return Nothing
         Else
@@ -590,7 +590,7 @@ Friend NotInheritable Class EmployeeLoader
                     If _DisplayedDataForms.ContainsKey(destinationEmployee.SSN & currentForm.Header & _
                                                        currentForm.Mode.ToString) Then
                         Dim prevLocation As Point = DirectCast(currentForm, System.Windows.Forms.Form).Location
-                        Dim responder As IDataForm = _DisplayedDataForms.Item(destinationEmployee.SSN & _
+                        Dim responder As TELTANORNetBase.IDataForm = _DisplayedDataForms.Item(destinationEmployee.SSN & _
                                                        currentForm.Header & currentForm.Mode.ToString)
                         DirectCast(currentForm, System.Windows.Forms.Form).Location = DirectCast(responder, System.Windows.Forms.Form).Location
                         DirectCast(responder, System.Windows.Forms.Form).Location = prevLocation
@@ -654,7 +654,7 @@ Friend NotInheritable Class EmployeeLoader
 
                         Dim DFKeys() As String = Nothing
                         Dim glbDFKeys() As String = Nothing
-                        Dim glbDFs() As IDataForm = Nothing
+                        Dim glbDFs() As TELTANORNetBase.IDataForm = Nothing
                         Dim ctr As Integer = 0
 
                         For Each kvp In _DisplayedDataForms
@@ -694,7 +694,7 @@ Friend NotInheritable Class EmployeeLoader
     ''' GetFirstEmployee.
     ''' </summary>
     Friend Shared Function GetLastEmployee(ByVal requester As Object) As Employee
-        Dim currentForm As IDataForm = TryCast(requester, IDataForm)
+        Dim currentForm As TELTANORNetBase.IDataForm = TryCast(requester, TELTANORNetBase.IDataForm)
         Dim destinationEmployee As Employee
         Try
             destinationEmployee = _EmployeePoolArray(UBound(_EmployeePoolArray))
@@ -709,7 +709,7 @@ Friend NotInheritable Class EmployeeLoader
             If _DisplayedDataForms.ContainsKey(destinationEmployee.SSN & currentForm.Header & _
                                                currentForm.Mode.ToString) Then
                 Dim prevLocation As Point = DirectCast(currentForm, System.Windows.Forms.Form).Location
-                Dim responder As IDataForm = _DisplayedDataForms.Item(destinationEmployee.SSN & _
+                Dim responder As TELTANORNetBase.IDataForm = _DisplayedDataForms.Item(destinationEmployee.SSN & _
                                                currentForm.Header & currentForm.Mode.ToString)
                 DirectCast(currentForm, System.Windows.Forms.Form).Location = DirectCast(responder, System.Windows.Forms.Form).Location
                 DirectCast(responder, System.Windows.Forms.Form).Location = prevLocation
@@ -771,7 +771,7 @@ Friend NotInheritable Class EmployeeLoader
 
                 Dim DFKeys() As String = Nothing
                 Dim glbDFKeys() As String = Nothing
-                Dim glbDFs() As IDataForm = Nothing
+                Dim glbDFs() As TELTANORNetBase.IDataForm = Nothing
                 Dim ctr As Integer = 0
 
                 For Each kvp In _DisplayedDataForms
@@ -809,7 +809,7 @@ Friend NotInheritable Class EmployeeLoader
     ''' </summary>
     Friend Shared Function CountOpenDataFormsForEmployee(ByVal e As Employee) As Integer
         Dim count As Integer
-        For Each kvp As KeyValuePair(Of String, IDataForm) In _DisplayedDataForms
+        For Each kvp As KeyValuePair(Of String, TELTANORNetBase.IDataForm) In _DisplayedDataForms
             If CType(kvp.Value.CurrentDataObject, Employee) Is e Then
                 count += 1
             End If
@@ -849,7 +849,7 @@ Friend NotInheritable Class EmployeeLoader
         If _DisplayedDataForms Is Nothing Then
             Return False
         Else
-            For Each kvp As KeyValuePair(Of String, IDataForm) In _DisplayedDataForms
+            For Each kvp As KeyValuePair(Of String, TELTANORNetBase.IDataForm) In _DisplayedDataForms
                 If (kvp.Value.CurrentDataObject) IsNot Nothing Then
                     Dim tmpEmp As Employee = Nothing
                     Try
@@ -873,7 +873,7 @@ Friend NotInheritable Class EmployeeLoader
     Friend Shared Function IsEmployeeDisplayed(ByVal emp As Employee, ByVal header As String) As Boolean
         For Each f As Form In System.Windows.Forms.Application.OpenForms
             If f.Name = EmployeeLoader.STR_DataForm Then
-                Dim currentForm As IDataForm = CType(f, IDataForm)
+                Dim currentForm As TELTANORNetBase.IDataForm = CType(f, TELTANORNetBase.IDataForm)
                 If CType(currentForm.CurrentDataObject, Employee) Is emp AndAlso currentForm.Header = header Then
                     Return True
                 End If
@@ -884,7 +884,7 @@ Friend NotInheritable Class EmployeeLoader
     End Function
 
     Friend Shared Function IsEmployeeDirty(ByVal emp As Employee) As Boolean
-        For Each IDf As IDataForm In _DisplayedDataForms.Values
+        For Each IDf As TELTANORNetBase.IDataForm In _DisplayedDataForms.Values
             If CType(IDf.CurrentDataObject, Employee) Is emp Then
                 If IDf.IsDirty Then
                     Return True
@@ -898,7 +898,7 @@ Friend NotInheritable Class EmployeeLoader
     ''' The header must match, but Mode is not compared, so any mode under that header counts.
     ''' </summary>
     Friend Shared Function IsEmployeeDirty(ByVal emp As Employee, ByVal header As String) As Boolean
-        For Each IDf As IDataForm In _DisplayedDataForms.Values
+        For Each IDf As TELTANORNetBase.IDataForm In _DisplayedDataForms.Values
             If CType(IDf.CurrentDataObject, Employee) Is emp Then
                 If IDf.Header = header Then
                     If IDf.IsDirty Then
@@ -919,8 +919,8 @@ Friend NotInheritable Class EmployeeLoader
     ''' <summary>
     ''' Returns Nothing, not an empty array, when no form is registered; callers check for Nothing.
     ''' </summary>
-    Friend Shared Function GetAllOpenDataForms() As IDataForm()
-        Dim ret As IDataForm() = Nothing
+    Friend Shared Function GetAllOpenDataForms() As TELTANORNetBase.IDataForm()
+        Dim ret As TELTANORNetBase.IDataForm() = Nothing
         Dim ctr As Integer = 0
 
         If _DisplayedDataForms Is Nothing Then
@@ -944,7 +944,7 @@ Friend NotInheritable Class EmployeeLoader
     ''' moves on.
     ''' </summary>
     Friend Shared Sub CloseAllOpenDataForms()
-        Dim ret As IDataForm() = Nothing
+        Dim ret As TELTANORNetBase.IDataForm() = Nothing
         Dim ctr As Integer = 0
         Dim saveAskFlag As Boolean = False
         Dim returnedValue As DialogResult = DialogResult.None
@@ -960,7 +960,7 @@ Friend NotInheritable Class EmployeeLoader
                 ctr += 1
             Next
 
-            For Each iDF As IDataForm In ret
+            For Each iDF As TELTANORNetBase.IDataForm In ret
                 If iDF.IsDirty Then
                     If Not saveAskFlag Then
                         returnedValue = MessageBox.Show(EmployeeLoader.STR_SaveDialog, _
@@ -984,7 +984,7 @@ Friend NotInheritable Class EmployeeLoader
     End Sub
 
     Friend Shared Sub MinimizeAllOpenDataForms()
-        Dim ret As IDataForm() = Nothing
+        Dim ret As TELTANORNetBase.IDataForm() = Nothing
         Dim ctr As Integer = 0
 
         If _DisplayedDataForms Is Nothing OrElse _DisplayedDataForms.Count = 0 Then
@@ -996,7 +996,7 @@ Friend NotInheritable Class EmployeeLoader
                 ctr += 1
             Next
 
-            For Each idf As IDataForm In ret
+            For Each idf As TELTANORNetBase.IDataForm In ret
                 DirectCast(idf, System.Windows.Forms.Form).WindowState = FormWindowState.Minimized
             Next
 
@@ -1004,7 +1004,7 @@ Friend NotInheritable Class EmployeeLoader
     End Sub
 
     Friend Shared Sub ShowAllOpenDataForms()
-        Dim ret As IDataForm() = Nothing
+        Dim ret As TELTANORNetBase.IDataForm() = Nothing
         Dim ctr As Integer = 0
 
         If _DisplayedDataForms Is Nothing OrElse _DisplayedDataForms.Count = 0 Then
@@ -1016,7 +1016,7 @@ Friend NotInheritable Class EmployeeLoader
                 ctr += 1
             Next
 
-            For Each idf As IDataForm In ret
+            For Each idf As TELTANORNetBase.IDataForm In ret
                 DirectCast(idf, System.Windows.Forms.Form).WindowState = FormWindowState.Normal
             Next
 
@@ -1026,12 +1026,12 @@ Friend NotInheritable Class EmployeeLoader
     ''' <summary>
     ''' Returns Nothing, not an empty array, when the employee has no registered form.
     ''' </summary>
-    Friend Shared Function GetAllDataFormsForEmployee(ByVal E As Employee) As IDataForm()
+    Friend Shared Function GetAllDataFormsForEmployee(ByVal E As Employee) As TELTANORNetBase.IDataForm()
 
-        Dim ret As IDataForm() = Nothing
+        Dim ret As TELTANORNetBase.IDataForm() = Nothing
         Dim ctr As Integer = 0
 
-        For Each kvp As KeyValuePair(Of String, IDataForm) In _DisplayedDataForms
+        For Each kvp As KeyValuePair(Of String, TELTANORNetBase.IDataForm) In _DisplayedDataForms
             If CType(kvp.Value.CurrentDataObject, Employee) Is E Then
                 ReDim Preserve ret(ctr)
                 ret(ctr) = kvp.Value
@@ -1043,9 +1043,9 @@ Friend NotInheritable Class EmployeeLoader
 
     End Function
 
-    Friend Shared Function GetDataFormForEmployee(ByVal E As Employee, ByVal header As String) As IDataForm
-        Dim ret As IDataForm = Nothing
-        For Each kvp As KeyValuePair(Of String, IDataForm) In _DisplayedDataForms
+    Friend Shared Function GetDataFormForEmployee(ByVal E As Employee, ByVal header As String) As TELTANORNetBase.IDataForm
+        Dim ret As TELTANORNetBase.IDataForm = Nothing
+        For Each kvp As KeyValuePair(Of String, TELTANORNetBase.IDataForm) In _DisplayedDataForms
             If CType(kvp.Value.CurrentDataObject, Employee) Is E AndAlso header = kvp.Value.Header Then
                 Return kvp.Value
             End If
@@ -1053,12 +1053,12 @@ Friend NotInheritable Class EmployeeLoader
         Return ret
     End Function
 
-    Friend Shared Function GetAllDataFormsForHeader(ByVal header As String) As IDataForm()
+    Friend Shared Function GetAllDataFormsForHeader(ByVal header As String) As TELTANORNetBase.IDataForm()
         'Returns all dataforms for a particular header
-        Dim ret As IDataForm() = Nothing
+        Dim ret As TELTANORNetBase.IDataForm() = Nothing
         Dim ctr As Integer = 0
 
-        For Each kvp As KeyValuePair(Of String, IDataForm) In _DisplayedDataForms
+        For Each kvp As KeyValuePair(Of String, TELTANORNetBase.IDataForm) In _DisplayedDataForms
             If kvp.Value.Header = header Then
                 ReDim Preserve ret(ctr)
                 ret(ctr) = kvp.Value
@@ -1074,7 +1074,7 @@ Friend NotInheritable Class EmployeeLoader
         Dim ret As Employee() = Nothing
         Dim ctr As Integer = 0
 
-        For Each kvp As KeyValuePair(Of String, IDataForm) In _DisplayedDataForms
+        For Each kvp As KeyValuePair(Of String, TELTANORNetBase.IDataForm) In _DisplayedDataForms
             If kvp.Value.Header = header Then
                 ReDim Preserve ret(ctr)
                 ret(ctr) = CType(kvp.Value.CurrentDataObject, Employee)
@@ -1090,12 +1090,12 @@ Friend NotInheritable Class EmployeeLoader
     ''' On Cancel, dirty forms stay open but clean ones still close.
     ''' </summary>
     Friend Shared Sub CloseAllDataFormsForEmployee(ByVal E As Employee)
-        Dim ret As IDataForm() = GetAllDataFormsForEmployee(E)
+        Dim ret As TELTANORNetBase.IDataForm() = GetAllDataFormsForEmployee(E)
 
         Dim saveAskFlag As Boolean = False
         Dim response As DialogResult
 
-        For Each iDF As IDataForm In ret
+        For Each iDF As TELTANORNetBase.IDataForm In ret
             If iDF.IsDirty Then
                 If Not saveAskFlag Then
                     response = MessageBox.Show(EmployeeLoader.STR_SaveDialog, EmployeeLoader.STR_SaveDialogHeading, _
@@ -1119,8 +1119,8 @@ Friend NotInheritable Class EmployeeLoader
     ''' Saves only the forms flagged dirty.
     ''' </summary>
     Friend Shared Sub SaveAllDataFormsForEmployee(ByVal E As Employee)
-        Dim ret As IDataForm() = GetAllDataFormsForEmployee(E)
-        For Each iDF As IDataForm In ret
+        Dim ret As TELTANORNetBase.IDataForm() = GetAllDataFormsForEmployee(E)
+        For Each iDF As TELTANORNetBase.IDataForm In ret
             If iDF.IsDirty Then
                 iDF.SaveData(Nothing)
             End If
@@ -1128,18 +1128,18 @@ Friend NotInheritable Class EmployeeLoader
     End Sub
 
     Friend Shared Sub MinimizeAllDataFormsForEmployee(ByVal E As Employee)
-        Dim ret As IDataForm() = GetAllDataFormsForEmployee(E)
+        Dim ret As TELTANORNetBase.IDataForm() = GetAllDataFormsForEmployee(E)
         If ret IsNot Nothing Then
-            For Each idf As IDataForm In ret
+            For Each idf As TELTANORNetBase.IDataForm In ret
                 DirectCast(idf, System.Windows.Forms.Form).WindowState = FormWindowState.Minimized
             Next
         End If
     End Sub
 
     Friend Shared Sub ShowAllDataFormsForEmployee(ByVal E As Employee)
-        Dim ret As IDataForm() = GetAllDataFormsForEmployee(E)
+        Dim ret As TELTANORNetBase.IDataForm() = GetAllDataFormsForEmployee(E)
         If ret IsNot Nothing Then
-            For Each idf As IDataForm In ret
+            For Each idf As TELTANORNetBase.IDataForm In ret
                 DirectCast(idf, System.Windows.Forms.Form).WindowState = FormWindowState.Normal
             Next
         End If
@@ -1150,14 +1150,14 @@ Friend NotInheritable Class EmployeeLoader
     ''' applied to all, and Cancel keeps dirty forms open.
     ''' </summary>
     Friend Shared Sub CloseAllDataFormsForOtherEmployees(ByVal E As Employee)
-        Dim ret As IDataForm() = GetAllOpenDataForms()
+        Dim ret As TELTANORNetBase.IDataForm() = GetAllOpenDataForms()
 
         Dim saveAskFlag As Boolean = False
         Dim response As DialogResult
 
         If ret IsNot Nothing Then
 
-            For Each iDF As IDataForm In ret
+            For Each iDF As TELTANORNetBase.IDataForm In ret
                 If CType(iDF.CurrentDataObject, Employee) IsNot E Then
 
                     If iDF.IsDirty Then
@@ -1180,9 +1180,9 @@ Friend NotInheritable Class EmployeeLoader
     End Sub
 
     Friend Shared Sub MinimizeAllDataFormsForOtherEmployees(ByVal E As Employee)
-        Dim ret As IDataForm() = GetAllOpenDataForms()
+        Dim ret As TELTANORNetBase.IDataForm() = GetAllOpenDataForms()
         If ret IsNot Nothing Then
-            For Each iDF As IDataForm In ret
+            For Each iDF As TELTANORNetBase.IDataForm In ret
                 If CType(iDF.CurrentDataObject, Employee) IsNot E Then
                     DirectCast(iDF, System.Windows.Forms.Form).WindowState = FormWindowState.Minimized
                 End If
@@ -1191,9 +1191,9 @@ Friend NotInheritable Class EmployeeLoader
     End Sub
 
     Friend Shared Sub ShowAllDataFormsForOtherEmployees(ByVal E As Employee)
-        Dim ret As IDataForm() = GetAllOpenDataForms()
+        Dim ret As TELTANORNetBase.IDataForm() = GetAllOpenDataForms()
         If ret IsNot Nothing Then
-            For Each iDf As IDataForm In ret
+            For Each iDf As TELTANORNetBase.IDataForm In ret
                 If CType(iDf.CurrentDataObject, Employee) IsNot E Then
                     DirectCast(iDf, System.Windows.Forms.Form).WindowState = FormWindowState.Normal
                 End If
@@ -1218,7 +1218,7 @@ Friend NotInheritable Class EmployeeLoader
         Dim dataFormHeight As Integer
 
         For Each kvp As KeyValuePair(Of String, Employee) In _DisplayedEmployees
-            Dim ret As IDataForm() = GetAllDataFormsForEmployee(kvp.Value)
+            Dim ret As TELTANORNetBase.IDataForm() = GetAllDataFormsForEmployee(kvp.Value)
             For Each idf As Form In ret
                 idf.WindowState = FormWindowState.Normal
                 left = left + xinnc
@@ -1249,7 +1249,7 @@ Friend NotInheritable Class EmployeeLoader
     ''' <summary>
     ''' Looks the form up by df.ID, so ID must equal the key it was registered under.
     ''' </summary>
-    Friend Shared Sub ActivateDataForm(ByVal df As IDataForm)
+    Friend Shared Sub ActivateDataForm(ByVal df As TELTANORNetBase.IDataForm)
         If _DisplayedDataForms IsNot Nothing AndAlso _DisplayedDataForms.ContainsValue(df) Then
             Dim frm As Form = TryCast(_DisplayedDataForms.Item(df.ID), Form)
             If frm IsNot Nothing Then
@@ -1268,10 +1268,10 @@ Friend NotInheritable Class EmployeeLoader
     ''' filled.
     ''' </summary>
     Friend Shared Sub UpdateDataformToolbarCombo()
-        Dim arr As IDataForm() = GetAllOpenDataForms()
+        Dim arr As TELTANORNetBase.IDataForm() = GetAllOpenDataForms()
         If arr Is Nothing OrElse arr.Length = 0 Then Exit Sub
         Try
-            For Each iDf As IDataForm In arr
+            For Each iDf As TELTANORNetBase.IDataForm In arr
                 Dim tmpEmps As Employee() = GetAllEmployeesForHeader(iDf.Header)
                 With iDf
                     .otherObsjDD.DropDownItems.Clear()
@@ -1303,21 +1303,21 @@ Friend NotInheritable Class EmployeeLoader
     ''' header are skipped, whatever their mode. Forms without a switch-to menu are skipped.
     ''' </summary>
     Friend Shared Sub UpdateJumpToCombo()
-        Dim arr As IDataForm() = GetAllOpenDataForms()
+        Dim arr As TELTANORNetBase.IDataForm() = GetAllOpenDataForms()
         If arr Is Nothing OrElse arr.Length = 0 Then Exit Sub
 
-        For Each iDf As IDataForm In arr
+        For Each iDf As TELTANORNetBase.IDataForm In arr
             If iDf.switchToTSM Is Nothing Then
                 Continue For
             Else
-                Dim tmpDFs As IDataForm() = GetAllDataFormsForEmployee(CType(iDf.CurrentDataObject, Employee))
+                Dim tmpDFs As TELTANORNetBase.IDataForm() = GetAllDataFormsForEmployee(CType(iDf.CurrentDataObject, Employee))
                 With iDf
                     .switchToTSM.DropDownItems.Clear()
                     If tmpDFs.Length > 1 Then
                         .switchToTSM.Enabled = True
                     Else : .switchToTSM.Enabled = False
                     End If
-                    For Each tmpDF As IDataForm In tmpDFs
+                    For Each tmpDF As TELTANORNetBase.IDataForm In tmpDFs
                         If Not (iDf.Header = tmpDF.Header) Then
                             .switchToTSM.DropDownItems.Add(tmpDF.Header, Nothing, AddressOf JumpToHandler).Tag = _
                                                             tmpDF

@@ -18,7 +18,7 @@ Imports TELTANORSystem.TELTANORNetDatabases.AdminPropertiesDB
 
 Partial Public Class frmEmployeeAdvancedSearch
     Inherits System.Windows.Forms.Form
-    Implements IDataForm
+    Implements TELTANORSystem.TELTANORNetBase.IDataForm
 
     Private _MasterfilesReceived As Boolean = False
     Private _sortMode As SortMode = SortMode.ByCode 'default; may get reset based on user's preferences

@@ -5,7 +5,7 @@ Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 
 Partial Public Class frmEmployeeAdvancedSearch
     Inherits System.Windows.Forms.Form
-    Implements IDataForm
+    Implements TELTANORSystem.TELTANORNetBase.IDataForm
 
 #Region " Private Data Members "
 
@@ -187,11 +187,11 @@ Partial Public Class frmEmployeeAdvancedSearch
         _DonotRespondToSavedSearchIndexChanged = False
     End Sub
 #End Region
-    Private Sub tsmPrintScreen_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tsmPrintScreen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmPrintScreen.Click, tsbPrintScreen.Click
         TELTANORFormPrinter.PrintForm(Me, True, True)
     End Sub
 
-    Private Sub tsmExit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tsmExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmExit.Click, tsbExit.Click
         Me.Close()
     End Sub
 

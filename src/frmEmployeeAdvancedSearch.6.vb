@@ -5,7 +5,7 @@ Imports TELTANORSystem.TELTANORNetBase
 
 Partial Public Class frmEmployeeAdvancedSearch
     Inherits System.Windows.Forms.Form
-    Implements IDataForm
+    Implements TELTANORSystem.TELTANORNetBase.IDataForm
 
 #Region " Private Declarations "
 
@@ -42,7 +42,7 @@ Partial Public Class frmEmployeeAdvancedSearch
 
 #Region " Properties "
 
-    Public Property HatchColor() As System.Drawing.Color
+    Public Property HatchColor() As System.Drawing.Color Implements TELTANORSystem.TELTANORNetBase.IDataForm.HatchColor
         Get
             Return System.Drawing.Color.Empty
         End Get
@@ -51,7 +51,7 @@ Partial Public Class frmEmployeeAdvancedSearch
         End Set
     End Property
 
-    Public Property Header() As String
+    Public Property Header() As String Implements TELTANORSystem.TELTANORNetBase.IDataForm.Header
         Get
             Return Nothing
         End Get
@@ -60,7 +60,7 @@ Partial Public Class frmEmployeeAdvancedSearch
         End Set
     End Property
 
-    Public Property ID() As String
+    Public Property ID() As String Implements TELTANORSystem.TELTANORNetBase.IDataForm.ID
         Get
             Return Nothing
         End Get
@@ -69,7 +69,7 @@ Partial Public Class frmEmployeeAdvancedSearch
         End Set
     End Property
 
-    Public ReadOnly Property IsDirty() As Boolean
+    Public ReadOnly Property IsDirty() As Boolean Implements TELTANORSystem.TELTANORNetBase.IDataForm.IsDirty
         Get
 
         End Get
@@ -84,7 +84,7 @@ Partial Public Class frmEmployeeAdvancedSearch
         End Set
     End Property
 
-    Public Property Mode() As TELTANOREnumerations.DATA_FORM_MODE
+    Public Property Mode() As TELTANOREnumerations.DATA_FORM_MODE Implements TELTANORSystem.TELTANORNetBase.IDataForm.Mode
         Get
 
         End Get
@@ -93,13 +93,13 @@ Partial Public Class frmEmployeeAdvancedSearch
         End Set
     End Property
 
-    Public ReadOnly Property otherObsjDD() As System.Windows.Forms.ToolStripDropDownButton
+    Public ReadOnly Property otherObsjDD() As System.Windows.Forms.ToolStripDropDownButton Implements TELTANORSystem.TELTANORNetBase.IDataForm.otherObsjDD
         Get
             Return Nothing
         End Get
     End Property
 
-    Public ReadOnly Property switchToTSM() As System.Windows.Forms.ToolStripMenuItem
+    Public ReadOnly Property switchToTSM() As System.Windows.Forms.ToolStripMenuItem Implements TELTANORSystem.TELTANORNetBase.IDataForm.switchToTSM
         Get
             Return Nothing
         End Get
@@ -107,7 +107,7 @@ Partial Public Class frmEmployeeAdvancedSearch
 
 #End Region
 
-    Public Sub ResetDirtyFlag()
+    Public Sub ResetDirtyFlag() Implements TELTANORSystem.TELTANORNetBase.IDataForm.ResetDirtyFlag
         _isDirty = False
     End Sub
 

@@ -13,7 +13,7 @@ Imports TELTANORSystem.GUI.Data
 
 Partial Public Class frmEmployeeAdvancedSearch
     Inherits Form
-    Implements IDataForm
+    Implements TELTANORSystem.TELTANORNetBase.IDataForm
 
 #Region "Methods"
 

@@ -16,7 +16,7 @@ Partial Public Class frmEmployeeAdvancedSearch
     ''' Part of IDataForm. The form only fills from a supplied search spec, through the overloads
     ''' below.
     ''' </summary>
-    Public Sub DisplayData() Implements IDataForm.DisplayData
+    Public Sub DisplayData() Implements TELTANORSystem.TELTANORNetBase.IDataForm.DisplayData
         'Not Supported for this data form
     End Sub
     ''' <summary>
@@ -196,7 +196,7 @@ Partial Public Class frmEmployeeAdvancedSearch
     ''' Reselects the district from the spec; use the two-argument overload to keep the current
     ''' district.
     ''' </summary>
-    Public Sub DisplayData(ByVal data As Object) Implements IDataForm.DisplayData
+    Public Sub DisplayData(ByVal data As Object) Implements TELTANORSystem.TELTANORNetBase.IDataForm.DisplayData
         DisplayData(data, False)
     End Sub
 
@@ -314,7 +314,7 @@ Partial Public Class frmEmployeeAdvancedSearch
     ''' <summary>
     ''' Sort the dropdown data by code
     ''' </summary>
-    Private Sub tsbSortByCode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsbSortByCode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbSortByCode.Click
         ' Skips the rebuild when the dropdowns are already in this order, since each change
         ' reloads every list.
         If _sortMode <> SortMode.ByCode Then
@@ -325,6 +325,7 @@ Partial Public Class frmEmployeeAdvancedSearch
     Private Enum SortMode
         ByCode
         ByName
+        Code = ByCode ' the spelling frmEmployeeAdvancedSearch.4.vb compares with
     End Enum
     ''' <summary>
     ''' The order matters. The sort mode is set before the lists are rebuilt so they load in the new
@@ -350,13 +351,13 @@ Partial Public Class frmEmployeeAdvancedSearch
     ''' <summary>
     ''' Sort the dropdown data by name
     ''' </summary>
-    Private Sub tsbSortByName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsbSortByName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbSortByName.Click
         If _sortMode <> SortMode.ByName Then
             HandleSortModeChange(SortMode.ByName)
         End If
     End Sub
 
-    Private Sub tsbPerformSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsbPerformSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbPerformSearch.Click
         PerformSearch()
     End Sub
 
@@ -364,11 +365,11 @@ Partial Public Class frmEmployeeAdvancedSearch
         _CloseFormCompletely = False
     End Sub
 
-    Private Sub tsmClearFields_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmClearFields_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmClearFields.Click
         ClearForm()
     End Sub
 
-    Private Sub tsmPerformSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmPerformSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmPerformSearch.Click
         PerformSearch()
     End Sub
     ''' <summary>
@@ -387,35 +388,35 @@ Partial Public Class frmEmployeeAdvancedSearch
 
     End Sub
 
-    Private Sub tsmSortByCode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmSortByCode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmSortByCode.Click
         If _sortMode <> SortMode.ByCode Then
             HandleSortModeChange(SortMode.ByCode)
         End If
     End Sub
 
-    Private Sub tsmSortByName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmSortByName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmSortByName.Click
         If _sortMode <> SortMode.ByName Then
             HandleSortModeChange(SortMode.ByName)
         End If
     End Sub
 
-    Private Sub tsbClearFields_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsbClearFields_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbClearFields.Click
         ClearForm()
     End Sub
 
-    Private Sub tsbSaveSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsbSaveSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbSaveSettings.Click
         SaveData(Nothing)
     End Sub
 
-    Private Sub tsmSaveSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmSaveSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmSaveSettings.Click
         SaveData(Nothing)
     End Sub
 
-    Private Sub tsbDeleteSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsbDeleteSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbDeleteSettings.Click
         DeleteData(Nothing)
     End Sub
 
-    Private Sub tsmDeleteSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmDeleteSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmDeleteSettings.Click
         DeleteData(Nothing)
     End Sub
 End Class

@@ -11,7 +11,7 @@ Imports TELTANORSystem.Utilities
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Public Class frmEmployeeAdvancedSearch
     Inherits Form
-    Implements IDataForm
+    Implements TELTANORSystem.TELTANORNetBase.IDataForm
 
     Private components As System.ComponentModel.IContainer
     Friend WithEvents dtpEvaluationDueDateStart As TELTANORDateTimePicker
@@ -205,9 +205,9 @@ Partial Public Class frmEmployeeAdvancedSearch
     ''' These events implement IDataForm, so their handler signatures are fixed by the interface's
     ''' delegate types and cannot be changed here alone.
     ''' </summary>
-    Public Event DataFormClosed As IDataForm.DataFormClosedEventHandler Implements IDataForm.DataFormClosed
-    Public Event DataFormShown As IDataForm.DataFormShownEventHandler Implements IDataForm.DataFormShown
-    Public Event DataObjectChanged As IDataForm.DataObjectChangedEventHandler Implements IDataForm.DataObjectChanged
+    Public Event DataFormClosed As TELTANORSystem.TELTANORNetBase.IDataForm.DataFormClosedEventHandler Implements TELTANORSystem.TELTANORNetBase.IDataForm.DataFormClosed
+    Public Event DataFormShown As TELTANORSystem.TELTANORNetBase.IDataForm.DataFormShownEventHandler Implements TELTANORSystem.TELTANORNetBase.IDataForm.DataFormShown
+    Public Event DataObjectChanged As TELTANORSystem.TELTANORNetBase.IDataForm.DataObjectChangedEventHandler Implements TELTANORSystem.TELTANORNetBase.IDataForm.DataObjectChanged
     Private _callerForm As Form
     Private _HasStuffChanged As Boolean
     ''' <summary>

@@ -75,11 +75,11 @@ Partial Public Class frmEmployeeAdvancedSearchEx
 
 
 #Region "IDataForm Implementation"
-    Public Sub ResetDirtyFlag()
+    Public Sub ResetDirtyFlag() Implements TELTANORSystem.TELTANORNetBase.IDataForm.ResetDirtyFlag
         _isDirty = False
     End Sub
 
-    Public Sub SaveData(ByVal data As Object)
+    Public Sub SaveData(ByVal data As Object) Implements TELTANORSystem.TELTANORNetBase.IDataForm.SaveData
         Dim saveAsName As String
         Dim selectedIndex As Integer = tscmbSavedSearches.SelectedIndex
         Dim searchNameToPass As String = Nothing
@@ -147,7 +147,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         End If
     End Sub
 
-    Public Sub ShowForm(ByVal caller As Object) Implements TELTANORSystem.TELTANORNetBase.IDataForm.ShowForm
+    Public Overloads Sub ShowForm(ByVal caller As Object) Implements TELTANORSystem.TELTANORNetBase.IDataForm.ShowForm
         'The AdvancedSearch form is usually show modal for a select caller, so this below logic is not bad
         If TypeOf caller Is Form Then
             ' Shown modally either way. A Form caller becomes the owner window.
@@ -387,7 +387,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         End Set
     End Property
 
-    Public ReadOnly Property switchToTSM() As ToolStripMenuItem
+    Public ReadOnly Property switchToTSM() As ToolStripMenuItem Implements TELTANORSystem.TELTANORNetBase.IDataForm.switchToTSM
         Get
             Return Nothing
         End Get
@@ -403,7 +403,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         End Set
     End Property
 
-    Public Property HatchColor As Color
+    Public Property HatchColor As Color Implements TELTANORSystem.TELTANORNetBase.IDataForm.HatchColor
         Get
             Return Color.Empty
         End Get
@@ -411,7 +411,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
 
         End Set
     End Property
-    Public Property Header As String
+    Public Property Header As String Implements TELTANORSystem.TELTANORNetBase.IDataForm.Header
         Get
             Return Nothing
         End Get
@@ -420,7 +420,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         End Set
     End Property
 
-    Public Property ID As String
+    Public Property ID As String Implements TELTANORSystem.TELTANORNetBase.IDataForm.ID
         Get
             Return Nothing
         End Get
@@ -429,7 +429,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         End Set
     End Property
 
-    Public ReadOnly Property IsDirty As Boolean
+    Public ReadOnly Property IsDirty As Boolean Implements TELTANORSystem.TELTANORNetBase.IDataForm.IsDirty
         Get
             Return _isDirty
         End Get
@@ -454,7 +454,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
     End Property
 
 
-    Public Property Mode() As TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE
+    Public Property Mode() As TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE Implements TELTANORSystem.TELTANORNetBase.IDataForm.Mode
         Get
 
         End Get
@@ -463,7 +463,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         End Set
     End Property
 
-    Public ReadOnly Property otherObsjDD As System.Windows.Forms.ToolStripDropDownButton
+    Public ReadOnly Property otherObsjDD As System.Windows.Forms.ToolStripDropDownButton Implements TELTANORSystem.TELTANORNetBase.IDataForm.otherObsjDD
         Get
             Return Nothing
         End Get
@@ -480,7 +480,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
     End Property
 
 
-    Public Property CurrentDataObject() As Object
+    Public Property CurrentDataObject() As Object Implements TELTANORSystem.TELTANORNetBase.IDataForm.CurrentDataObject
         Get
             Return SearchSpec
         End Get
@@ -511,7 +511,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         End Get
     End Property
 
-    Public Sub ValidateData(ByVal data As Object)
+    Public Sub ValidateData(ByVal data As Object) Implements TELTANORSystem.TELTANORNetBase.IDataForm.ValidateData
 
     End Sub
 #End Region

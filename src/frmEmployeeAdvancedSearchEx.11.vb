@@ -6,7 +6,7 @@ Imports System.Text
 
 Partial Public Class frmEmployeeAdvancedSearchEx
     Inherits Form
-    Implements IDataForm
+    Implements TELTANORSystem.TELTANORNetBase.IDataForm
 
     ''' <summary>
     ''' Describes a code field as a numeric or alphanumeric kind plus a length. Two definitions
@@ -178,6 +178,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         Unspecified = -1
         ByCode = 0
         ByName
+        Code = ByCode ' the spelling frmEmployeeAdvancedSearchEx.6.vb compares with
     End Enum
     ''' <summary>
     ''' The members start at 1, so a default-initialised POSCTL_MODE holds 0, which matches neither
@@ -670,7 +671,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
     ''' <summary>
     ''' IDataForm entry point. All the work is done in GetDataEx.
     ''' </summary>
-    Public Sub GetData(data As Object) Implements IDataForm.GetData
+    Public Sub GetData(data As Object) Implements TELTANORSystem.TELTANORNetBase.IDataForm.GetData
         GetDataEx(data)
     End Sub
 

@@ -11,7 +11,7 @@ Imports TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy
 
 Partial Public Class frmEmployeeAdvancedSearchEx
     Inherits System.Windows.Forms.Form
-    Implements IDataForm
+    Implements TELTANORSystem.TELTANORNetBase.IDataForm
 
 #Region " Windows Form Designer generated code "
 
@@ -343,8 +343,8 @@ Partial Public Class frmEmployeeAdvancedSearchEx
     End Sub
 
     Private Shared _POSCTLMODE As POSCTL_MODE = POSCTL_MODE.Standard
-    Public Shared _RACE As New UserSecurityManager.USERSEC_RACE
-    Public Shared _RACENM As New UserSecurityManager.USERSEC_RACENM
+    Friend Shared _RACE As New UserSecurityManager.USERSEC_RACE
+    Friend Shared _RACENM As New UserSecurityManager.USERSEC_RACENM
     ''' <summary>
     ''' Shared dictionaries are common to every instance of this form.
     ''' </summary>

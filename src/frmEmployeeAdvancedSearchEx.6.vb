@@ -6,7 +6,7 @@ Imports TELTANORSystem.TELTANORNetBase.QSSXDSProxy
 
 Partial Public Class frmEmployeeAdvancedSearchEx
     Inherits System.Windows.Forms.Form
-    Implements IDataForm
+    Implements TELTANORSystem.TELTANORNetBase.IDataForm
 
 #Region " New Implementation "
 

@@ -8,7 +8,7 @@ Imports TELTANORSystem.TELTANORNetDatabases
 
 Partial Public Class frmEmployeeAdvancedSearchEx
     Inherits System.Windows.Forms.Form
-    Implements IDataForm
+    Implements TELTANORSystem.TELTANORNetBase.IDataForm
 
     ''' <summary>
     ''' Callback that turns the fetched lookup tables into display tables. Each gets its code column

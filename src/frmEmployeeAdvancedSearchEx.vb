@@ -5,7 +5,7 @@ Imports TELTANORSystem.TELTANORNetBase
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmEmployeeAdvancedSearchEx
     Inherits System.Windows.Forms.Form
-    Implements IDataForm
+    Implements TELTANORSystem.TELTANORNetBase.IDataForm
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
@@ -204,9 +204,9 @@ Partial Public Class frmEmployeeAdvancedSearchEx
 
 #Region " Events "
 
-    Public Event DataFormClosed As IDataForm.DataFormClosedEventHandler
-    Public Event DataFormShown As IDataForm.DataFormShownEventHandler
-    Public Event DataObjectChanged As IDataForm.DataObjectChangedEventHandler
+    Public Event DataFormClosed As TELTANORSystem.TELTANORNetBase.IDataForm.DataFormClosedEventHandler Implements TELTANORSystem.TELTANORNetBase.IDataForm.DataFormClosed
+    Public Event DataFormShown As TELTANORSystem.TELTANORNetBase.IDataForm.DataFormShownEventHandler Implements TELTANORSystem.TELTANORNetBase.IDataForm.DataFormShown
+    Public Event DataObjectChanged As TELTANORSystem.TELTANORNetBase.IDataForm.DataObjectChangedEventHandler Implements TELTANORSystem.TELTANORNetBase.IDataForm.DataObjectChanged
 
 #End Region
 

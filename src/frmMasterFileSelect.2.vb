@@ -6,17 +6,18 @@ Partial Public Class frmMasterFileSelect
 
 #Region "Declarations"
     'This table is used to store data
-    Public Property CurrDataTable As DataTable
+    ' CurrDataTable and CurrSortMode: the full copies (backing fields _currDataTable, _currSortMode) are in frmMasterFileSelect.6.vb.
+    'Public Property CurrDataTable As DataTable
 
-    Private currentSortModeValue As SortMode
-    Public Property CurrSortMode As SortMode
-        Get
-            Return currentSortModeValue
-        End Get
-        Set(value As SortMode)
-            currentSortModeValue = value
-        End Set
-    End Property
+    'Private currentSortModeValue As SortMode
+    'Public Property CurrSortMode As SortMode
+    '    Get
+    '        Return currentSortModeValue
+    '    End Get
+    '    Set(value As SortMode)
+    '        currentSortModeValue = value
+    '    End Set
+    'End Property
 
     'This event passes info back to the calling form
     ''' <summary>

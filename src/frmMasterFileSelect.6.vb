@@ -613,8 +613,22 @@ Partial Public Class frmMasterFileSelect
 
   #Region "Type Declarations"
 
+  Public Enum SortMode
+    ByCode = 0
+    ByName = 1
+  End Enum
+
   Partial Public Class MasterFileDescComparer
     Implements IComparer
+    ' Orders code rows (DataRow or DataRowView, columns Value and D) by description, then by code.
+    Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
+      Dim rx As DataRow = If(TypeOf x Is DataRowView, CType(x, DataRowView).Row, TryCast(x, DataRow))
+      Dim ry As DataRow = If(TypeOf y Is DataRowView, CType(y, DataRowView).Row, TryCast(y, DataRow))
+      If rx Is Nothing OrElse ry Is Nothing Then Return String.Compare(CStr(x), CStr(y), StringComparison.OrdinalIgnoreCase)
+      Dim result As Integer = String.Compare(Trim(rx("D").ToString), Trim(ry("D").ToString), StringComparison.OrdinalIgnoreCase)
+      If result = 0 Then result = String.Compare(Trim(rx("Value").ToString), Trim(ry("Value").ToString), StringComparison.OrdinalIgnoreCase)
+      Return result
+    End Function
   End Class
 
   #End Region

@@ -100,7 +100,7 @@ Public Class ucJobCode
                         .Text = Fval
                         ' Numeric codes are reformatted as soon as they are written, the same way
                         ' as on Validated.
-                        If CurrCodeDef.Type = modGlobal.MasterfileCodeDef.CodeType.Numeric Then
+                        If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                             modGlobal.FormatNumericTextBox(currBox)
                         End If
 
@@ -122,7 +122,7 @@ Public Class ucJobCode
             If Me.Controls.ContainsKey(name) Then
                 Dim currBox As TELTANORTextBox = CType(Me.Controls(name), TELTANORTextBox)
                 With currBox
-                    If CurrCodeDef.Type = modGlobal.MasterfileCodeDef.CodeType.Numeric Then
+                    If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                         values(i - 1) = modGlobal.FormatNumericTextBox(currBox)
                     Else
                         ' Codes that are not numeric are padded with spaces to CurrCodeDef.Length,
@@ -168,7 +168,7 @@ Public Class ucJobCode
                     ' Returned codes overwrite boxes by position without clearing them first, so
                     ' boxes past s.Length keep their earlier text.
                     .Text = s(i)
-                    If CurrCodeDef.Type = modGlobal.MasterfileCodeDef.CodeType.Numeric Then
+                    If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                         modGlobal.FormatNumericTextBox(currBox)
                     End If
 
@@ -187,7 +187,7 @@ Public Class ucJobCode
             If Me.Controls.ContainsKey(name) Then
                 Dim currBox As TELTANORTextBox = CType(Me.Controls(name), TELTANORTextBox)
                 With currBox
-                    If CurrCodeDef.Type = modGlobal.MasterfileCodeDef.CodeType.Numeric Then
+                    If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                         s(i - 1) = modGlobal.FormatNumericTextBox(currBox)
                     Else
                         s(i - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString( _
@@ -270,7 +270,7 @@ Public Class ucJobCode
     Private Sub FormatNumericTextBoxes(ByVal sender As Object, ByVal e As System.EventArgs)
 
         On Error Resume Next
-        If CurrCodeDef.Type <> modGlobal.MasterfileCodeDef.CodeType.Numeric Then Exit Sub
+        If CurrCodeDef.Type <> frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then Exit Sub
         For i As Integer = 1 To Count
             Dim name As String = "qtbCode" & i.ToString
             If Me.Controls.ContainsKey(name) Then
@@ -284,14 +284,14 @@ Public Class ucJobCode
     Private Sub qtbCode1_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles qtbCode2.Validated, qtbCode1.Validated, qtbCode3.Validated, qtbCode4.Validated, qtbCode5.Validated, qtbCode6.Validated, qtbCode7.Validated, qtbCode8.Validated, qtbCode9.Validated, qtbCode10.Validated
 
         On Error Resume Next
-        If CurrCodeDef.Type <> modGlobal.MasterfileCodeDef.CodeType.Numeric Then Exit Sub
+        If CurrCodeDef.Type <> frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then Exit Sub
 
         modGlobal.FormatNumericTextBox(CType(sender, TELTANORTextBox))
     End Sub
 
     Private Sub btnPayCodeSelections_Click(sender As Object, e As EventArgs) Handles btnPayCodeSelections.Click
         Try
-            If CurrCodeDef.Type = modGlobal.MasterfileCodeDef.CodeType.Numeric Then
+            If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                 FormatNumericTextBoxes(sender, e)
             End If
             ' Each click creates a new dialog. Assigning it to the WithEvents field connects its

@@ -100,6 +100,16 @@ Namespace TELTANORSystem.TELTANORNetBase
         Event DataFormClosed(sender As IDataForm, emp As Object, header As String)
         Event DataFormShown(sender As IDataForm, emp As Object, header As String)
         Event DataObjectChanged(sender As IDataForm, oldEmp As Object, newEmp As Object)
+        ' What EmployeeLoader reads of an open data form (the employee it shows, its header and mode, its menus).
+        Property CurrentDataObject As Object
+        Property Header As String
+        Property ID As String
+        Property Mode As TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE
+        Property HatchColor As Color
+        ReadOnly Property IsDirty As Boolean
+        ReadOnly Property switchToTSM As ToolStripMenuItem
+        ReadOnly Property otherObsjDD As ToolStripDropDownButton
+        Sub ResetDirtyFlag()
     End Interface
 
     ' Base of the report request screens (frmOP08/10/11); reportRequest is the program's ReportRequest.
