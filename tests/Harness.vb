@@ -56,9 +56,9 @@ Public Module Harness
     ' Closes the message boxes the code opens (they would wait for a user), keeping their texts.
     Private Sub AnswerMessageBoxes(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
+            If f.Visible AndAlso f.Modal AndAlso (f.GetType().Name = "MessageBoxForm" OrElse TypeOf f Is Global.FenvaZo.MessageBoxCustom) Then
                 Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                Messages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
+                Messages.Add(If(text IsNot Nothing, CStr(text.GetValue(f)), String.Join(" ", f.Controls.Find("Label1", True).Select(Function(c) c.Text))))
                 f.DialogResult = Answer
             End If
         Next
