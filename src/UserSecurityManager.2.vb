@@ -541,28 +541,28 @@ Partial Friend Class UserSecurityManager
         End Sub
 
         Public Function ValidRaceCodes() As String()
-            ValidRaceCodes = Nothing
+            Dim codes() As String = Nothing ' the list is built in a local: inside the function, ValidRaceCodes(n) would call it again
             ' With no stored ranges, this fixed list of 18 codes is allowed.
             If _RaceCodes Is Nothing Then
-                ValidRaceCodes = New String(17) {}
-                ValidRaceCodes(0) = "100"
-                ValidRaceCodes(1) = "201"
-                ValidRaceCodes(2) = "202"
-                ValidRaceCodes(3) = "203"
-                ValidRaceCodes(4) = "204"
-                ValidRaceCodes(5) = "205"
-                ValidRaceCodes(6) = "206"
-                ValidRaceCodes(7) = "207"
-                ValidRaceCodes(8) = "208"
-                ValidRaceCodes(9) = "299"
-                ValidRaceCodes(10) = "301"
-                ValidRaceCodes(11) = "302"
-                ValidRaceCodes(12) = "303"
-                ValidRaceCodes(13) = "304"
-                ValidRaceCodes(14) = "399"
-                ValidRaceCodes(15) = "400"
-                ValidRaceCodes(16) = "600"
-                ValidRaceCodes(17) = "700"
+                codes = New String(17) {}
+                codes(0) = "100"
+                codes(1) = "201"
+                codes(2) = "202"
+                codes(3) = "203"
+                codes(4) = "204"
+                codes(5) = "205"
+                codes(6) = "206"
+                codes(7) = "207"
+                codes(8) = "208"
+                codes(9) = "299"
+                codes(10) = "301"
+                codes(11) = "302"
+                codes(12) = "303"
+                codes(13) = "304"
+                codes(14) = "399"
+                codes(15) = "400"
+                codes(16) = "600"
+                codes(17) = "700"
             Else
                 Try
                     Dim cnt As Integer = 0
@@ -571,29 +571,30 @@ Partial Friend Class UserSecurityManager
                         ' not only the ones in the default list.
                         For Value As Integer = _RaceCodes(Idx).BegCode To _RaceCodes(Idx).EndCode
                             Dim FoundDup As Boolean = False
-                            If ValidRaceCodes IsNot Nothing Then
-                                For IDX2 As Integer = 0 To UBound(ValidRaceCodes)
+                            If codes IsNot Nothing Then
+                                For IDX2 As Integer = 0 To UBound(codes)
                                     ' Overlapping ranges are merged. For example, 100-102 and
                                     ' 101-103 give 100, 101, 102 and 103 once each.
-                                    If Value.ToString.PadLeft(3, "0"c) = ValidRaceCodes(IDX2) Then
+                                    If Value.ToString.PadLeft(3, "0"c) = codes(IDX2) Then
                                         FoundDup = True
                                         Exit For
                                     End If
                                 Next
                             End If
                             If FoundDup = False Then
-                                ReDim Preserve ValidRaceCodes(cnt)
-                                ValidRaceCodes(cnt) = Value.ToString.PadLeft(3, "0"c)
+                                ReDim Preserve codes(cnt)
+                                codes(cnt) = Value.ToString.PadLeft(3, "0"c)
                                 cnt += 1
                             End If
                         Next
                     Next
                     ' All values are zero-padded to 3 digits, so the string sort matches
                     ' numeric order.
-                    System.Array.Sort(ValidRaceCodes)
+                    System.Array.Sort(codes)
                 Catch ex As Exception
                 End Try
             End If
+            Return codes
         End Function
 
         Public Structure RaceCodes

@@ -146,7 +146,7 @@ Partial Class frmMain
         Dim added As Integer = AddEmployeesToGrid(found)
         DisplayStatus(found.Length.ToString & If(found.Length = 1, " employee", " employees") & " found" &
                       If(IsCumulativeSearchMode, ", " & added.ToString & " added to the list", "") & ".")
-        If grdResults.Rows.Count > 0 AndAlso grdResults.CurrentRow Is Nothing Then PickRow(0)
+        If grdResults.Rows.Count > 0 Then PickRow(If(grdResults.CurrentRow Is Nothing, 0, grdResults.CurrentRow.Index))
     End Sub
 
     Private Sub ClearResults()

@@ -50,6 +50,7 @@ Namespace TELTANORSystem.StandIn
             CodeRoutes.RegisterRoutes()
             ProsetRoutes.RegisterRoutes()
             EmployeeRoutes.RegisterRoutes()
+            SearchRoutes.RegisterRoutes()
         End Sub
 
         Private Shared Function Key(app As String, [module] As String, cmd As String, opt As String) As String
