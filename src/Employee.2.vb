@@ -161,7 +161,7 @@ Partial Public Class Employee
         ''' <summary>
         ''' fromString rejects any string whose length is not exactly this value.
         ''' </summary>
-        Public Shared ReadOnly BUFFERSIZE As Integer
+        Public Shared ReadOnly BUFFERSIZE As Integer = 546 ' the full record ToString writes (no value was set, so fromString accepted nothing)
 
         ''' <summary>
         ''' Parses one fixed-width record. Substring does not trim, so every String field keeps

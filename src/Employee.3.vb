@@ -16,7 +16,7 @@ Partial Public Class Employee
         ''' Shared and read-only, so every instance sees the same value of 1201 and it cannot be
         ''' changed after class initialization.
         ''' </summary>
-        Public Shared ReadOnly BUFFERSIZE As Integer = 1201
+        Public Shared ReadOnly BUFFERSIZE As Integer = 1288 ' the record ToString writes: 1244 read by fromString + 44 RFU (was 1201, which fromString never accepted)
         Public SearchType As EMP_SEARCH_TYPE
         Public District As String
         Public SearchCategory As EMP_SEARCH_CATEGORY

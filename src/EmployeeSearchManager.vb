@@ -679,7 +679,7 @@ Public Class EmployeeSearchManager
                     Return rVal
                 End Try
 
-                Dim bytes() As Byte = System.Text.Encoding.Default.GetBytes(savedObject)
+                Dim bytes() As Byte = savedObject.Select(Function(c) CByte(Asc(c))).ToArray() ' the reverse of ByteArrayToString (Chr per byte); Encoding.Default is UTF-8 under Mono
 
                 Try
                     loadFileStream.Write(bytes, 0, bytes.Length)

@@ -10,6 +10,18 @@ Public Class frmEmpSearchHelp
         Catch ex As Exception
 
         End Try
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then ShowHelpAsText()
+    End Sub
+
+    ' Mono has no engine behind the WebBrowser here: the page is shown as text instead.
+    Private Sub ShowHelpAsText()
+        Dim txt As String = System.Text.RegularExpressions.Regex.Replace(HelpHTML, "<(style|title)[^>]*>.*?</\1>|<a [^>]*>[^<]*</a>[^<]*", "", System.Text.RegularExpressions.RegexOptions.Singleline)
+        txt = System.Text.RegularExpressions.Regex.Replace(txt, "</(p|h3|tr)>", vbCrLf)
+        txt = System.Text.RegularExpressions.Regex.Replace(System.Text.RegularExpressions.Regex.Replace(txt.Replace("</td>", vbTab), "<[^>]+>", ""), "\r?\n(?!\r?\n)", " ")
+        Dim tb As New TextBox With {.Multiline = True, .ReadOnly = True, .ScrollBars = ScrollBars.Vertical, .Dock = DockStyle.Fill,
+                                    .Text = System.Net.WebUtility.HtmlDecode(txt).Trim()}
+        WebBrowser1.Visible = False
+        TeltanorPanel1.Controls.Add(tb)
     End Sub
 
     ''' <summary>

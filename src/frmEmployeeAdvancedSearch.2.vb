@@ -235,7 +235,7 @@ Partial Public Class frmEmployeeAdvancedSearch
     Private Sub LoadMiscellaneousDateCaption()
         ' A missing or blank security setting falls back to "Miscellaneous". VB Trim returns ""
         ' for Nothing, so an absent value also falls back.
-        Dim CaptureCustomList As String = _SecuritySettings.Item("PP02MAMD")
+        Dim CaptureCustomList As String = Nothing : _SecuritySettings.TryGetValue("PP02MAMD", CaptureCustomList) ' start-up does not load this setting: absent falls back as below
         Dim strMiscellaneousDateName As String = Nothing
         If String.IsNullOrEmpty(Trim(CaptureCustomList)) Then
             strMiscellaneousDateName = "Miscellaneous"

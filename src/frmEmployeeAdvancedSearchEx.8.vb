@@ -484,6 +484,13 @@ Partial Public Class frmEmployeeAdvancedSearchEx
             Me.tscmbSavedSearches.Items.RemoveAt(theSavedSearchIndex)
             _SavedSearchesNamesArray(theSavedSearchIndex - 1) = Nothing
             _SavedSearchesValuesArray(theSavedSearchIndex - 1) = Nothing
+            ' Later searches move up one slot, so combo item n stays slot n - 1 (SaveData and the saved-search list rely on it).
+            For slot As Integer = theSavedSearchIndex - 1 To _SavedSearchesNamesArray.Length - 2
+                _SavedSearchesNamesArray(slot) = _SavedSearchesNamesArray(slot + 1)
+                _SavedSearchesValuesArray(slot) = _SavedSearchesValuesArray(slot + 1)
+            Next
+            _SavedSearchesNamesArray(_SavedSearchesNamesArray.Length - 1) = Nothing
+            _SavedSearchesValuesArray(_SavedSearchesValuesArray.Length - 1) = Nothing
             ' Goes back to the blank entry after removal, since the removed index no longer
             ' exists.
             Me.tscmbSavedSearches.SelectedIndex = 0
