@@ -138,7 +138,8 @@ Partial Public Class frmOP06
     End Sub
 
     Private Sub txtLastName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mskPhone.TextChanged, txtPhoneExt.TextChanged, _
-                                                                                                    txtPin.TextChanged
+                                                                                                    txtPin.TextChanged, txtLastName.TextChanged, txtFirstName.TextChanged, txtMiddleName.TextChanged, txtSuffix.TextChanged, _
+                                                                                                    txtAddres1.TextChanged, txtAddres2.TextChanged, txtCity.TextChanged, txtZIP.TextChanged, txtACAEIN.TextChanged, txtPlanStart.TextChanged, txtName.TextChanged, txtTitle.TextChanged
         If _InitialLoad Then Return
         IsDirty = True
         Call EnableDisableFields()
@@ -151,7 +152,7 @@ Partial Public Class frmOP06
     End Sub
 
     Private Sub cboState_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboPlanDefault.SelectedIndexChanged, _
-            cboPrintForm.SelectedIndexChanged, cboLockLevel.SelectedIndexChanged, cboPolicyDefault.SelectedIndexChanged, cboPolicyType.SelectedIndexChanged
+            cboPrintForm.SelectedIndexChanged, cboLockLevel.SelectedIndexChanged, cboPolicyDefault.SelectedIndexChanged, cboPolicyType.SelectedIndexChanged, cboState.SelectedIndexChanged
         If _InitialLoad Then Return
         IsDirty = True
         Call EnableDisableFields()
@@ -159,7 +160,7 @@ Partial Public Class frmOP06
 
 #Region "Toolbar/Menu Click Methods"
 
-    Private Sub tsmDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmDelete.Click, tsbDelete.Click
         ' A wait cursor means an action is already running, so repeated clicks are ignored until
         ' Finally restores the cursor.
         If Me.Cursor = Cursors.WaitCursor Then Exit Sub
@@ -179,7 +180,7 @@ Partial Public Class frmOP06
         End Try
     End Sub
 
-    Private Sub tsmSaveAndReturn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmSaveAndReturn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmSaveAndReturn.Click, tsbSaveAndReturn.Click
         If Me.Cursor = Cursors.WaitCursor Then Exit Sub
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -204,7 +205,7 @@ Partial Public Class frmOP06
         End Try
     End Sub
 
-    Private Sub tsmSaveAndStay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmSaveAndStay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmSaveAndStay.Click, tsbSaveAndStay.Click
         If Me.Cursor = Cursors.WaitCursor Then Exit Sub
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -217,7 +218,7 @@ Partial Public Class frmOP06
         End Try
     End Sub
 
-    Private Sub tsbExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsbExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbExit.Click, tsmExit.Click
         If Me.Cursor = Cursors.WaitCursor Then Exit Sub
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -230,7 +231,7 @@ Partial Public Class frmOP06
         End Try
     End Sub
 
-    Private Sub tsmPrintScreen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmPrintScreen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmPrintScreen.Click, tsbPrintScreen.Click
         If Me.Cursor = Cursors.WaitCursor Then Exit Sub
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -243,7 +244,7 @@ Partial Public Class frmOP06
         End Try
     End Sub
 
-    Private Sub tsmShowStatus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmShowStatus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmShowStatus.Click
         Try
             Call TELTANORGlobal.ShowStatus("Client server activity")
         Catch ex As Exception
