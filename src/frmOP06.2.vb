@@ -55,6 +55,7 @@ Partial Public Class frmOP06
                 ' The area code digits (9) are optional, while the seven local digits (0) are
                 ' required.
                 .Mask = "(999) 000-0000"
+                .TextMaskFormat = MaskFormat.ExcludePromptAndLiterals ' again: Mono resets it when Mask is set
             End With
 
             ' The inner text box must be captured before AddHandler, or the handler would be

@@ -6,6 +6,7 @@ Imports TELTANORSystem.TELTANORNetShared.frmConstants
 Imports TELTANORSystem.TELTANORSharedRoutines
 Imports TELTANORSystem.DBDataEncrypt
 Imports TELTANORSystem.DBDatabaseConnection
+Imports FenvaZo.GlobalServerCalls
 
 Partial Public Class frmOP06
     Inherits System.Windows.Forms.Form

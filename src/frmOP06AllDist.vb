@@ -2,6 +2,8 @@ Imports TELTANORSystem.GUI.Controls
 Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 Imports TELTANORSystem.Databases.PERPAY
+Imports FenvaZo.GlobalServerCalls
+Imports FenvaZo.UserSecurityManager
 ''' <summary>
 ''' This is the read-only, all-districts view of the employer reporting settings for the selected
 ''' year. It offers print, grid export and, if permitted, copying to the following year.
@@ -503,7 +505,7 @@ Public Class frmOP06AllDist
     Public Sub SetupStatusStrip()
         Me._SSManager = New TELTANORStatusStripManager(Me)
         ' The current Mode value is passed to the status strip manager when the strips are built.
-        Me._SSManager.SetUpStatusStrips(True, True, True, True, True, False, True, True, True, QSSSTATUSSTRIPMODE.TELTANOR_ONEBAR, Mode)
+        Me._SSManager.SetUpStatusStrips(True, True, True, True, True, False, True, True, True, TELTANORStatusStripMode.TELTANOR_ONEBAR, Mode)
         Me.ssStatus.BringToFront()
         Try
             Dim msg As ToolStripItem = Me._SSManager.MessagePanel

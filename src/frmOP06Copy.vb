@@ -4,7 +4,7 @@ Imports TELTANORSystem.ConstantsAndStructures
 Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.Databases
 Imports TELTANORSystem.GUI.Controls
-Imports GlobalServerCalls
+Imports FenvaZo.GlobalServerCalls
 
 Public Class frmOP06Copy
 
@@ -763,6 +763,8 @@ Public Class frmOP06Copy
                                     .T94MonthFlag6(i) = ""
                                     .T94MonthCountFE(i) = 0
                                     .T94MonthCountTE(i) = 0
+                                    ' ToString writes the months from CountData, so its rows are cleared too.
+                                    .CountData.Rows(i).ItemArray = New Object() {.CountData.Rows(i)("Month"), "", "", "", "", "", "", 0, 0}
                                 Next
 
                                 ' Clear submission processing status.

@@ -130,6 +130,13 @@ Public Class frmOP07
         End Try
     End Sub
 
+    ' The 1095C count box marks the record dirty like the grid's cells do.
+    Private Sub txt1095CCount_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt1095CCount.TextChanged
+        If _InitialLoad Then Exit Sub
+        Me.IsDirty = True
+        Me.EnableDisableFields()
+    End Sub
+
     ''' <summary>
     ''' These indexes must match the order of the Columns.Add calls in FormatMainGrid, because the
     ''' handlers read column positions, not names.

@@ -105,6 +105,8 @@ Namespace TELTANORSystem.GUI.Controls
             Return v
         End Function
         Public Sub SetCellValue(col As Integer, row As Integer, value As Object)
+            ' an icon set into an image cell is kept as its bitmap (the image cell draws images)
+            If TypeOf value Is Icon AndAlso TypeOf Rows(row).Cells(col) Is DataGridViewImageCell Then value = CType(value, Icon).ToBitmap()
             Rows(row).Cells(col).Value = value
         End Sub
 
@@ -185,6 +187,17 @@ Namespace TELTANORSystem.GUI.Controls
                 UserChangedCell()
             End If
         End Sub
+        ' EndEdit called by a CellValidating handler (screens commit the cell there) does not validate the
+        ' cell again: Mono's grid would recurse without end.
+        Private _validating As Boolean
+        Protected Overrides Sub OnCellValidating(e As DataGridViewCellValidatingEventArgs)
+            _validating = True
+            Try : MyBase.OnCellValidating(e) : Finally : _validating = False : End Try
+        End Sub
+        Public Shadows Function EndEdit() As Boolean
+            If _validating Then Return True
+            Return MyBase.EndEdit()
+        End Function
         Protected Overrides Sub OnUserDeletedRow(e As DataGridViewRowEventArgs)
             MyBase.OnUserDeletedRow(e)
             RaiseEvent Dirty("RowDeleted")
