@@ -140,7 +140,7 @@ Partial Public NotInheritable Class GlobalServerCalls
         End While
 
         Try
-            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessUpdateClassCodeMasterfile
+            RemoveHandler _SCB.NotifyProcessCommand, AddressOf ProcessUpdateClassCodeMasterfile
         Catch ex As Exception
 
         End Try
@@ -434,7 +434,7 @@ Partial Public NotInheritable Class GlobalServerCalls
         End While
 
         Try
-            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessUpdateSafeHarborMasterfile
+            RemoveHandler _SCB.NotifyProcessCommand, AddressOf ProcessUpdateSafeHarborMasterfile
         Catch ex As Exception
 
         End Try

@@ -56,7 +56,7 @@ Partial Public NotInheritable Class GlobalServerCalls
         Loop
 
         Try
-            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessUpdateOfferOfCovMasterfile
+            RemoveHandler _SCB.NotifyProcessCommand, AddressOf ProcessUpdateOfferOfCovMasterfile
         Catch ex As Exception
         End Try
 

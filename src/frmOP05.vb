@@ -1,4 +1,4 @@
-Imports OP5Manager
+Imports FenvaZo.OP5Manager
 Imports TELTANORSystem.GUI.Controls
 Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 Imports TELTANORSystem.TELTANORNetBase

@@ -1,9 +1,9 @@
 Imports TELTANORSystem.ConstantsAndStructures.Enumerations
 Imports TELTANORSystem.GUI.Controls
 Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
-Imports OP5Manager
+Imports FenvaZo.OP5Manager
 Imports TELTANORSystem.TELTANORNetBase
-Imports GlobalServerCalls
+Imports FenvaZo.GlobalServerCalls
 Imports TELTANORSystem.MasterfileAccessors
 Partial Public Class frmOP05Maint
 

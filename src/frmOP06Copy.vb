@@ -4,7 +4,7 @@ Imports TELTANORSystem.ConstantsAndStructures
 Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.Databases
 Imports TELTANORSystem.GUI.Controls
-Imports GlobalServerCalls
+Imports FenvaZo.GlobalServerCalls
 
 Public Class frmOP06Copy
 
