@@ -85,7 +85,7 @@ Public Class DataprocessorX
 
         _mainForm.DisplayStatus("Query sent waiting for server..")
 
-        SetFormDisplayStatus(_ParentForm, "Query sent waiting for server..")
+        SetFormDisplayStatus(CType(_ParentForm, Form), "Query sent waiting for server..")
 
         ' The wait ends only when ProcessData or HandleTimeout clears the shared _IsProcessing
         ' flag. DoEvents keeps the form's message loop running meanwhile, so the window still

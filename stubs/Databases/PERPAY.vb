@@ -262,9 +262,16 @@ Namespace TELTANORSystem.Databases.PERPAY
         Public Sub New() : End Sub
         Public Sub New(data As String) : End Sub
     End Class
+    ' One pay payment row of an employee's fiscal year; Rate in ten-thousandths.
+    <Layout("DiSsn:12 Fy:2 SeqNo:2 Active:1 PayType:4 PaySchedule:6 PayrollBeg:8 PayrollEnd:8 Rate:12")>
     Public Class D_PAY_PAYMENT : Inherits FixedRecord(Of D_PAY_PAYMENT)
         Public Sub New() : End Sub
-        Public Sub New(data As String) : End Sub
+        Public Sub New(data As String)
+            Parse(data)
+        End Sub
+        Public Property DiSsn As String : Public Property Fy As String : Public Property SeqNo As Integer : Public Property Active As String
+        Public Property PayType As String : Public Property PaySchedule As String : Public Property PayrollBeg As Date : Public Property PayrollEnd As Date
+        Public Property Rate As Long
     End Class
     Public Class D_PC_POSITION : Inherits FixedRecord(Of D_PC_POSITION)
         Public Sub New() : End Sub
