@@ -529,6 +529,7 @@ Module EntryPoint
                     Else
 
                         _GlobalYearAccess += "/View)"
+                        _GlobalAccess = UserSecurityManager.USERSEC_ACAYEAR.UpdateAccess.View ' the screens read the access, not the label
 
                     End If
 
