@@ -82,6 +82,7 @@ Partial Class frmMain
             End Try
         End If
         chkAddToGrid.Checked = SettingsAddToGrid
+        If RecentlyViewedEmployeesListMgr.SubQueueSize <= 0 Then RecentlyViewedEmployeesListMgr.SubQueueSize = Math.Max(1, CInt(Val(SettingsNumberOfRecentlyViewedEmployees)))
         AcceptButton = btnSearch
 
         mnuEmployee.DropDownItems.AddRange({mnuEmployeeAdvancedSearch, mnuEmployeeClassicSearch, New ToolStripSeparator, mnuEmployeeOpen, mnuEmployeePrevNames,
@@ -364,7 +365,7 @@ Partial Class frmMain
     End Sub
 
     Private Sub mnuEmployeeLoadIDs_Click(sender As Object, e As EventArgs) Handles mnuEmployeeLoadIDs.Click
-        Dim text As String = InputBox("Employee IDs (district and SSN, e.g. 01-900-00-0001), separated by commas, spaces or lines:", "Load Employee IDs")
+        Dim text As String = InputBox("Employee IDs (district + SSN), separated by commas:", "Load Employee IDs")
         If Trim(text) = "" Then Exit Sub
         Using dlg As New dlgImportErrors
             dlg.DisplayData(Me, LoadEmployeeIDs(text.Split({","c, ";"c, " "c, ControlChars.Cr, ControlChars.Lf, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)))

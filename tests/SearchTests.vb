@@ -1,0 +1,302 @@
+' Employee search and selection, from frmMain: the quick search and the advanced searches, picking an
+' employee, saved searches, the code pickers and sorting, the list dialogs, search help and previous
+' names; then the rules they rest on (the spec's criteria, saved-search round trip, import-status counts).
+Imports FenvaZo
+
+Public Class SearchTests
+
+    ' Runs the action once on the first visible form of type T (a dialog the code shows modally).
+    Private Shared Sub WhenShown(Of T As Form)(action As Action(Of T), Optional pick As Func(Of T, Boolean) = Nothing)
+        Dim tm As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso (pick Is Nothing OrElse pick(x)))
+                                If f Is Nothing Then Return
+                                tm.Stop()
+                                action(f)
+                            End Sub
+        tm.Start()
+    End Sub
+
+    ' Types the text into the InputBox the code opens and presses OK.
+    Private Shared Sub AnswerInput(text As String)
+        WhenShown(Of Form)(Sub(f)
+                               f.Controls.OfType(Of TextBox)().First().Text = text
+                               f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                           End Sub, Function(f) f.Modal AndAlso f.GetType().Assembly IsNot GetType(frmMain).Assembly)
+    End Sub
+
+    Private Shared Sub ResetMain()
+        MainForm.IsCumulativeSearchMode = False
+        MainForm.chkTerminated.Checked = False
+        MainForm.cboDistrict.SelectedValue = "01"
+        MainForm.mnuEmployeeClear.PerformClick()
+    End Sub
+
+    Private Shared Function Listed() As String()
+        Return MainForm.grdResults.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("Name").Value)).ToArray()
+    End Function
+
+    ' Quick search from the main window: by (0) last name, (1) first name, (2) SSN, (3) external reference.
+    Private Shared Function Quick(by As Integer, value As String) As String()
+        MainForm.cboSearchBy.SelectedIndex = by
+        MainForm.txtSearch.Text = value
+        MainForm.btnSearch.PerformClick()
+        Return Listed()
+    End Function
+
+    Private Shared Function Status() As String
+        Return MainForm.tsslStatus.Text
+    End Function
+
+    Private Shared Function Advanced() As frmEmployeeAdvancedSearchEx
+        Dim f As frmEmployeeAdvancedSearchEx = MainForm.AdvancedSearchForm
+        f.ShowForm(MainForm, True)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub Job1_SearchesFindExactlyTheMatchingEmployees()
+        OnUi(Sub()
+                 ResetMain()
+                 Assert.Equal({"ADAMS, MARY L"}, Quick(0, "ad"))
+                 Assert.Equal({"BAKER, JOHN"}, Quick(2, "900-00-0002"))
+                 Assert.Equal({"DIAZ, ROBERT"}, Quick(3, "104"))
+                 Assert.Empty(Quick(0, "CHEN"))
+                 Assert.Equal("No employees match the search.", Status())
+                 MainForm.chkTerminated.Checked = True
+                 Assert.Equal({"CHEN, LINDA R"}, Quick(0, "CHEN"))
+                 MainForm.chkTerminated.Checked = False
+                 MainForm.cboDistrict.SelectedValue = "02"
+                 Assert.Equal({"EVANS, PAUL J"}, Quick(1, "PAUL"))
+                 MainForm.cboDistrict.SelectedValue = "01"
+                 Quick(0, " ")
+                 Assert.Equal("Enter a name, SSN or external reference to search for.", Status())
+
+                 Dim f = Advanced()
+                 f.ucRetSys.SetValues({"02"})
+                 f.tsbPerformSearch.PerformClick()
+                 Assert.False(f.Visible)
+                 Assert.Equal({"BAKER, JOHN"}, Listed())
+                 f = Advanced()
+                 f.txtACAClassFrom.Text = "3"
+                 f.tsmPerformSearch.PerformClick()
+                 Assert.Equal({"DIAZ, ROBERT"}, Listed())
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job2_PickingSetsTheEmployeeAndCumulativeModeAddsToTheList()
+        OnUi(Sub()
+                 ResetMain()
+                 Quick(0, "BAKER")
+                 Assert.Equal("900000002", MainForm.SelectedEmployee.SSN)
+                 MainForm.IsCumulativeSearchMode = True
+                 Quick(0, "DIAZ")
+                 MainForm.PickRow(1)
+                 Assert.Equal("900000004", MainForm.SelectedEmployee.SSN)
+                 Assert.Equal({"BAKER, JOHN", "DIAZ, ROBERT"}, Quick(0, "BAKER"))
+                 Assert.Equal({"900000002", "900000004"}, EmployeeLoader.EmployeePoolArray.Select(Function(e) e.SSN).ToArray())
+                 Assert.Contains("Employee: DIAZ, ROBERT (01)", MainForm.lblEmployee.Text)
+                 ResetMain()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job3_SaveClearLoadAndDeleteASavedSearch()
+        OnUi(Sub()
+                 Dim f = Advanced()
+                 f.ucRetSys.SetValues({"02"})
+                 f.txtName.Text = "BA"
+                 AnswerInput("Retirement 02")
+                 f.tsbSaveSettings.PerformClick()
+                 Dim idx As Integer = f.tscmbSavedSearches.Items.IndexOf("Retirement 02")
+                 Assert.True(idx > 0)
+                 f.tsmClearFields.PerformClick()
+                 Assert.Equal("", Trim(f.ucRetSys.GetValues(False)(0)))
+                 f.tscmbSavedSearches.SelectedIndex = idx
+                 Assert.Equal("02", f.ucRetSys.GetValues(False)(0))
+                 Assert.Equal("BA", f.txtName.Text)
+                 f.tsmExit.PerformClick()
+                 Assert.Equal("Retirement 02", TELTANORSystem.TELTANORNetBase.QSSXDSProxy.SettingValue("GENERAL", "ADVSEARCHNAMx" & idx.ToString, ""))
+
+                 f = Advanced()
+                 f.tscmbSavedSearches.SelectedIndex = idx
+                 f.tsbDeleteSettings.PerformClick()
+                 Assert.DoesNotContain("Retirement 02", f.tscmbSavedSearches.Items.Cast(Of Object).Select(Function(o) o.ToString))
+                 f.tsbExit.PerformClick()
+                 Assert.Equal("", TELTANORSystem.TELTANORNetBase.QSSXDSProxy.SettingValue("GENERAL", "ADVSEARCHNAMx" & idx.ToString, ""))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job4_SortByNameAndCodeAndPickCodesIntoTheSearch()
+        OnUi(Sub()
+                 ResetMain()
+                 Dim f = Advanced()
+                 f.tsbSortByName.PerformClick()
+                 Assert.Equal("Alder Unified (01)", f.cmbDistrict.Text)
+                 Dim shown As String = Nothing
+                 WhenShown(Of frmMasterFileSelect)(Sub(p)
+                                                       shown = p.qlstBxFrom.GetItemText(p.qlstBxFrom.Items(1))
+                                                       p.qlstBxFrom.SelectedIndex = 1
+                                                       p.qbttnAdd.PerformClick()
+                                                       p.tlStrpBttnReturn.PerformClick()
+                                                   End Sub)
+                 f.ucEmpType.btnPayCodeSelections.PerformClick()
+                 Assert.Equal("Classified (02)", shown)
+                 Assert.Equal("02", f.ucEmpType.GetValues(False)(0))
+                 f.tsmSortByCode.PerformClick()
+                 Assert.Equal("01 - Alder Unified", f.cmbDistrict.Text)
+                 Assert.Equal("02", f.ucEmpType.GetValues(False)(0))
+                 f.cmbTerminated.SelectedIndex = 2
+                 f.tsbPerformSearch.PerformClick()
+                 Assert.Equal({"CHEN, LINDA R"}, Listed())
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job5_CopyEmployeesFromAListAndTheGridImportStatus()
+        OnUi(Sub()
+                 ResetMain()
+                 MainForm.RecentlyViewedEmployeesListMgr.ClearEmployee()
+                 Quick(0, "ADAMS")
+                 Quick(0, "BAKER")
+                 Quick(0, "DIAZ")
+                 WhenShown(Of dlgCopyEmployeesFromListToGrid)(Sub(d)
+                                                                  d.chkAddToGrid.Checked = True
+                                                                  d.tsbReturnSelected.PerformClick()
+                                                              End Sub)
+                 MainForm.mnuEmployeeFromRecent.PerformClick()
+                 Assert.Equal({"ADAMS, MARY L", "BAKER, JOHN", "DIAZ, ROBERT"}, Listed().OrderBy(Function(n) n).ToArray())
+
+                 Dim lines As String() = Nothing
+                 AnswerInput("01900000001, 01-900-00-0002, 12345, 01999999999, 02900000005")
+                 WhenShown(Of dlgImportErrors)(Sub(d)
+                                                   lines = {d.lblInfo_0.Text, d.lblInfo_1.Text, d.lblInfo_2.Text, d.lblInfo.Text}
+                                                   d.btnOK.PerformClick()
+                                               End Sub)
+                 MainForm.mnuEmployeeLoadIDs.PerformClick()
+                 Assert.Equal({"2 employees are already in the search grid.", "2 Employee ID values are invalid.",
+                               "No Inaccessible employees detected.", "1 of 5 requested employees was loaded."}, lines)
+                 Assert.Contains("EVANS, PAUL J", Listed())
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job6_SearchHelpAndPreviousNames()
+        OnUi(Sub()
+                 ResetMain()
+                 Dim help As String = Nothing
+                 WhenShown(Of frmEmpSearchHelp)(Sub(h)
+                                                    help = h.TeltanorPanel1.Controls.OfType(Of TextBox)().First().Text
+                                                    h.Close()
+                                                End Sub)
+                 MainForm.mnuHelpSearch.PerformClick()
+                 Assert.Contains("press Perform Search (F3)", help)
+                 Quick(0, "ADAMS")
+                 Dim names As String() = Nothing
+                 WhenShown(Of frmPrevNames)(Sub(p)
+                                                names = p.grdMain.Rows.Cast(Of DataGridViewRow)().Select(Function(r) Trim(CStr(r.Cells("LastName").Value)) & " " & Trim(CStr(r.Cells("FirstName").Value))).ToArray()
+                                                p.Close()
+                                            End Sub)
+                 MainForm.mnuEmployeePrevNames.PerformClick()
+                 Assert.Equal({"LOPEZ MARY"}, names)
+             End Sub)
+    End Sub
+
+    ' The server filters on the advanced spec's criteria: code operators, date ranges, ACA class, terminated flag.
+    <Fact>
+    Public Sub SpecCriteriaFilterTheEmployees()
+        OnUi(Sub()
+                 Dim find = Function(setUp As Action(Of Employee.EMPLOYEE_SEARCH_SPEC_EX)) As String()
+                                Dim spec As New Employee.EMPLOYEE_SEARCH_SPEC_EX With {.SearchType = Employee.EMP_SEARCH_TYPE.Advanced, .District = "01", .Value = "*",
+                                    .SearchCategory = Employee.EMP_SEARCH_CATEGORY.SearchByLastName, .TermFlag = Employee.EMP_TERM_FLAG.Both, .FiscalYear = "26"}
+                                setUp(spec)
+                                Dim found = Employee.Search(Global.FenvaZo.EntryPoint._MySocketProxy, spec)
+                                Return If(found, {}).Select(Function(e) Trim(e.LName)).ToArray()
+                            End Function
+                 Assert.Equal({"CHEN"}, find(Sub(s)
+                                                 s.EmpTypeOperator = Employee.EMPLOYEE_SEARCH_SPEC_EX.SearchOperator.NE
+                                                 s.EmpTypes(0) = "01"
+                                             End Sub))
+                 Assert.Equal({"ADAMS", "BAKER"}, find(Sub(s)
+                                                           s.HireDateStart = "01/01/2015"
+                                                           s.HireDateEnd = "12/31/2019"
+                                                       End Sub))
+                 Assert.Equal({"ADAMS", "BAKER", "CHEN"}, find(Sub(s)
+                                                                   s.ACAFieldFrom = "1"
+                                                                   s.ACAFieldTo = "2"
+                                                               End Sub))
+                 Assert.Equal({"CHEN"}, find(Sub(s) s.TermFlag = Employee.EMP_TERM_FLAG.TerminatedOnly))
+                 Assert.Equal({"ADAMS", "BAKER", "DIAZ"}, find(Sub(s) s.TermFlag = Employee.EMP_TERM_FLAG.ActiveOnly))
+             End Sub)
+    End Sub
+
+    ' A saved search's text reads back to the same spec; saving keeps the named searches in the first slots.
+    <Fact>
+    Public Sub SavedSearchRoundTrip()
+        OnUi(Sub()
+                 Dim spec As New Employee.EMPLOYEE_SEARCH_SPEC_EX With {.SearchType = Employee.EMP_SEARCH_TYPE.Advanced, .District = "02", .Value = "EV",
+                     .TermFlag = Employee.EMP_TERM_FLAG.TerminatedOnly, .HireDateStart = "03/01/2012", .ACAFieldFrom = "0001", .ACAAssignment = "2",
+                     .BUOperator = Employee.EMPLOYEE_SEARCH_SPEC_EX.SearchOperator.IB}
+                 spec.BU(0) = "01" : spec.BU(1) = "03"
+                 Dim text As String = spec.ToString(False)
+                 Dim back = Employee.EMPLOYEE_SEARCH_SPEC_EX.fromString(text)
+                 Assert.Equal(text, back.ToString(False))
+                 Assert.Equal({"02", "EV", "03/01/2012", "0001", "2"}, {back.District, Trim(back.Value), back.HireDateStart, back.ACAFieldFrom, back.ACAAssignment})
+                 Assert.Equal(Employee.EMPLOYEE_SEARCH_SPEC_EX.SearchOperator.IB, back.BUOperator)
+
+                 modGlobal.SettingsAdvancedSearch1XName = Nothing
+                 modGlobal.SettingsAdvancedSearch2XName = "Evans"
+                 modGlobal.SettingsAdvancedSearch2XValue = text
+                 MainForm.SaveAdvancedSearchesX()
+                 Assert.Equal("Evans", TELTANORSystem.TELTANORNetBase.QSSXDSProxy.SettingValue("GENERAL", "ADVSEARCHNAMx1", ""))
+                 Assert.Equal(text, Global.FenvaZo.EntryPoint._MyLargeStringSaver.RetrieveLargeStringSetting("GENERAL", "ADVSEARCHVAx1", Nothing))
+                 modGlobal.SettingsAdvancedSearch1XName = Nothing
+                 MainForm.SaveAdvancedSearchesX()
+             End Sub)
+    End Sub
+
+    ' Employee IDs loaded into the list: malformed or unknown ones are invalid, listed or repeated ones
+    ' duplicates, those of a district the user may not open inaccessible; the rest are added.
+    <Fact>
+    Public Sub ImportStatusCounts()
+        OnUi(Sub()
+                 ResetMain()
+                 Quick(0, "ADAMS")
+                 Dim st = MainForm.LoadEmployeeIDs({"01900000001", "01-900-00-0002", "010900000002", "1234", "01-9A0000003", "01999999999", "03900000009", "02900000006"})
+                 Assert.Equal({8, 2, 2, 3, 1}, {st.TotalRequested, st.TotalImported, st.DuplicateCount, st.InvalidDiSSNCount, st.InAccessibleCount})
+                 Assert.Equal({"1234", "01-9A0000003", "01999999999"}, st.InvalidDiSSNDataTable.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+                 Assert.Equal("03900000009", st.InAccessibleDataTable.Rows(0)(0))
+                 Assert.Equal({"ADAMS, MARY L", "BAKER, JOHN", "FOSTER, ANN"}, Listed().OrderBy(Function(n) n).ToArray())
+             End Sub)
+    End Sub
+
+    ' Changed constraints search again as the refresh options say; the options are kept on the server.
+    <Fact>
+    Public Sub RefreshOptionsDecideWhetherTheListIsSearchedAgain()
+        OnUi(Sub()
+                 ResetMain()
+                 Dim setUpto = Sub(n As Integer)
+                                   WhenShown(Of dlgSearchRefreshOptions)(Sub(d)
+                                                                             d.rbUpto.Checked = True
+                                                                             d.txtUpto.Text = n.ToString
+                                                                             d.OK_Button.PerformClick()
+                                                                         End Sub)
+                                   MainForm.mnuEmployeeRefreshOptions.PerformClick()
+                               End Sub
+                 setUpto(2)
+                 Assert.Equal(3, Quick(0, "*").Length)
+                 MainForm.chkTerminated.Checked = True
+                 Assert.Equal(3, Listed().Length)
+                 setUpto(5)
+                 MainForm.chkTerminated.Checked = False
+                 MainForm.chkTerminated.Checked = True
+                 Assert.Equal(4, Listed().Length)
+                 Dim length As Integer = CInt(TELTANORSystem.TELTANORNetBase.QSSXDSProxy.SettingValue("GENERAL", "SEARCHFLDLEN", "0"))
+                 Assert.Equal(length, New SerializedObjectSaver(Global.FenvaZo.EntryPoint._MySocketProxy).RetrieveSerializedObject("SEARCHFLD", length).Length)
+                 MainForm.chkTerminated.Checked = False
+             End Sub)
+    End Sub
+
+End Class
