@@ -68,7 +68,7 @@ Public Class frmJobScript
   End Sub
 #End Region
 #Region "RichText1 Methods and Event Handlers"
-  Private Sub RichTextBox1_LinkClicked(sender As Object, e As LinkClickedEventArgs)
+  Private Sub RichTextBox1_LinkClicked(sender As Object, e As LinkClickedEventArgs) Handles RichTextBox1.LinkClicked
     If Not String.IsNullOrEmpty(e.LinkText) Then
       Dim sLink As String = ""
       Try

@@ -1,5 +1,5 @@
 Partial Class frmOP11
-    Inherits TELTANORSystem.GUI.VirtualReportForm
+    Inherits TELTANORSystem.TELTANORNetBase.VirtualReportForm
 
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents tsmFile As System.Windows.Forms.ToolStripMenuItem

@@ -8,7 +8,7 @@ Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 Imports TELTANORSystem.TELTANORNetBase.EnumHelper
 Imports TELTANORSystem.GUI
 Partial Public Class frmOP11
-    Inherits TELTANORNetShared.VirtualReportForm
+    Inherits TELTANORNetBase.VirtualReportForm
 
 #Region "Variable Declarations"
     Private _emptypecdt As New DataTable(GetType(TELTANORSystem.Databases.PERPAY.M_EMP_TYPE).Name & "_c")
@@ -19,14 +19,15 @@ Partial Public Class frmOP11
     Private _currFY As String = UserYear
 #End Region
 #Region "Properties"
-    Public Property ControlsRepresentingDistDepedentFiles() As Control()
-    Public Property SelectedDist As String
-    Public Property EmployeeTypesDictionaryCurr() As New Dictionary(Of String, TELTANORSystem.TELTANORNetBase.IMasterfileRetriever)
-    Public Property BargainingUnitsDictionaryCurr() As New Dictionary(Of String, TELTANORSystem.TELTANORNetBase.IMasterfileRetriever)
-    Public Property SortMode As frmEmployeeAdvancedSearchEx.MasterfileSortMode
-    Public Property Bargunitcdt As DataTable
-    Public Property Emptypecdt As DataTable
-    Public Property Paycodecdt As DataTable
+    ' Duplicates of the full properties in frmOP11.3.vb (their fields in frmOP11.vb / above): kept out.
+    'Public Property ControlsRepresentingDistDepedentFiles() As Control()
+    'Public Property SelectedDist As String
+    'Public Property EmployeeTypesDictionaryCurr() As New Dictionary(Of String, TELTANORSystem.TELTANORNetBase.IMasterfileRetriever)
+    'Public Property BargainingUnitsDictionaryCurr() As New Dictionary(Of String, TELTANORSystem.TELTANORNetBase.IMasterfileRetriever)
+    'Public Property SortMode As frmEmployeeAdvancedSearchEx.MasterfileSortMode
+    'Public Property Bargunitcdt As DataTable
+    'Public Property Emptypecdt As DataTable
+    'Public Property Paycodecdt As DataTable
 #End Region
 #Region "Methods"
     Public Sub New(caller As Object, referenceNode As LinkNode, reportReq As ReportRequest)

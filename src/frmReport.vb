@@ -232,6 +232,7 @@ Public Class frmReport
         Select Case _ReportSelection
             Case Else
         End Select
+        strDesc = Description()
         ' Paired with the call in FormClosed, which passes True.
         WindowMenu_Add(Me, strDesc, False)
     End Sub
@@ -316,6 +317,7 @@ Public Class frmReport
         AddHandler _SCBJobMenu.NotifyServerTimeout, AddressOf HandleTimeout
 
         DisplayMsg("Sending Request ...")
+        __LastLinkNodeText = strDesc : __LastJobTime = Now
         socProxy.SendCommand(New ServerCommandInfo(socProxy.TaskInfo, menu, numm, _
                 "00", "Y", MenuEntry))
 

@@ -71,7 +71,7 @@ Namespace TELTANORSystem.TELTANORNetBase
                 Dim m = reply.Messages(i)
                 Dim mh As New MessageHeaderNET With {
                     .strTask_App = req.App, .strTask_Module = req.Module, .strTask_Task = req.Task,
-                    .strCmd = req.Cmd, .strOption = req.Option, .strStatus = m.Status,
+                    .strCmd = req.Cmd, .strOption = If(m.Option, req.Option), .strStatus = m.Status,
                     .strRec_Size = m.RecSize.ToString("0000"), .strNum_Recs = m.NumRecs.ToString("0000")}
                 MyCallBack.ProcessMessage(Me, mh, m.Info, New ServerRequestStatus With {
                     .Status = m.Status, .Complete = (i = reply.Messages.Count - 1), .MessageNumber = i + 1})

@@ -11,11 +11,17 @@ Namespace TELTANORSystem.StandIn
     Public Class ServerReply
         Public Class Msg
             Public Status As String, Info As String, RecSize As Integer, NumRecs As Integer
+            Public [Option] As String   ' Nothing: the header echoes the request's option
         End Class
         Public ReadOnly Messages As New List(Of Msg)
 
         Public Sub Message(status As String, info As String, recSize As Integer, numRecs As Integer)
             Messages.Add(New Msg With {.Status = status, .Info = If(info, ""), .RecSize = recSize, .NumRecs = numRecs})
+        End Sub
+        ' A message whose header carries another option than the request's (the job menu's 03/00 job number).
+        Public Sub MessageAs(opt As String, status As String, info As String, recSize As Integer, numRecs As Integer)
+            Message(status, info, recSize, numRecs)
+            Messages.Last().Option = opt
         End Sub
         Public Sub Data(info As String, recSize As Integer, numRecs As Integer)
             Message("02", info, recSize, numRecs)
@@ -50,6 +56,7 @@ Namespace TELTANORSystem.StandIn
             CodeRoutes.RegisterRoutes()
             ProsetRoutes.RegisterRoutes()
             EmployeeRoutes.RegisterRoutes()
+            JobRoutes.RegisterRoutes()
         End Sub
 
         Private Shared Function Key(app As String, [module] As String, cmd As String, opt As String) As String
