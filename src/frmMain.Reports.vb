@@ -3,26 +3,18 @@ Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 
 ''' <summary>
 ''' The report part of the main window: the user's saved employee lists that the report screens
-''' offer, and the opening of the report screens from the module tree.
+''' offer (_EmployeeList), and the opening of the generic report window from the module tree.
 ''' </summary>
 Partial Public Class frmMain
 
-    Private _EmployeeLists As List(Of Employee.EMPLOYEE_LIST)
     Private _EmployeeListsReceived As Boolean
 
     ''' <summary>
-    ''' The user's saved employee lists (HRE/HRELST 01/01, 80-character EMPLOYEE_LIST records), read
-    ''' from the server the first time they are asked for.
+    ''' The user's saved employee lists (HRE/HRELST 01/01, 80-character EMPLOYEE_LIST records) go
+    ''' into _EmployeeList when the window loads.
     ''' </summary>
-    Friend ReadOnly Property _EmployeeList() As List(Of Employee.EMPLOYEE_LIST)
-        Get
-            If _EmployeeLists Is Nothing Then LoadEmployeeLists()
-            Return _EmployeeLists
-        End Get
-    End Property
-
-    Private Sub LoadEmployeeLists()
-        _EmployeeLists = New List(Of Employee.EMPLOYEE_LIST)
+    Private Sub frmMain_LoadEmployeeLists(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        _EmployeeList = New Employee.EMPLOYEE_LIST() {}
         _EmployeeListsReceived = False
         _SCB.Caching = MySocketCallBack.CACHING_MODE.CACHE_RECORDS
         _SCB.ResetRecords()
@@ -41,9 +33,7 @@ Partial Public Class frmMain
         If MH.strStatus = "03" Then
             Dim recs() As String = SplitRecords(_SCB.Records, Employee.EMPLOYEE_LIST.BUFFERSIZE)
             If recs IsNot Nothing Then
-                For Each rec As String In recs
-                    _EmployeeLists.Add(Employee.EMPLOYEE_LIST.FromString(rec))
-                Next
+                _EmployeeList = Array.ConvertAll(recs, Function(rec) Employee.EMPLOYEE_LIST.FromString(rec))
             End If
         End If
         _EmployeeListsReceived = True

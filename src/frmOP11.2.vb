@@ -276,7 +276,7 @@ Partial Public Class frmOP11
                 ' Disabling also clears the field, so no district-specific code stays selected
                 ' under "ALL".
                 If enable = False Then
-                    Call ctl.ClearField()
+                    Call CObj(ctl).ClearField()
                 End If
                 ctl.Enabled = enable
             End If

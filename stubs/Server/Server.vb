@@ -57,6 +57,7 @@ Namespace TELTANORSystem.StandIn
             ProsetRoutes.RegisterRoutes()
             EmployeeRoutes.RegisterRoutes()
             JobRoutes.RegisterRoutes()
+            SearchRoutes.RegisterRoutes()
         End Sub
 
         Private Shared Function Key(app As String, [module] As String, cmd As String, opt As String) As String
