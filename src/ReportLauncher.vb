@@ -29,7 +29,7 @@ Public Class ReportLauncher
         response.IsOK = launcher.SubmitJob(record, If(title = "", Split(stream, ".!")(0), title)) AndAlso launcher.GetJobNumber <> ""
         response.JobNumber = launcher.GetJobNumber
         response.JobScriptInfo = launcher.GetJobScriptLines
-        response.Message = Trim(launcher.GetReportMessage & " " & launcher.GetErrorDescription)
+        response.Message = Trim(Trim(launcher.GetReportMessage) & " " & launcher.GetErrorDescription)
         If response.Message = "" Then response.Message = launcher.GetStatusMessage
         EntryPoint.__LastStreamFile = stream
         EntryPoint.CheckJobComplete()

@@ -13,6 +13,11 @@ Namespace TELTANORSystem.StandIn
             {"T95060ST", {({"TITLE", 30, 1}), ({"IGNOREBEFORE", 10, 1}), ({"LASTPAID", 1, 1}), ({"PAYROLL", 1, 1}), ({"BENEFITS", 1, 1}),
                           ({"CLASS", 9, 10}), ({"BU", 2, 10}), ({"EMPTYPE", 2, 10}), ({"PAYCODE", 2, 10}), ({"EMPLIST", 8, 1}), ({"EMPID", 9, 20})}}}
 
+        ' The fields a stream cannot run without (name, what the user sees).
+        Private Shared ReadOnly Required As New Dictionary(Of String, String(,))(StringComparer.OrdinalIgnoreCase) From {
+            {"T95070ST", {{"FORMAT", "Report format"}, {"EXTRACT", "Extract"}}},
+            {"T95050ST", {{"FORMAT", "Report format"}, {"EXTRACT", "Extract"}, {"FORMFLAG", "Form flag"}}}}
+
         Public Shared Sub RegisterRoutes()
             Server.Register("QCC", "QJS", "03", "01", AddressOf MenuJob)
             Server.Register("HRE", "HRXSUB", "04", "01", AddressOf StreamJob)
@@ -84,6 +89,13 @@ Namespace TELTANORSystem.StandIn
                 Next
             Else
                 vars.Add(New KeyValuePair(Of String, String)("PARMS", m.Substring(pos).TrimEnd()))
+            End If
+            Dim req As String(,) = Nothing
+            If Required.TryGetValue(name, req) Then
+                For i = 0 To req.GetUpperBound(0)
+                    Dim k = req(i, 0)
+                    If vars.First(Function(v) v.Key = k).Value.Trim() = "" Then r.Fail(req(i, 1) & " is required for " & name & ".") : Return
+                Next
             End If
             Dim num = NewJob(q, stream)
             r.Records(Script(num, q, name, vars), LINE)
