@@ -8,6 +8,8 @@ Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 
 #End Region
 
+' Serializable: the recently viewed employees are kept in the .rve file (RecentlyViewedEmployeesManager).
+<Serializable()>
 Partial Public Class Employee
     Inherits Person
     Implements System.Collections.Generic.IComparer(Of Person), System.ICloneable

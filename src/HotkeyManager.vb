@@ -197,6 +197,8 @@ Public Class HotkeyManager
             Dim item As New System.Windows.Forms.ToolStripMenuItem(theDictValue.Key.ToString, Nothing, theMenuHandler, CType(theDictValue.Value.KeyValue, System.Windows.Forms.Keys))
             item.Tag = theDictValue.Value.Tag
             item.Text = CType(item.Tag, LinkNode).Text
+            ' Mono's ToolStripMenuItem constructor drops the shortcut argument: set it again before the item is added.
+            item.ShortcutKeys = CType(theDictValue.Value.KeyValue, System.Windows.Forms.Keys)
 
             CType(_HotKeyToolStripItem, System.Windows.Forms.ToolStripMenuItem).DropDownItems.Add(item)
 

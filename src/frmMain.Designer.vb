@@ -106,6 +106,16 @@ Partial Class frmMain
         Me.mnuRecentJobs.Name = "mnuRecentJobs"
         Me.mnuRecentJobs.Text = "Recently Submitted Jobs [Empty]"
         '
+        'mnuToolsPreferences, mnuToolsXMLParser: the preference dialogs and the IRS error-file review
+        '
+        Me.mnuToolsPreferences = New System.Windows.Forms.ToolStripMenuItem("&Preferences")
+        Me.mnuPrefTreeColors = New System.Windows.Forms.ToolStripMenuItem("Main &Tree Colors...")
+        Me.mnuPrefGridSettings = New System.Windows.Forms.ToolStripMenuItem("Search &Grid Settings...")
+        Me.mnuPrefRecentlyViewed = New System.Windows.Forms.ToolStripMenuItem("&Recently Viewed Employees...")
+        Me.mnuToolsXMLParser = New System.Windows.Forms.ToolStripMenuItem("Review IRS Transmission &Errors...")
+        Me.mnuToolsPreferences.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuPrefTreeColors, Me.mnuPrefGridSettings, Me.mnuPrefRecentlyViewed})
+        Me.mnuTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuToolsPreferences, Me.mnuToolsXMLParser})
+        '
         'mnuWindow
         '
         Me.mnuWindow.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuEmployeeWindows, Me.mnuNonEmployeeWindows})
@@ -255,6 +265,11 @@ Partial Class frmMain
     Friend WithEvents mnuTools As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuToolsHotKey As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuRecentJobs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolsPreferences As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPrefTreeColors As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPrefGridSettings As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPrefRecentlyViewed As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolsXMLParser As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuWindow As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuEmployeeWindows As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuNonEmployeeWindows As System.Windows.Forms.ToolStripMenuItem

@@ -91,6 +91,7 @@ Public Class frmXMLParser
             ' tree is built.
             If xr.ReadToDescendant("TransmitterErrorDetailGrp") Then
                 Do
+                    Dim groupDepth As Integer = xr.Depth
 
                     Try
                         ' Steps into the group so that xr.Name is the first child element. A first
@@ -242,8 +243,12 @@ Public Class frmXMLParser
                         MsgBox(ex.ToString)
                     End Try
 
+                    ' Later error details of a group are skipped: ReadToNextSibling has to start at the group's level.
+                    Do While xr.Depth > groupDepth AndAlso xr.Read() : Loop
                 Loop Until (Not xr.ReadToNextSibling("TransmitterErrorDetailGrp"))
 
+            Else
+                MsgBox("The file holds no IRS transmission error details (TransmitterErrorDetailGrp).", MsgBoxStyle.Exclamation, Me.Text)
             End If
 
             xr.Close()
@@ -334,18 +339,22 @@ Public Class frmXMLParser
                 Dim dataView1 As New DataView(ErrorData, rowFilter, "RecordID", DataViewRowState.CurrentRows)
                 _GridBindingSource = New BindingSource()
                 _GridBindingSource.DataSource = dataView1
+                ' Mono's BindingSource drops the view's RowFilter when it takes the view: give it the filter too.
+                _GridBindingSource.Filter = rowFilter
                 grdMain.DataSource = _GridBindingSource
             ElseIf Mid(selText, 1, 17) = "Submission Errors" Then
                 Dim rowFilter As String = "SubmissionID= '" & e.Node.Parent.Tag.ToString & "' AND RecordID='' AND ErrorCode<>''"
                 Dim dataView1 As New DataView(ErrorData, rowFilter, "RecordID", DataViewRowState.CurrentRows)
                 _GridBindingSource = New BindingSource()
                 _GridBindingSource.DataSource = dataView1
+                _GridBindingSource.Filter = rowFilter
                 grdMain.DataSource = _GridBindingSource
             ElseIf Mid(selText, 1, 11) = "Form Errors" Then
                 Dim rowFilter As String = "SubmissionID= '" & e.Node.Parent.Tag.ToString & "' AND RecordID<>''"
                 Dim dataView1 As New DataView(ErrorData, rowFilter, "RecordID", DataViewRowState.CurrentRows)
                 _GridBindingSource = New BindingSource()
                 _GridBindingSource.DataSource = dataView1
+                _GridBindingSource.Filter = rowFilter
                 grdMain.DataSource = _GridBindingSource
             ElseIf Mid(selText, 1, 10) = "Receipt ID" Then
                 ' The top node shows every row unfiltered, including the receipt-level status
@@ -358,12 +367,14 @@ Public Class frmXMLParser
                 Dim dataView1 As New DataView(ErrorData, rowFilter, "RecordID", DataViewRowState.CurrentRows)
                 _GridBindingSource = New BindingSource()
                 _GridBindingSource.DataSource = dataView1
+                _GridBindingSource.Filter = rowFilter
                 grdMain.DataSource = _GridBindingSource
             ElseIf Mid(selText, 1, 15) = "All Form Errors" Then
                 Dim rowFilter As String = "RecordID<>''"
                 Dim dataView1 As New DataView(ErrorData, rowFilter, "RecordID", DataViewRowState.CurrentRows)
                 _GridBindingSource = New BindingSource()
                 _GridBindingSource.DataSource = dataView1
+                _GridBindingSource.Filter = rowFilter
                 grdMain.DataSource = _GridBindingSource
             End If
 
@@ -696,6 +707,17 @@ Public Class frmXMLParser
             _DistrictDataLoaded = True
         Catch ex As Exception
 
+        End Try
+    End Sub
+
+    Private Sub tsmPrintScreen_Click(sender As Object, e As EventArgs) Handles tsmPrintScreen.Click, tsbPrintScreen.Click
+        If Me.Cursor = Cursors.WaitCursor Then Exit Sub
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            TELTANORFormPrinter.PrintForm(Me, True, True)
+        Catch ex As Exception
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 End Class

@@ -31,7 +31,7 @@ Namespace TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
     End Structure
 
     ' A phone number: area code (3), number (7) and extension.
-    Public Structure PHONENUMBER
+    <Serializable> Public Structure PHONENUMBER
         Public AreaCode As String
         Public Number As String
         Public Extension As String
@@ -59,18 +59,18 @@ Namespace TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
         End Function
     End Structure
 
-    Public Structure PHONEINFO
+    <Serializable> Public Structure PHONEINFO
         Public Number As PHONENUMBER
         Public PhoneType As String
     End Structure
 
-    Public Structure ADDRESSINFO
+    <Serializable> Public Structure ADDRESSINFO
         Public Line1 As String
         Public City As String
         Public ZIP As String
     End Structure
 
-    Public Structure CONTACTINFO
+    <Serializable> Public Structure CONTACTINFO
         Public ADDRESS As ADDRESSINFO
         Public HomeEmail As String
         Public WorkEmail As String

@@ -15,7 +15,7 @@ Namespace TELTANORSystem.Databases
         End Sub
     End Class
 
-    Public MustInherit Class FixedRecord(Of T As {FixedRecord(Of T), New})
+    <Serializable> Public MustInherit Class FixedRecord(Of T As {FixedRecord(Of T), New})
         Implements TELTANORNetBase.IMasterfileRetriever
 
         Private Class Slot

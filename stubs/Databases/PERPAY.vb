@@ -178,7 +178,7 @@ Namespace TELTANORSystem.Databases.PERPAY
     End Class
 
     <Layout("DiSsn:2 Ssn:9 EmpNo:6 Appel:4 LastName:30 FirstName:30 MidInit:1 PrefName:30 Street:30 City:20 State:2 ZipCode:10 RestrictAddr:1 InetEmailHome:50 InetEmailWork:50 AreaCode:3 PhoneNo:7 PhoneType:1 RestrictPhone:1 WorkAreaCode:3 WorkPhoneNo:7 WorkPhoneExt:5 WorkPhoneType:1 HireDate:8 RehireDate:8 OrigHireDate:8 BirthDate:8 LongBaseDate:8 AnnBaseDate:8 TrNo:2 TermDate:8 OkToPay:1 EligibleForRehire:1 SeidFlag:1 Seid:10 EvalDueDate:8 FingerprintDate:8 FingerprintFlag:1 SenDate:8 PrevSenDate:8 MiscDate:8 EmpType:2 Group:2 Sex:1 I9BStat:1 I9CStat:1 BuNo:2 Ethnic:2 RaceEthnic:2 Race:3 HispanicLatino:1 RcNo:2 Handicapped:1 Fringe:1 Veteran:1 NoDependents:2 LoyaltyOath:1")>
-    Public Class PER_PAY : Inherits FixedRecord(Of PER_PAY)
+    <Serializable> Public Class PER_PAY : Inherits FixedRecord(Of PER_PAY)
         Public Sub New() : End Sub
         Public Sub New(data As String)
             Parse(data)
@@ -201,7 +201,7 @@ Namespace TELTANORSystem.Databases.PERPAY
     End Class
 
     <Layout("Street:30 City:20 State:2 ZipCode:10 AddtlAreaCode:3 AddtlPhoneNo:7 Rffu:1 CitCountry:2 LcLangCode:2x3")>
-    Public Class M_EMP_PP_EX : Inherits FixedRecord(Of M_EMP_PP_EX)
+    <Serializable> Public Class M_EMP_PP_EX : Inherits FixedRecord(Of M_EMP_PP_EX)
         Public Sub New() : End Sub
         Public Sub New(data As String)
             Parse(data)
@@ -212,7 +212,7 @@ Namespace TELTANORSystem.Databases.PERPAY
     End Class
 
     <Layout("ImmunizeCodes:4x5 ImmuDates:8x5")>
-    Public Class M_EMP_EMER_DATA : Inherits FixedRecord(Of M_EMP_EMER_DATA)
+    <Serializable> Public Class M_EMP_EMER_DATA : Inherits FixedRecord(Of M_EMP_EMER_DATA)
         Public Sub New() : End Sub
         Public Sub New(data As String)
             Parse(data)

@@ -1,0 +1,262 @@
+' Preferences, hot keys, recently viewed employees, grid settings and the IRS error-file review, each
+' opened from frmMain as a user does; then the rules they rest on (hot-key validation, the error-file parse).
+Imports System.Reflection
+Imports TELTANORSystem.TELTANORNetBase
+
+Public Class PreferencesTests
+
+    ' The program's dialogs are modal: the user's part runs from a timer on the UI thread once a
+    ' matching form shows. A failure there closes the form and fails the test afterwards.
+    Private Shared _failure As Exception
+
+    Private Shared Sub WhenShown(match As Func(Of Form, Boolean), action As Action(Of Form))
+        Dim t As New Timer With {.Interval = 20}
+        AddHandler t.Tick, Sub()
+                               Dim f = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso match(x))
+                               If f Is Nothing Then Return
+                               t.Stop()
+                               Try
+                                   action(f)
+                               Catch ex As Exception
+                                   _failure = ex
+                                   f.Close()
+                               End Try
+                           End Sub
+        t.Start()
+    End Sub
+
+    Private Shared Sub WhenShown(Of T As Form)(action As Action(Of T))
+        WhenShown(Function(f) TypeOf f Is T, Sub(f) action(CType(f, T)))
+    End Sub
+
+    ' The user's pick in the colour dialog that the next click opens.
+    Private Shared Sub ChooseColor(dialog As ColorDialog, c As Color)
+        WhenShown(Function(f) f.GetType().Name = "DialogForm", Sub(f)
+                                                                  dialog.Color = c
+                                                                  f.DialogResult = DialogResult.OK
+                                                              End Sub)
+    End Sub
+
+    Private Shared Sub Ui(action As Action)
+        _failure = Nothing
+        OnUi(action)
+        If _failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(_failure).Throw()
+    End Sub
+
+    Private Shared Function Setting(key As String) As String
+        Return QSSXDSProxy.SettingValue("GENERAL", key, "")
+    End Function
+
+    Private Shared Sub SelectNode(masterFileID As String)
+        MainForm.treeMain.SelectedNode = AllNodes(MainForm.treeMain.Nodes).First(Function(n) CType(n.Tag, LinkNode).MasterFileID = masterFileID)
+    End Sub
+
+    Private Shared Function AllNodes(nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
+    End Function
+
+    Private Shared Function OpenForms(Of T As Form)() As List(Of T)
+        Return Application.OpenForms.OfType(Of T)().ToList()
+    End Function
+
+    ' A key press as the main window's menus receive it.
+    Private Shared Function PressKey(k As Keys) As Boolean
+        Dim args As Object() = {Message.Create(MainForm.Handle, &H100, New IntPtr(k And Keys.KeyCode), IntPtr.Zero), k}
+        Return CBool(GetType(Form).GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(MainForm, args))
+    End Function
+
+    <Fact>
+    Public Sub TreeColoursShowAreKeptAndDefaultRestoresThem()
+        Ui(Sub()
+               WhenShown(Of frmPreferences)(Sub(p)
+                                                ChooseColor(p.ColorDialog1, Color.Navy)
+                                                p.btnMainTreeForeColor.PerformClick()
+                                                ChooseColor(p.ColorDialog1, Color.LightYellow)
+                                                p.btnMainTreeBackColor.PerformClick()
+                                                p.chkMainTreeBold.Checked = False
+                                                p.btnOK.PerformClick()
+                                            End Sub)
+               MainForm.mnuPrefTreeColors.PerformClick()
+           End Sub)
+        OnUi(Sub()
+                 Assert.Equal(Color.Navy.ToArgb(), MainForm.treeMain.ForeColor.ToArgb())
+                 Assert.Equal(Color.LightYellow.ToArgb(), MainForm.treeMain.BackColor.ToArgb())
+                 Assert.False(MainForm.treeMain.Font.Bold)
+                 Assert.Equal({Color.Navy.ToArgb().ToString(), Color.LightYellow.ToArgb().ToString(), "False"},
+                              {Setting("MainTreeForeColor"), Setting("MainTreeBackColor"), Setting("MainTreeBold")})
+             End Sub)
+        Ui(Sub()
+               WhenShown(Of frmPreferences)(Sub(p)
+                                                p.btnDefault.PerformClick()
+                                                p.btnOK.PerformClick()
+                                            End Sub)
+               MainForm.mnuPrefTreeColors.PerformClick()
+           End Sub)
+        OnUi(Sub()
+                 Assert.Equal({Color.Black.ToArgb(), Color.White.ToArgb()}, {MainForm.treeMain.ForeColor.ToArgb(), MainForm.treeMain.BackColor.ToArgb()})
+                 Assert.True(MainForm.treeMain.Font.Bold)
+                 Assert.Equal("True", Setting("MainTreeBold"))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HotKeyOpensItsScreenIsKeptAndATakenKeyIsRefused()
+        Ui(Sub()
+               SelectNode("XMLP")
+               WhenShown(Of frmHotKeySetting)(Sub(h)
+                                                  h.chkCtrl.Checked = True
+                                                  h.cmbKeys.SelectedIndex = 3     ' D3
+                                                  h.btnOK.PerformClick()
+                                              End Sub)
+               MainForm.mnuToolsHotKey.PerformClick()
+               OpenForms(Of frmXMLParser)().ForEach(Sub(f) f.Close())
+               Assert.True(PressKey(Keys.Control Or Keys.D3))
+               Assert.Single(OpenForms(Of frmXMLParser)())
+               OpenForms(Of frmXMLParser)().ForEach(Sub(f) f.Close())
+               Dim saved = HotkeyManager.DeserializeHKM(MainForm.Name)
+               Assert.Equal("XMLP", CType(saved.UserDefinedHotKeys((Keys.Control Or Keys.D3).ToString()).Tag, LinkNode).MasterFileID)
+
+               SelectNode("OP06")
+               WhenShown(Of frmHotKeySetting)(Sub(h)
+                                                  h.chkCtrl.Checked = True
+                                                  h.cmbKeys.SelectedIndex = 3
+                                                  h.btnOK.PerformClick()
+                                                  h.btnCancel.PerformClick()
+                                              End Sub)
+               MainForm.mnuToolsHotKey.PerformClick()
+           End Sub)
+        Assert.Equal("This Hotkey has already been assigned to " & vbNewLine & "Review IRS Transmission Errors." & vbNewLine & "Please select a different combination.", Messages.Last())
+    End Sub
+
+    <Fact>
+    Public Sub RecentlyViewedEmployeesKeepTheSetNumberAcrossARestartWhenAsked()
+        Dim setUp = Sub(count As String, keep As Boolean)
+                        MainForm.mnuPrefRecentlyViewed.PerformClick()
+                        Dim r = OpenForms(Of frmRecentlyUsedSetting)().Last()
+                        r.txtNoOfEntries.Text = count
+                        r.chkSaveHistoryList.Checked = keep
+                        r.btnOK.PerformClick()
+                    End Sub
+        Dim restart = Function()
+                          MainForm.SaveRecentlyViewedEmployees()
+                          _RecentlyViewedEmployeesMgr.ClearEmployee()
+                          MainForm.LoadRecentlyViewedEmployees()
+                          Return _RecentlyViewedEmployeesMgr.SubQueue.Select(Function(e) e.LastName).ToArray()
+                      End Function
+        Ui(Sub()
+               setUp("2", True)
+               _RecentlyViewedEmployeesMgr.ClearEmployee()
+               For Each name In {"ADAMS", "BAKER", "CHEN"}
+                   _RecentlyViewedEmployeesMgr.EnqueueEmployee(New Employee("01", name) With {.LastName = name})
+               Next
+               Assert.Equal({"CHEN", "BAKER"}, _RecentlyViewedEmployeesMgr.SubQueue.Select(Function(e) e.LastName))
+               Assert.Equal({"CHEN", "BAKER"}, restart())
+               setUp("2", False)
+               Assert.Empty(restart())
+           End Sub)
+        Assert.Equal({"2", "False"}, {Setting("NoOfRecentlyViewedEmployees"), Setting("SaveEmployeeHistoryList")})
+    End Sub
+
+    <Fact>
+    Public Sub ErrorFileShowsErrorsBySubmissionAndRecordWithTheirDistricts()
+        Dim parser As frmXMLParser = Nothing
+        Dim rows = Function(text As String) As String()
+                       parser.treeMain.SelectedNode = AllNodes(parser.treeMain.Nodes).First(Function(n) n.Text = text)
+                       Return CType(parser.grdMain.DataSource, BindingSource).Cast(Of DataRowView)().
+                           Select(Function(r) r("SubmissionID").ToString() & "/" & r("RecordID").ToString() & "/" & r("ErrorCode").ToString() & "/" & r("District").ToString()).ToArray()
+                   End Function
+        Ui(Sub()
+               SelectNode("XMLP")
+               MainForm.mnuFileOpen.PerformClick()
+               parser = OpenForms(Of frmXMLParser)().Last()
+               WhenShown(Function(f) f.GetType().Name = "DialogForm", Sub(f)
+                                                                         parser.dlgFile.FileName = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "data", "irs-errors.xml")
+                                                                         f.DialogResult = DialogResult.OK
+                                                                     End Sub)
+               parser.btnOK.PerformClick()
+           End Sub)
+        OnUi(Sub()
+                 Assert.Equal({"Receipt ID: 1095C-26-00000101", "All Submission Errors (1)", "All Form Errors (3)", "Submission: 001 - Rejected",
+                               "Submission Errors (1)", "Form Errors (2)", "Submission: 002 - Accepted with Errors", "Submission Errors (0)", "Form Errors (1)"},
+                              AllNodes(parser.treeMain.Nodes).Select(Function(n) n.Text))
+                 Assert.Equal({"001/000002/AIRSH100/", "001/000005/AIRSH102/"}, rows("Form Errors (2)"))
+                 parser.mnuLoadDistrict.PerformClick()
+                 Assert.Equal({"001//MANIFEST-025/001", "002/000001/AIRSH103/002"},
+                              rows("All Submission Errors (1)").Concat(rows("Form Errors (1)")))
+                 parser.tsmClear.PerformClick()
+                 Assert.Empty(parser.treeMain.Nodes)
+                 Assert.Null(parser.grdMain.DataSource)
+                 parser.Close()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CustomMessageBoxShowsTheTextsItsCallerPasses()
+        Dim box As New MessageBoxCustom
+        Dim result As DialogResult
+        Answer = DialogResult.No
+        Try
+            OnUi(Sub() result = box.ShowMsg("Keep the changes?", "Unsaved", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question,
+                                            MessageBoxDefaultButton.Button2, YesButtonText:="Keep", NoButtonText:="Drop"))
+        Finally
+            Answer = DialogResult.OK
+        End Try
+        Assert.Equal(DialogResult.No, result)
+        Assert.Equal("Keep the changes?", Messages.Last())
+        Assert.Equal({"Unsaved", "Keep", "Drop", "Cancel"}, {box.Text, box.Yes.Text, box.No.Text, box.Cancel.Text})
+        Assert.Same(box.No, box.AcceptButton)
+        Assert.Same(box.Cancel, box.CancelButton)
+        Dim before = Messages.Count
+        OnUi(Sub() MainForm.OpenLinkNode(New LinkNode With {.MasterFileID = "XMLP", .ModuleOrTaskName = "ACAXMLP", .SecurityFlag = "X"}))
+        Assert.Equal({"Access to module ACAXMLP is not allowed"}, Messages.Skip(before))
+    End Sub
+
+    ' Hot-key validation: a modifier and a key are both needed, Shift never stands alone.
+    <Fact>
+    Public Sub HotKeyNeedsAModifierAndAKey()
+        Dim tried = Function(ctrl As Boolean, alt As Boolean, shift As Boolean, keyIndex As Integer) As String
+                        Dim before = Messages.Count
+                        OnUi(Sub()
+                                 Dim h As New frmHotKeySetting(MainForm, New HotkeyManager(MainForm, {Keys.D1, Keys.F2}), Nothing)
+                                 h.Show()
+                                 h.chkCtrl.Checked = ctrl
+                                 h.chkAlt.Checked = alt
+                                 h.chkShift.Checked = shift
+                                 h.cmbKeys.SelectedIndex = keyIndex
+                                 h.btnOK.PerformClick()
+                                 h.Close()
+                             End Sub)
+                        Return String.Join("|", Messages.Skip(before))
+                    End Function
+        Assert.Equal("At least one modifier key must be selected.", tried(False, False, False, 0))
+        Assert.Equal("At least one modifier key must be selected.", tried(False, False, True, 0))
+        Assert.Equal("Please make a selection", tried(False, True, False, -1))
+        Assert.Equal("At least one key other than the modifier keys must be selected.", tried(True, False, False, -1))
+    End Sub
+
+    ' The error-file parse: a file that is not XML, or XML without error groups, is refused with a message.
+    <Fact>
+    Public Sub ErrorFileThatIsNotIrsErrorXmlIsRefused()
+        Dim import = Function(content As String) As String
+                         Dim file = Path.GetTempFileName()
+                         IO.File.WriteAllText(file, content)
+                         Dim before = Messages.Count
+                         Dim parser As New frmXMLParser
+                         Ui(Sub()
+                                parser.Show()
+                                WhenShown(Function(f) f.GetType().Name = "DialogForm", Sub(f)
+                                                                                          parser.dlgFile.FileName = file
+                                                                                          f.DialogResult = DialogResult.OK
+                                                                                      End Sub)
+                                parser.btnOK.PerformClick()
+                                Assert.Empty(parser.treeMain.Nodes)
+                                parser.Close()
+                            End Sub)
+                         Return String.Join("|", Messages.Skip(before))
+                     End Function
+        Assert.StartsWith("System.Xml.XmlException", import("employee,error" & vbLf & "ADAMS,R0000-918"))
+        Assert.Equal("The file holds no IRS transmission error details (TransmitterErrorDetailGrp).",
+                     import("<?xml version=""1.0""?><Employees><Employee>ADAMS</Employee></Employees>"))
+    End Sub
+
+End Class
