@@ -26,7 +26,7 @@ Partial Class frmOP12
 
 			' Only Draft gets the box layout. Every other _ImportMode value, not just Final, falls
 			' to the Else branch and gets the identity-and-month layout.
-			If _ImportMode = EACAImportMode.Draft Then
+			If _ImportMode = ImportMode.Normal Then
 
 				' Rebuilding the columns clears _booDataVerified, so verification has to be done
 				' again for whatever is loaded into the new layout.

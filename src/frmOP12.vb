@@ -31,10 +31,11 @@ Partial Public Class frmOP12
     ''' <summary>
     ''' Starts as Normal on every open and is not saved between sessions.
     ''' </summary>
-    Private Enum ImportMode
-        Normal
-        Covered
-    End Enum
+    ' Declared in full (with its values) in frmOP12.9.vb:
+    'Private Enum ImportMode
+    '    Normal
+    '    Covered
+    'End Enum
     Private _ImportMode As ImportMode = ImportMode.Normal
 
     Private SavedImportAppendData As Boolean = True

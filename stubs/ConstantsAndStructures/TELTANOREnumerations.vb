@@ -24,11 +24,11 @@ Namespace TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
         Text = 0 : faAllASCII = 0 : SpecPrintableChars = 0
         Alphanumeric = 1                  ' letters and digits
         ALPHA_NUMERIC = 1 : Alphanum = 1 : ContentSpecAlphaNumeric = 1 : OnlyAlphaNumeric = 1
+        Alphabetic = 1                    ' a character field: ucBargainingUnit gives it to alphanumeric codes, frmOP12Numeric to months
         UpperCaseAlphaNumeric = 2         ' letters and digits, upper case
         faUpperAndNumeric = 2
         Uppercase = 3                     ' any text, upper case
         Text_Uppercase_Only_24 = 3
-        Alphabetic = 4                    ' letters only
         Numeric = 5                       ' a number (decimals as the box's precision allows)
         Number = 5
         Integers = 6                      ' digits only

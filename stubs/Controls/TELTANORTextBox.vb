@@ -102,13 +102,12 @@ Namespace TELTANORSystem.GUI.Controls
             MyBase.OnLeave(e)
         End Sub
 
-        ' 0 any, 1 letters/digits, 2 same upper case, 3 any upper case, 4 letters, 5 number, 6 digits, 7 money, 8 word capitals
+        ' 0 any, 1 letters/digits, 2 same upper case, 3 any upper case, 5 number, 6 digits, 7 money, 8 word capitals
         Protected Overridable Function SpecKind() As Integer
             Select Case ContentSpec
                 Case TELTANORTextSpec.Alphanumeric : Return 1
                 Case TELTANORTextSpec.UpperCaseAlphaNumeric : Return 2
                 Case TELTANORTextSpec.Uppercase : Return 3
-                Case TELTANORTextSpec.Alphabetic : Return 4
                 Case TELTANORTextSpec.Numeric : Return 5
                 Case TELTANORTextSpec.Integers : Return 6
                 Case TELTANORTextSpec.MoneyValue : Return 7
@@ -131,7 +130,6 @@ Namespace TELTANORSystem.GUI.Controls
             Dim k As Integer = SpecKind()
             Select Case k
                 Case 1, 2 : Return s.All(Function(c) Char.IsLetterOrDigit(c) OrElse " -.,'/&()#".IndexOf(c) >= 0)
-                Case 4 : Return s.All(Function(c) Char.IsLetter(c) OrElse " -.'".IndexOf(c) >= 0)
                 Case 6 : Return s.All(Function(c) Char.IsDigit(c)) OrElse (AllowNegativeNumbers AndAlso s.StartsWith("-") AndAlso s.Substring(1).All(Function(c) Char.IsDigit(c)))
                 Case 5, 7
                     Dim t As String = If(AllowNegativeNumbers AndAlso s.StartsWith("-"), s.Substring(1), s)

@@ -214,3 +214,11 @@ Namespace TELTANORSystem.TELTANORNetBase
     End Class
 
 End Namespace
+
+Namespace TELTANORSystem
+
+    ' The instant-print helper: frmOP12 only holds one (inpMain) and uses none of its members.
+    Public Class TELTANORInstaPrint
+    End Class
+
+End Namespace
