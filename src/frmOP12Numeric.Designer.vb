@@ -319,7 +319,7 @@ Partial Class frmOP12Numeric
         Me.txtBox14.BackColorOnFocus = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(248, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.txtBox14.BackColorOnUnEditable = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(205, Byte), Integer))
         Me.txtBox14.ChangeBackColorOnFocus = True
-        Me.txtBox14.ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.AlphaNumeric
+        Me.txtBox14.ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.UpperCaseAlphaNumeric
         Me.txtBox14.Editable = True
         Me.txtBox14.EnforceLowerCase = False
         Me.txtBox14.EnforceNormalCase = False
@@ -448,7 +448,7 @@ Partial Class frmOP12Numeric
         Me.txtBox16.BackColorOnFocus = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(248, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.txtBox16.BackColorOnUnEditable = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(205, Byte), Integer))
         Me.txtBox16.ChangeBackColorOnFocus = True
-        Me.txtBox16.ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.AlphaNumeric
+        Me.txtBox16.ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.UpperCaseAlphaNumeric
         Me.txtBox16.Editable = True
         Me.txtBox16.EnforceLowerCase = False
         Me.txtBox16.EnforceNormalCase = False
