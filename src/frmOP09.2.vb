@@ -179,7 +179,7 @@ Partial Public Class frmOP09
             End If
         End Set
     End Property
-    Private Sub grdMain_Dirty(ByVal Reason As String)
+    Private Sub grdMain_Dirty(ByVal Reason As String) Handles grdMain.Dirty
         Try
             Select Case grdMain.GetCurrentColumn()
                 ' Only edits in columns 1 to 8 count as changes. EnableDisableFields still runs in
@@ -192,7 +192,7 @@ Partial Public Class frmOP09
             EnableDisableFields()
         End Try
     End Sub
-    Private Sub grdMain_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs)
+    Private Sub grdMain_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles grdMain.EditingControlShowing
         Try
             'Set text box control attributes
             'If a text box, set it up
@@ -251,7 +251,7 @@ Partial Public Class frmOP09
 
     End Sub
 
-    Private Sub grdMain_CellValidating(sender As Object, e As System.Windows.Forms.DataGridViewCellValidatingEventArgs)
+    Private Sub grdMain_CellValidating(sender As Object, e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles grdMain.CellValidating
         ' Validation is skipped while the form loads, so filling the grid does not rewrite cell
         ' values.
         If _InitialLoad Then
@@ -284,13 +284,13 @@ Partial Public Class frmOP09
 #End Region
 
 
-    Private Sub txtLastName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtLastName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLastName.TextChanged, txtFirstName.TextChanged, txtMiddleName.TextChanged, txtSuffix.TextChanged, txtAddres1.TextChanged, txtAddres2.TextChanged, txtCity.TextChanged, txtZIP.TextChanged, txtFAProvince.TextChanged, txtFAPostalCode.TextChanged, txtCountryName.TextChanged, txtACASSN.TextChanged, txtPlanStart.TextChanged
         If _InitialLoad Then Exit Sub
         Me.IsDirty = True
         Me.EnableDisableFields()
     End Sub
 
-    Private Sub cboState_SelectedIndexChanged(sender As Object, e As System.EventArgs)
+    Private Sub cboState_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles cboState.SelectedIndexChanged, cboAddressFlag.SelectedIndexChanged, cboNameFlag.SelectedIndexChanged, cboFormFlag.SelectedIndexChanged, cboPolicyType.SelectedIndexChanged, cboCountry.SelectedIndexChanged
         If _InitialLoad Then Exit Sub
         Me.IsDirty = True
         EnableDisableFields()
@@ -305,7 +305,7 @@ Partial Public Class frmOP09
         End Try
     End Sub
 
-    Private Sub btnReprint_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnReprint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnReprint.Click
         ' The wait cursor acts as a busy flag: a second click while work is running is ignored.
         ' Finally always restores the cursor, even after an early Exit Sub.
         If Cursor = Cursors.WaitCursor Then Exit Sub
@@ -336,13 +336,13 @@ Partial Public Class frmOP09
         End Try
 
     End Sub
-    Private Sub chkOverrideSSN_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkOverrideSSN_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkOverrideSSN.CheckedChanged, chkHoldFlag.CheckedChanged
         If _InitialLoad Then Exit Sub
         Me.IsDirty = True
         Me.EnableDisableFields()
 
     End Sub
-    Private Sub btnCI_Click(sender As Object, e As System.EventArgs)
+    Private Sub btnCI_Click(sender As Object, e As System.EventArgs) Handles btnCI.Click
         If Cursor = Cursors.WaitCursor Then Exit Sub
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -366,7 +366,7 @@ Partial Public Class frmOP09
     End Sub
 #Region "Menu and toolbar clicks"
 
-    Private Sub tsmDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmDelete.Click, tsbDelete.Click
         If Cursor = Cursors.WaitCursor Then Exit Sub
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -385,7 +385,7 @@ Partial Public Class frmOP09
         End Try
     End Sub
 
-    Private Sub tsmSaveAndReturn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmSaveAndReturn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmSaveAndReturn.Click, tsbSaveAndReturn.Click
         If Cursor = Cursors.WaitCursor Then Exit Sub
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -411,7 +411,7 @@ Partial Public Class frmOP09
         End Try
     End Sub
 
-    Private Sub tsmSaveAndStay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmSaveAndStay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmSaveAndStay.Click, tsbSaveAndStay.Click
         If Cursor = Cursors.WaitCursor Then Exit Sub
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -425,7 +425,7 @@ Partial Public Class frmOP09
         End Try
     End Sub
 
-    Private Sub tsbExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsbExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbExit.Click, tsmExit.Click
         If Cursor = Cursors.WaitCursor Then Exit Sub
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -438,7 +438,7 @@ Partial Public Class frmOP09
         End Try
     End Sub
 
-    Private Sub tsbGridOutput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsbGridOutput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbGridOutput.Click, tsmGridOutput.Click
         If Cursor = Cursors.WaitCursor Then Exit Sub
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -451,7 +451,7 @@ Partial Public Class frmOP09
         End Try
     End Sub
 
-    Private Sub tsmPrintScreen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmPrintScreen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmPrintScreen.Click, tsbPrintScreen.Click
         If Cursor = Cursors.WaitCursor Then Exit Sub
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -466,7 +466,7 @@ Partial Public Class frmOP09
 
     End Sub
 
-    Private Sub tsmShowStatus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmShowStatus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmShowStatus.Click
         'Show Status window
         Try
             TELTANORGlobal.ShowStatus("Client server activity")
@@ -476,7 +476,7 @@ Partial Public Class frmOP09
 
     End Sub
 
-    Private Sub tsbLast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsbLast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbLast.Click, tsmLast.Click
         If Cursor = Cursors.WaitCursor Then Exit Sub
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -490,7 +490,7 @@ Partial Public Class frmOP09
 
     End Sub
 
-    Private Sub tsbFirst_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsbFirst_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbFirst.Click, tsmFirst.Click
         If Cursor = Cursors.WaitCursor Then Exit Sub
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -504,7 +504,7 @@ Partial Public Class frmOP09
 
     End Sub
 
-    Private Sub tsbNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsbNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbNext.Click, tsmNext.Click
         If Cursor = Cursors.WaitCursor Then Exit Sub
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -518,7 +518,7 @@ Partial Public Class frmOP09
 
     End Sub
 
-    Private Sub tsbPrevious_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsbPrevious_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbPrevious.Click, tsmPrevious.Click
         If Cursor = Cursors.WaitCursor Then Exit Sub
         Try
             Me.Cursor = Cursors.WaitCursor

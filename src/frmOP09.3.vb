@@ -13,11 +13,11 @@ Partial Public Class frmOP09
 
 #Region "Properties"
 
-    Public Property CurrReferenceLinkNode As LinkNode
+    ' Declared in full in frmOP09.2.vb: Public Property CurrReferenceLinkNode As LinkNode
 
-    Public Property Mode() As TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE
+    ' Declared in full in frmOP09.2.vb: Public Property Mode() As TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE
 
-    Public Property IsDirty As Boolean
+    ' Declared in full in frmOP09.2.vb: Public Property IsDirty As Boolean
 
 
 #End Region
