@@ -3,7 +3,7 @@ Imports TELTANORSystem.ConstantsAndStructures
 Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.TELTANORNetBase.CoreRoutines
-Imports UserSecurityManager
+Imports FenvaZo.UserSecurityManager
 
 Partial Public NotInheritable Class GlobalServerCalls
 
@@ -56,7 +56,7 @@ Partial Public NotInheritable Class GlobalServerCalls
         Loop
 
         Try
-            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessUpdateOfferOfCovMasterfile
+            RemoveHandler _SCB.NotifyProcessCommand, AddressOf ProcessUpdateOfferOfCovMasterfile
         Catch ex As Exception
         End Try
 
