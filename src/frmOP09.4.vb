@@ -2,6 +2,7 @@ Option Strict Off
 
 Imports System.Windows.Forms
 Imports TELTANORSystem.TELTANORNetBase.Employee
+Imports FenvaZo.GlobalServerCalls
 Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 Imports TELTANORSystem.GUI.Controls
 

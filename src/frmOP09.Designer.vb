@@ -246,6 +246,7 @@ Partial Class frmOP09
         '
         'grp1: name, address, SSN, form flags, print status
         '
+        Me.grp1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.grp1.Controls.Add(Me.TeltanorLabel15)
         Me.grp1.Controls.Add(Me.cboNameFlag)
         Me.grp1.Controls.Add(Me.TeltanorLabel2)
@@ -292,7 +293,7 @@ Partial Class frmOP09
         Me.grp1.Controls.Add(Me.btnCI)
         Me.grp1.Location = New System.Drawing.Point(12, 80)
         Me.grp1.Name = "grp1"
-        Me.grp1.Size = New System.Drawing.Size(1007, 236)
+        Me.grp1.Size = New System.Drawing.Size(1007, 200)
         Me.grp1.TabIndex = 3
         Me.grp1.TabStop = False
         Me.grp1.Text = "1095-C"
@@ -315,31 +316,31 @@ Partial Class frmOP09
         Me.txtLastName.Location = New System.Drawing.Point(230, 30)
         Me.txtLastName.MaxLength = 36
         Me.txtLastName.Name = "txtLastName"
-        Me.txtLastName.Size = New System.Drawing.Size(180, 21)
+        Me.txtLastName.Size = New System.Drawing.Size(170, 21)
         Me.txtLastName.TabIndex = 1
         Me.TeltanorLabel3.AutoSize = True
-        Me.TeltanorLabel3.Location = New System.Drawing.Point(420, 16)
+        Me.TeltanorLabel3.Location = New System.Drawing.Point(410, 16)
         Me.TeltanorLabel3.Name = "TeltanorLabel3"
         Me.TeltanorLabel3.Text = "First Name"
-        Me.txtFirstName.Location = New System.Drawing.Point(420, 30)
+        Me.txtFirstName.Location = New System.Drawing.Point(410, 30)
         Me.txtFirstName.MaxLength = 36
         Me.txtFirstName.Name = "txtFirstName"
-        Me.txtFirstName.Size = New System.Drawing.Size(180, 21)
+        Me.txtFirstName.Size = New System.Drawing.Size(170, 21)
         Me.txtFirstName.TabIndex = 2
         Me.TeltanorLabel4.AutoSize = True
-        Me.TeltanorLabel4.Location = New System.Drawing.Point(610, 16)
+        Me.TeltanorLabel4.Location = New System.Drawing.Point(590, 16)
         Me.TeltanorLabel4.Name = "TeltanorLabel4"
         Me.TeltanorLabel4.Text = "Middle Name"
-        Me.txtMiddleName.Location = New System.Drawing.Point(610, 30)
+        Me.txtMiddleName.Location = New System.Drawing.Point(590, 30)
         Me.txtMiddleName.MaxLength = 36
         Me.txtMiddleName.Name = "txtMiddleName"
-        Me.txtMiddleName.Size = New System.Drawing.Size(180, 21)
+        Me.txtMiddleName.Size = New System.Drawing.Size(170, 21)
         Me.txtMiddleName.TabIndex = 3
         Me.TeltanorLabel5.AutoSize = True
-        Me.TeltanorLabel5.Location = New System.Drawing.Point(800, 16)
+        Me.TeltanorLabel5.Location = New System.Drawing.Point(770, 16)
         Me.TeltanorLabel5.Name = "TeltanorLabel5"
         Me.TeltanorLabel5.Text = "Suffix"
-        Me.txtSuffix.Location = New System.Drawing.Point(800, 30)
+        Me.txtSuffix.Location = New System.Drawing.Point(770, 30)
         Me.txtSuffix.MaxLength = 20
         Me.txtSuffix.Name = "txtSuffix"
         Me.txtSuffix.Size = New System.Drawing.Size(90, 21)
@@ -363,16 +364,16 @@ Partial Class frmOP09
         Me.txtAddres1.Location = New System.Drawing.Point(230, 66)
         Me.txtAddres1.MaxLength = 36
         Me.txtAddres1.Name = "txtAddres1"
-        Me.txtAddres1.Size = New System.Drawing.Size(270, 21)
+        Me.txtAddres1.Size = New System.Drawing.Size(260, 21)
         Me.txtAddres1.TabIndex = 6
         Me.TeltanorLabel1.AutoSize = True
-        Me.TeltanorLabel1.Location = New System.Drawing.Point(510, 52)
+        Me.TeltanorLabel1.Location = New System.Drawing.Point(500, 52)
         Me.TeltanorLabel1.Name = "TeltanorLabel1"
         Me.TeltanorLabel1.Text = "Address2"
-        Me.txtAddres2.Location = New System.Drawing.Point(510, 66)
+        Me.txtAddres2.Location = New System.Drawing.Point(500, 66)
         Me.txtAddres2.MaxLength = 36
         Me.txtAddres2.Name = "txtAddres2"
-        Me.txtAddres2.Size = New System.Drawing.Size(270, 21)
+        Me.txtAddres2.Size = New System.Drawing.Size(260, 21)
         Me.txtAddres2.TabIndex = 7
         '
         'Row 3: city, US state and ZIP, foreign province and postal code
@@ -384,46 +385,46 @@ Partial Class frmOP09
         Me.txtCity.Location = New System.Drawing.Point(230, 102)
         Me.txtCity.MaxLength = 22
         Me.txtCity.Name = "txtCity"
-        Me.txtCity.Size = New System.Drawing.Size(180, 21)
+        Me.txtCity.Size = New System.Drawing.Size(170, 21)
         Me.txtCity.TabIndex = 8
         Me.TeltanorLabel11.AutoSize = True
-        Me.TeltanorLabel11.Location = New System.Drawing.Point(420, 88)
+        Me.TeltanorLabel11.Location = New System.Drawing.Point(410, 88)
         Me.TeltanorLabel11.Name = "TeltanorLabel11"
         Me.TeltanorLabel11.Text = "State"
         Me.cboState.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cboState.Location = New System.Drawing.Point(420, 102)
+        Me.cboState.Location = New System.Drawing.Point(410, 102)
         Me.cboState.Name = "cboState"
-        Me.cboState.Size = New System.Drawing.Size(60, 21)
+        Me.cboState.Size = New System.Drawing.Size(55, 21)
         Me.cboState.TabIndex = 9
         Me.TeltanorLabel10.AutoSize = True
-        Me.TeltanorLabel10.Location = New System.Drawing.Point(490, 88)
+        Me.TeltanorLabel10.Location = New System.Drawing.Point(475, 88)
         Me.TeltanorLabel10.Name = "TeltanorLabel10"
         Me.TeltanorLabel10.Text = "ZIP"
-        Me.txtZIP.Location = New System.Drawing.Point(490, 102)
+        Me.txtZIP.Location = New System.Drawing.Point(475, 102)
         Me.txtZIP.MaxLength = 10
         Me.txtZIP.Name = "txtZIP"
-        Me.txtZIP.Size = New System.Drawing.Size(90, 21)
+        Me.txtZIP.Size = New System.Drawing.Size(80, 21)
         Me.txtZIP.TabIndex = 10
         Me.TeltanorLabel7.AutoSize = True
-        Me.TeltanorLabel7.Location = New System.Drawing.Point(590, 88)
+        Me.TeltanorLabel7.Location = New System.Drawing.Point(565, 88)
         Me.TeltanorLabel7.Name = "TeltanorLabel7"
         Me.TeltanorLabel7.Text = "FA Province"
-        Me.txtFAProvince.Location = New System.Drawing.Point(590, 102)
+        Me.txtFAProvince.Location = New System.Drawing.Point(565, 102)
         Me.txtFAProvince.MaxLength = 36
         Me.txtFAProvince.Name = "txtFAProvince"
-        Me.txtFAProvince.Size = New System.Drawing.Size(190, 21)
+        Me.txtFAProvince.Size = New System.Drawing.Size(170, 21)
         Me.txtFAProvince.TabIndex = 11
         Me.TeltanorLabel6.AutoSize = True
-        Me.TeltanorLabel6.Location = New System.Drawing.Point(790, 88)
+        Me.TeltanorLabel6.Location = New System.Drawing.Point(745, 88)
         Me.TeltanorLabel6.Name = "TeltanorLabel6"
         Me.TeltanorLabel6.Text = "FA Postal Code"
-        Me.txtFAPostalCode.Location = New System.Drawing.Point(790, 102)
+        Me.txtFAPostalCode.Location = New System.Drawing.Point(745, 102)
         Me.txtFAPostalCode.MaxLength = 30
         Me.txtFAPostalCode.Name = "txtFAPostalCode"
-        Me.txtFAPostalCode.Size = New System.Drawing.Size(150, 21)
+        Me.txtFAPostalCode.Size = New System.Drawing.Size(115, 21)
         Me.txtFAPostalCode.TabIndex = 12
         '
-        'Row 4: foreign country
+        'Row 4: foreign country, print status and reprint; hold and covered individuals on the left
         '
         Me.TeltanorLabel31.AutoSize = True
         Me.TeltanorLabel31.Location = New System.Drawing.Point(230, 124)
@@ -432,16 +433,16 @@ Partial Class frmOP09
         Me.cboCountry.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboCountry.Location = New System.Drawing.Point(230, 138)
         Me.cboCountry.Name = "cboCountry"
-        Me.cboCountry.Size = New System.Drawing.Size(180, 21)
+        Me.cboCountry.Size = New System.Drawing.Size(170, 21)
         Me.cboCountry.TabIndex = 13
         Me.TeltanorLabel32.AutoSize = True
-        Me.TeltanorLabel32.Location = New System.Drawing.Point(420, 124)
+        Me.TeltanorLabel32.Location = New System.Drawing.Point(410, 124)
         Me.TeltanorLabel32.Name = "TeltanorLabel32"
         Me.TeltanorLabel32.Text = "FA Country Name"
-        Me.txtCountryName.Location = New System.Drawing.Point(420, 138)
+        Me.txtCountryName.Location = New System.Drawing.Point(410, 138)
         Me.txtCountryName.MaxLength = 30
         Me.txtCountryName.Name = "txtCountryName"
-        Me.txtCountryName.Size = New System.Drawing.Size(240, 21)
+        Me.txtCountryName.Size = New System.Drawing.Size(220, 21)
         Me.txtCountryName.TabIndex = 14
         '
         'Row 5: SSN override, form flag, policy type, plan start
@@ -459,62 +460,62 @@ Partial Class frmOP09
         Me.txtACASSN.Location = New System.Drawing.Point(230, 174)
         Me.txtACASSN.MaxLength = 9
         Me.txtACASSN.Name = "txtACASSN"
-        Me.txtACASSN.Size = New System.Drawing.Size(100, 21)
+        Me.txtACASSN.Size = New System.Drawing.Size(90, 21)
         Me.txtACASSN.TabIndex = 16
         Me.TeltanorLabel14.AutoSize = True
-        Me.TeltanorLabel14.Location = New System.Drawing.Point(340, 160)
+        Me.TeltanorLabel14.Location = New System.Drawing.Point(330, 160)
         Me.TeltanorLabel14.Name = "TeltanorLabel14"
         Me.TeltanorLabel14.Text = "Form Flag"
         Me.cboFormFlag.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cboFormFlag.Location = New System.Drawing.Point(340, 174)
+        Me.cboFormFlag.Location = New System.Drawing.Point(330, 174)
         Me.cboFormFlag.Name = "cboFormFlag"
-        Me.cboFormFlag.Size = New System.Drawing.Size(220, 21)
+        Me.cboFormFlag.Size = New System.Drawing.Size(210, 21)
         Me.cboFormFlag.TabIndex = 17
         Me.TeltanorLabel30.AutoSize = True
-        Me.TeltanorLabel30.Location = New System.Drawing.Point(570, 160)
+        Me.TeltanorLabel30.Location = New System.Drawing.Point(550, 160)
         Me.TeltanorLabel30.Name = "TeltanorLabel30"
         Me.TeltanorLabel30.Text = "Policy Type"
         Me.cboPolicyType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cboPolicyType.Location = New System.Drawing.Point(570, 174)
+        Me.cboPolicyType.Location = New System.Drawing.Point(550, 174)
         Me.cboPolicyType.Name = "cboPolicyType"
-        Me.cboPolicyType.Size = New System.Drawing.Size(220, 21)
+        Me.cboPolicyType.Size = New System.Drawing.Size(210, 21)
         Me.cboPolicyType.TabIndex = 18
         Me.TeltanorLabel9.AutoSize = True
-        Me.TeltanorLabel9.Location = New System.Drawing.Point(800, 160)
+        Me.TeltanorLabel9.Location = New System.Drawing.Point(770, 160)
         Me.TeltanorLabel9.Name = "TeltanorLabel9"
         Me.TeltanorLabel9.Text = "Plan Start"
         Me.txtPlanStart.ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.Numeric
-        Me.txtPlanStart.Location = New System.Drawing.Point(800, 174)
+        Me.txtPlanStart.Location = New System.Drawing.Point(770, 174)
         Me.txtPlanStart.MaxLength = 2
         Me.txtPlanStart.Name = "txtPlanStart"
         Me.txtPlanStart.Size = New System.Drawing.Size(40, 21)
         Me.txtPlanStart.TabIndex = 19
         '
-        'Row 6: hold, print status and reprint, covered individuals
+        'Hold, print status and reprint, covered individuals
         '
         Me.chkHoldFlag.AutoSize = True
-        Me.chkHoldFlag.Location = New System.Drawing.Point(15, 210)
+        Me.chkHoldFlag.Location = New System.Drawing.Point(15, 104)
         Me.chkHoldFlag.Name = "chkHoldFlag"
         Me.chkHoldFlag.TabIndex = 20
         Me.chkHoldFlag.Text = "Hold"
         Me.TeltanorLabel17.AutoSize = True
-        Me.TeltanorLabel17.Location = New System.Drawing.Point(230, 196)
+        Me.TeltanorLabel17.Location = New System.Drawing.Point(640, 124)
         Me.TeltanorLabel17.Name = "TeltanorLabel17"
         Me.TeltanorLabel17.Text = "Print Status"
         Me.txtPrintStatus.Editable = False
-        Me.txtPrintStatus.Location = New System.Drawing.Point(230, 210)
+        Me.txtPrintStatus.Location = New System.Drawing.Point(640, 138)
         Me.txtPrintStatus.Name = "txtPrintStatus"
-        Me.txtPrintStatus.Size = New System.Drawing.Size(150, 21)
+        Me.txtPrintStatus.Size = New System.Drawing.Size(110, 21)
         Me.txtPrintStatus.TabStop = False
-        Me.btnReprint.Location = New System.Drawing.Point(390, 208)
+        Me.btnReprint.Location = New System.Drawing.Point(760, 136)
         Me.btnReprint.Name = "btnReprint"
-        Me.btnReprint.Size = New System.Drawing.Size(110, 23)
+        Me.btnReprint.Size = New System.Drawing.Size(100, 23)
         Me.btnReprint.TabIndex = 21
         Me.btnReprint.Text = "Enable Reprint"
         Me.btnReprint.UseVisualStyleBackColor = True
-        Me.btnCI.Location = New System.Drawing.Point(510, 208)
+        Me.btnCI.Location = New System.Drawing.Point(15, 136)
         Me.btnCI.Name = "btnCI"
-        Me.btnCI.Size = New System.Drawing.Size(150, 23)
+        Me.btnCI.Size = New System.Drawing.Size(200, 23)
         Me.btnCI.TabIndex = 22
         Me.btnCI.Text = "Covered Individuals (CI)"
         Me.btnCI.UseVisualStyleBackColor = True
@@ -545,9 +546,9 @@ Partial Class frmOP09
         Me.GroupBox2.Controls.Add(Me.txtDate4)
         Me.GroupBox2.Controls.Add(Me.TeltanorLabel27)
         Me.GroupBox2.Controls.Add(Me.txtFormID4)
-        Me.GroupBox2.Location = New System.Drawing.Point(12, 320)
+        Me.GroupBox2.Location = New System.Drawing.Point(12, 284)
         Me.GroupBox2.Name = "GroupBox2"
-        Me.GroupBox2.Size = New System.Drawing.Size(400, 112)
+        Me.GroupBox2.Size = New System.Drawing.Size(350, 112)
         Me.GroupBox2.TabIndex = 4
         Me.GroupBox2.TabStop = False
         Me.GroupBox2.Text = "Processing"
@@ -558,6 +559,7 @@ Partial Class frmOP09
         '
         'GroupBox3: IRS transmission (read only here, changed through the Edit button)
         '
+        Me.GroupBox3.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.GroupBox3.Controls.Add(Me.TeltanorLabel33)
         Me.GroupBox3.Controls.Add(Me.txtSubNum)
         Me.GroupBox3.Controls.Add(Me.TeltanorLabel34)
@@ -569,33 +571,33 @@ Partial Class frmOP09
         Me.GroupBox3.Controls.Add(Me.TeltanorLabel37)
         Me.GroupBox3.Controls.Add(Me.txtIRSTransStatus)
         Me.GroupBox3.Controls.Add(Me.btnXLMEdit)
-        Me.GroupBox3.Location = New System.Drawing.Point(420, 320)
+        Me.GroupBox3.Location = New System.Drawing.Point(370, 284)
         Me.GroupBox3.Name = "GroupBox3"
-        Me.GroupBox3.Size = New System.Drawing.Size(599, 112)
+        Me.GroupBox3.Size = New System.Drawing.Size(649, 112)
         Me.GroupBox3.TabIndex = 5
         Me.GroupBox3.TabStop = False
         Me.GroupBox3.Text = "1095-C Transmission"
-        SetReadOnlyField(Me.TeltanorLabel33, "Submission ID", Me.txtSubNum, 10, 20, 110, 30)
-        SetReadOnlyField(Me.TeltanorLabel34, "Receipt ID", Me.txtReceiptID1, 10, 44, 110, 30)
-        SetReadOnlyField(Me.TeltanorLabel36, "-", Me.txtReceiptID2, 144, 44, 156, 80)
-        SetReadOnlyField(Me.TeltanorLabel35, "Record ID", Me.txtRecordID, 10, 68, 110, 60)
-        SetReadOnlyField(Me.TeltanorLabel37, "IRS Status", Me.txtIRSTransStatus, 250, 20, 330, 250)
-        Me.btnXLMEdit.Location = New System.Drawing.Point(505, 80)
+        SetReadOnlyField(Me.TeltanorLabel33, "Submission ID", Me.txtSubNum, 10, 20, 100, 30)
+        SetReadOnlyField(Me.TeltanorLabel34, "Receipt ID", Me.txtReceiptID1, 10, 44, 100, 30)
+        SetReadOnlyField(Me.TeltanorLabel36, "-", Me.txtReceiptID2, 134, 44, 146, 80)
+        SetReadOnlyField(Me.TeltanorLabel35, "Record ID", Me.txtRecordID, 10, 68, 100, 60)
+        SetReadOnlyField(Me.TeltanorLabel37, "IRS Status", Me.txtIRSTransStatus, 240, 20, 310, 180)
+        Me.btnXLMEdit.Location = New System.Drawing.Point(416, 64)
         Me.btnXLMEdit.Name = "btnXLMEdit"
         Me.btnXLMEdit.Size = New System.Drawing.Size(74, 23)
         Me.btnXLMEdit.TabIndex = 0
         Me.btnXLMEdit.Text = "Edit"
         Me.btnXLMEdit.UseVisualStyleBackColor = True
         '
-        'GroupBox1: the monthly grid (columns are added in FormatMainGrid)
+        'GroupBox1: the monthly grid (columns are added in FormatMainGrid); the status strip manager docks two strips below it
         '
         Me.GroupBox1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.GroupBox1.Controls.Add(Me.grdMain)
-        Me.GroupBox1.Location = New System.Drawing.Point(12, 436)
+        Me.GroupBox1.Location = New System.Drawing.Point(12, 400)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(1007, 244)
+        Me.GroupBox1.Size = New System.Drawing.Size(1007, 239)
         Me.GroupBox1.TabIndex = 6
         Me.GroupBox1.TabStop = False
         Me.GroupBox1.Text = "Monthly"
@@ -647,8 +649,8 @@ Partial Class frmOP09
                               lblDate As TELTANORSystem.GUI.Controls.TELTANORLabel, txtDate As TELTANORSystem.GUI.Controls.TELTANORTextBox,
                               lblFormID As TELTANORSystem.GUI.Controls.TELTANORLabel, txtFormID As TELTANORSystem.GUI.Controls.TELTANORTextBox, y As Integer)
         SetReadOnlyField(lblFlag, "Flag", txtFlag, 10, y, 45, 25)
-        SetReadOnlyField(lblDate, "Date", txtDate, 85, y, 120, 90)
-        SetReadOnlyField(lblFormID, "Form ID", txtFormID, 225, y, 280, 90)
+        SetReadOnlyField(lblDate, "Date", txtDate, 80, y, 115, 80)
+        SetReadOnlyField(lblFormID, "Form ID", txtFormID, 205, y, 260, 80)
     End Sub
 
     ''' <summary>
