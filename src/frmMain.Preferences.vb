@@ -4,6 +4,8 @@
 ' after a restart; the recently viewed employees kept in the .rve file between sessions.
 Partial Class frmMain
     Private Sub frmMain_LoadPreferences(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        SettingsSearchGridAlternatingColor = QSSXDSProxy.SettingValue("GENERAL", "SearchGridAlternatingColor", (New ColorConverter).ConvertToString(grdResults.AlternatingRowsDefaultCellStyle.BackColor))
+        grdResults.AlternatingRowsDefaultCellStyle.BackColor = CType((New ColorConverter).ConvertFromString(SettingsSearchGridAlternatingColor), Color)
         LoadRecentlyViewedEmployees()
     End Sub
 
@@ -20,6 +22,8 @@ Partial Class frmMain
         QSSXDSProxy.AddSettingsUpdate("GENERAL", "SaveEmployeeHistoryList", SettingsSaveEmployeeHistoryList, "SaveEmployeeHistoryList", False)
         QSSXDSProxy.UpdateSettings()
         _RecentlyViewedEmployeesMgr.SubQueueSize = CInt(Val(SettingsNumberOfRecentlyViewedEmployees))
+        ' Mono does not repaint the grid when its alternating row style changes.
+        grdResults.Invalidate()
     End Sub
 
     ' The list of recently viewed employees comes back from the .rve file when the user keeps it.
@@ -45,6 +49,12 @@ Partial Class frmMain
         Dim frm As New frmPreferences
         AddHandler frm.FormClosed, AddressOf SavePreferences
         frm.ShowDialog(Me)
+    End Sub
+
+    Private Sub mnuPrefGridSettings_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPrefGridSettings.Click
+        Dim frm As New frmGridSettings
+        AddHandler frm.FormClosed, AddressOf SavePreferences
+        frm.ShowForm()
     End Sub
 
     Private Sub mnuPrefRecentlyViewed_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPrefRecentlyViewed.Click

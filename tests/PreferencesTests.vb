@@ -139,22 +139,42 @@ Public Class PreferencesTests
                     End Sub
         Dim restart = Function()
                           MainForm.SaveRecentlyViewedEmployees()
-                          _RecentlyViewedEmployeesMgr.ClearEmployee()
+                          MainForm.RecentlyViewedEmployeesListMgr.ClearEmployee()
                           MainForm.LoadRecentlyViewedEmployees()
-                          Return _RecentlyViewedEmployeesMgr.SubQueue.Select(Function(e) e.LastName).ToArray()
+                          Return MainForm.RecentlyViewedEmployeesListMgr.SubQueue.Select(Function(e) e.DI0SSNKey).ToArray()
                       End Function
         Ui(Sub()
                setUp("2", True)
-               _RecentlyViewedEmployeesMgr.ClearEmployee()
-               For Each name In {"ADAMS", "BAKER", "CHEN"}
-                   _RecentlyViewedEmployeesMgr.EnqueueEmployee(New Employee("01", name) With {.LastName = name})
-               Next
-               Assert.Equal({"CHEN", "BAKER"}, _RecentlyViewedEmployeesMgr.SubQueue.Select(Function(e) e.LastName))
-               Assert.Equal({"CHEN", "BAKER"}, restart())
+               MainForm.RecentlyViewedEmployeesListMgr.ClearEmployee()
+               MainForm.cboSearchBy.SelectedIndex = 0
+               MainForm.txtSearch.Text = "*"
+               MainForm.btnSearch.PerformClick()
+               MainForm.PickRow(1)
+               MainForm.PickRow(2)
+               Dim viewed = {2, 1}.Select(Function(i) CType(MainForm.grdResults.Rows(i).Tag, Employee.EMP_DATA).DI0SSNKey).ToArray()
+               Assert.Equal(viewed, MainForm.RecentlyViewedEmployeesListMgr.SubQueue.Select(Function(e) e.DI0SSNKey))
+               Assert.Equal(viewed, restart())
                setUp("2", False)
                Assert.Empty(restart())
            End Sub)
         Assert.Equal({"2", "False"}, {Setting("NoOfRecentlyViewedEmployees"), Setting("SaveEmployeeHistoryList")})
+    End Sub
+
+    <Fact>
+    Public Sub GridAlternatingColourShowsIsKeptAndAHatchColourIsRefused()
+        Dim pick = Sub(c As Color)
+                       MainForm.mnuPrefGridSettings.PerformClick()
+                       Dim g = OpenForms(Of frmGridSettings)().Last()
+                       ChooseColor(CType(GetType(frmGridSettings).GetProperty("_CDL", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(g), ColorDialog), c)
+                       g.Button1.PerformClick()
+                       g.btnOK.PerformClick()
+                   End Sub
+        Ui(Sub()
+               pick(Color.Honeydew)
+               pick(Color.Yellow)
+           End Sub)
+        OnUi(Sub() Assert.Equal(Color.Honeydew, MainForm.grdResults.AlternatingRowsDefaultCellStyle.BackColor))
+        Assert.Equal("Honeydew", Setting("SearchGridAlternatingColor"))
     End Sub
 
     <Fact>

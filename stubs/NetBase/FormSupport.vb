@@ -100,6 +100,16 @@ Namespace TELTANORSystem.TELTANORNetBase
         Event DataFormClosed(sender As IDataForm, emp As Object, header As String)
         Event DataFormShown(sender As IDataForm, emp As Object, header As String)
         Event DataObjectChanged(sender As IDataForm, oldEmp As Object, newEmp As Object)
+        ' What EmployeeLoader reads of an open data form (the employee it shows, its header and mode, its menus).
+        Property CurrentDataObject As Object
+        Property Header As String
+        Property ID As String
+        Property Mode As TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE
+        Property HatchColor As Color
+        ReadOnly Property IsDirty As Boolean
+        ReadOnly Property switchToTSM As ToolStripMenuItem
+        ReadOnly Property otherObsjDD As ToolStripDropDownButton
+        Sub ResetDirtyFlag()
     End Interface
 
     ' Base of the report request screens (frmOP08/10/11); reportRequest is the program's ReportRequest.
@@ -211,6 +221,14 @@ Namespace TELTANORSystem.TELTANORNetBase
                                                                             .Cmd = "01", .Option = "01", .Message = If(filter, ""), .User = TELTANORClass.UserName})
             Return reply.Messages.Where(Function(m) m.Status = "02").Select(Function(m) FromString(m.Info)).ToArray()
         End Function
+    End Class
+
+End Namespace
+
+Namespace TELTANORSystem
+
+    ' The instant-print helper: frmOP12 only holds one (inpMain) and uses none of its members.
+    Public Class TELTANORInstaPrint
     End Class
 
 End Namespace
