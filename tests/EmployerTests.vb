@@ -125,6 +125,7 @@ Public Class EmployerTests
     <Fact>
     Public Sub MonthlyCountsAreSavedAndDeleteRemovesTheRecord()
         OnUi(Sub()
+                 Dim seed As New List(Of String)(TELTANORSystem.StandIn.Store.Rows("ACAALE"))
                  Dim f = Open(Of frmOP07)("OP07", "02")
                  f.grdMain.CurrentCell = f.grdMain.Rows(2).Cells("MonthFlag4")
                  f.grdMain.BeginEdit(True)
@@ -143,6 +144,10 @@ Public Class EmployerTests
                  f.tsmSaveAndStay.PerformClick()
                  f.Close()
                  Assert.Equal(5, Stored("02", "2026").RecordData.T94Count1095C)
+                 ' The re-added record lacks the seed's transmission fields that other tests read: put the seed back.
+                 TELTANORSystem.StandIn.Store.Rows("ACAALE").Clear()
+                 TELTANORSystem.StandIn.Store.Rows("ACAALE").AddRange(seed)
+                 TELTANORSystem.StandIn.Store.Save("ACAALE")
              End Sub)
     End Sub
 
