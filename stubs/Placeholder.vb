@@ -1,4 +1,0 @@
-Namespace TELTANORSystem
-    Friend Module Placeholder
-    End Module
-End Namespace
