@@ -158,7 +158,9 @@ Public Class SearchTests
     Public Sub Job5_CopyEmployeesFromAListAndTheGridImportStatus()
         OnUi(Sub()
                  ResetMain()
-                 MainForm.RecentlyViewedEmployeesListMgr.ClearEmployee()
+                 Dim recent = MainForm.RecentlyViewedEmployeesListMgr, size As Integer = recent.SubQueueSize
+                 recent.ClearEmployee()
+                 recent.SubQueueSize = 10
                  Quick(0, "ADAMS")
                  Quick(0, "BAKER")
                  Quick(0, "DIAZ")
@@ -179,6 +181,7 @@ Public Class SearchTests
                  Assert.Equal({"2 employees are already in the search grid.", "2 Employee ID values are invalid.",
                                "No Inaccessible employees detected.", "1 of 5 requested employees was loaded."}, lines)
                  Assert.Contains("EVANS, PAUL J", Listed())
+                 recent.SubQueueSize = size
              End Sub)
     End Sub
 
