@@ -8,6 +8,7 @@ Imports TELTANORSystem.TELTANORNetBase.SaveCustomSettings
 Imports TELTANORSystem.TELTANORNetBase.TELTANORGlobal
 Imports TELTANORSystem.TELTANORNetBase.CoreRoutines
 Imports TELTANORSystem.Databases
+Imports FenvaZo.GlobalServerCalls
 
 
 ''' <summary>

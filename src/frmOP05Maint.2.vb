@@ -1,7 +1,7 @@
 Imports TELTANORSystem.TELTANORNetBase.TELTANORDataTypes
 Imports TELTANORSystem.Databases
 Imports TELTANORSystem.TELTANORNetBase.TELTANOREventSystem
-Imports TELTANORSystem.TELTANORNetBase.GlobalServerCalls
+Imports FenvaZo.GlobalServerCalls
 Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 Partial Public Class frmOP05Maint
