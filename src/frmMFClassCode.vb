@@ -85,7 +85,7 @@ Public Class frmMFClassCode
         Try
             ' Setting DataSource raises SelectedIndexChanged. _InitalLoad is still True here, so
             ' that handler does not reload.
-            cboDistricts.DataSource = DistrictRecords.DistrictDropdown(TELTANORClass.UserYear)
+            cboDistricts.DataSource = DistrictRecords.DistrictDropdown(TELTANORClass.UserYear, False, True)
             cboDistricts.DisplayMember = "Display"
             cboDistricts.ValueMember = "No"
             cboDistricts.SelectedValue = TELTANORClass.UserDiNo
