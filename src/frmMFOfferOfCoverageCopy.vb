@@ -547,7 +547,7 @@ Public Class frmMFOfferOfCoverageCopy
     Private Sub UpdateFormCaption()
         Dim strCaption As String
         Dim strDistrict As String
-        Dim mydistrict As New DISTRICT
+        Dim mydistrict As New PERPAY.DISTRICT
 
 
         Try

@@ -12,6 +12,7 @@
 #Region " Imports Clauses "
 Imports TELTANORSystem
 Imports TELTANORSystem.GUI.Controls
+Imports FenvaZo.UserSecurityManager
 #End Region
 
 Public Class frmMFSafeHarbor

@@ -36,6 +36,15 @@ Namespace TELTANORSystem.TELTANORNetBase
             Return #1/1/1900#
         End Function
 
+        ' The data mode as the status strip's mode panel shows it.
+        Public Function ModeString(mode As ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE) As String
+            Select Case CInt(mode)
+                Case 1 : Return "Add"
+                Case 2 : Return "Change"
+                Case Else : Return "View"
+            End Select
+        End Function
+
         ' Development mode: env FENVAZO_DEVMODE=1 or the argument devmode=Y.
         Public Function IsDevMode() As Boolean
             Dim v As String = Nothing

@@ -58,11 +58,7 @@ Namespace TELTANORSystem.TELTANORNetBase
 
         Public Sub setDataAccessMode(mode As DATA_FORM_MODE)
             DataMode = mode
-            Select Case CInt(mode)
-                Case 1 : DataAccessModePanel.Text = "Add"
-                Case 2 : DataAccessModePanel.Text = "Change"
-                Case Else : DataAccessModePanel.Text = "View"
-            End Select
+            DataAccessModePanel.Text = ModeString(mode)
         End Sub
     End Class
 
