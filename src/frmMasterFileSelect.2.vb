@@ -6,18 +6,17 @@ Partial Public Class frmMasterFileSelect
 
 #Region "Declarations"
     'This table is used to store data
-    ' Duplicate of frmMasterFileSelect.6.vb's CurrDataTable / CurrSortMode (built there): kept out.
-    'Public Property CurrDataTable As DataTable
+    Public Property CurrDataTable As DataTable
 
-    'Private currentSortModeValue As SortMode
-    'Public Property CurrSortMode As SortMode
-    '    Get
-    '        Return currentSortModeValue
-    '    End Get
-    '    Set(value As SortMode)
-    '        currentSortModeValue = value
-    '    End Set
-    'End Property
+    Private currentSortModeValue As SortMode
+    Public Property CurrSortMode As SortMode
+        Get
+            Return currentSortModeValue
+        End Get
+        Set(value As SortMode)
+            currentSortModeValue = value
+        End Set
+    End Property
 
     'This event passes info back to the calling form
     ''' <summary>

@@ -615,23 +615,7 @@ Partial Public Class frmMasterFileSelect
 
   Partial Public Class MasterFileDescComparer
     Implements IComparer
-    ' Orders master file entries by description (column D of a row, or the text after "code - ").
-    Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
-      Return String.Compare(Desc(x), Desc(y), True)
-    End Function
-    Private Shared Function Desc(ByVal o As Object) As String
-      If TypeOf o Is DataRowView Then Return CStr(CType(o, DataRowView)("D")).Trim
-      If TypeOf o Is DataRow Then Return CStr(CType(o, DataRow)("D")).Trim
-      Dim s As String = If(o Is Nothing, "", o.ToString)
-      Return If(s.Contains(" - "), s.Substring(s.IndexOf(" - ") + 3), s).Trim
-    End Function
   End Class
-
-  ' Order of the selection list: by code (Value) or by description (D); same values as the callers' MasterfileSortMode.
-  Public Enum SortMode
-    ByCode = 0
-    ByName
-  End Enum
 
   #End Region
 

@@ -362,20 +362,6 @@ Partial Module modGlobal
 
     Private _STATUSLogWriter As StreamWriter
     Private _STATUSLogging As Boolean
-    ' Status messages are written to the status log (a file in the temp folder) while this is on.
-    Friend Property STATUSLogging As Boolean
-        Get
-            Return _STATUSLogging
-        End Get
-        Set(value As Boolean)
-            _STATUSLogging = value
-        End Set
-    End Property
-    Friend Sub AppendToSTATUSLog(ByVal message As String, ByVal formName As String)
-        If _STATUSLogWriter Is Nothing Then _STATUSLogWriter = New StreamWriter(Path.Combine(Path.GetTempPath(), "FenvaZo-status.log"), True)
-        _STATUSLogWriter.WriteLine(Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & formName & ": " & message)
-        _STATUSLogWriter.Flush()
-    End Sub
 
     'Added 2/3/2020
     Friend _RCAPseudocodeDic As SortedDictionary(Of String, TELTANORSystem.Databases.RETSYS.M_RCA_PSEUDOCODE)
