@@ -176,7 +176,8 @@ Namespace TELTANORSystem.TELTANORNetBase
                 f.StartPosition = FormStartPosition.Manual
                 f.Bounds = New Rectangle(CInt(v(0)), CInt(v(1)), CInt(v(2)), CInt(v(3)))
             Else
-                f.Size = New Size(width, height)
+                ' the caller's default size, but never smaller than the form as designed
+                f.Size = New Size(Math.Max(width, f.Width), Math.Max(height, f.Height))
             End If
         End Sub
 

@@ -100,10 +100,21 @@ Namespace TELTANORSystem.StandIn
         Shared Sub PutBenTable(q As ServerRequest, r As ServerReply)
             Dim m = q.Message, d = Fld(m, 1, 3), y = Fld(m, 4, 4), t = Fld(m, 8, 6), mode = Fld(m, 14, 1)
             Dim rec = Stamp(Put(Put(Put(Fld(m, 35, 525), 1, 3, d), 4, 4, y), 8, 6, t), q.User, 14)
+            ' EE pays, prorate base and the 24 FTE bounds/values (12 each from 58) are kept as numbers: "0000001.0000" -> "      1.0000"
+            For i = 0 To 25
+                rec = Put(rec, 58 + 12 * i, 12, Amount(Fld(rec, 58 + 12 * i, 12)))
+            Next
             If Write(BEN, Find(BEN, 1, 3, d, 4, 4, y, 8, 6, t), mode, rec, r) Then
                 SendText(r, "Benefit table " & t.Trim() & If(mode = "A", " added.", If(mode = "D", " deleted.", " changed.")))
             End If
         End Sub
+
+        ' a zero-filled number as the server shows it: leading zeros dropped, decimals kept, right-aligned; other text as it is
+        Private Shared Function Amount(s As String) As String
+            Dim t = s.Trim(), v As Decimal
+            If Not Decimal.TryParse(t, Globalization.NumberStyles.AllowDecimalPoint, Globalization.CultureInfo.InvariantCulture, v) Then Return s
+            Return v.ToString("F" & If(t.Contains("."), t.Length - t.IndexOf(".") - 1, 0), Globalization.CultureInfo.InvariantCulture).PadLeft(s.Length)
+        End Function
 
     End Class
 
