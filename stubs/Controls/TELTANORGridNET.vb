@@ -193,6 +193,14 @@ Namespace TELTANORSystem.GUI.Controls
             MyBase.OnUserAddedRow(e)
             RaiseEvent Dirty("RowAdded")
         End Sub
+        ' An icon put in an image cell is shown as its bitmap (the runtime's image cell draws only images).
+        Protected Overrides Sub OnCellFormatting(e As DataGridViewCellFormattingEventArgs)
+            MyBase.OnCellFormatting(e)
+            If TypeOf e.Value Is Icon AndAlso GetType(Image).IsAssignableFrom(e.DesiredType) Then
+                e.Value = CType(e.Value, Icon).ToBitmap()
+                e.FormattingApplied = True
+            End If
+        End Sub
         Protected Overrides Sub OnCellMouseDown(e As DataGridViewCellMouseEventArgs)
             If ChangeCellOnRightClick AndAlso e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
                 Try

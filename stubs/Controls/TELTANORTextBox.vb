@@ -92,9 +92,20 @@ Namespace TELTANORSystem.GUI.Controls
             MyBase.OnBackColorChanged(e)
         End Sub
         Protected Overrides Sub OnEnter(e As EventArgs)
-            _focus = True : _typed = False : ShowBackColor()
+            _focus = True : _typed = False : _entered = True : ShowBackColor()
             If AssociateLabel IsNot Nothing AndAlso AssociateLabelHighlightOnFocus Then AssociateLabel.Font = New Font(AssociateLabel.Font, FontStyle.Bold)
             MyBase.OnEnter(e)
+        End Sub
+        ' A box validates when the user leaves it (as on Windows); the runtime here also validates every
+        ' box of a closing form, which would run Validated code of boxes the user never entered.
+        Private _entered As Boolean
+        Protected Overrides Sub OnValidating(e As System.ComponentModel.CancelEventArgs)
+            If _entered Then MyBase.OnValidating(e)
+        End Sub
+        Protected Overrides Sub OnValidated(e As EventArgs)
+            If Not _entered Then Return
+            _entered = False
+            MyBase.OnValidated(e)
         End Sub
         Protected Overrides Sub OnLeave(e As EventArgs)
             _focus = False : ShowBackColor()
