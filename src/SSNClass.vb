@@ -1,6 +1,6 @@
 Option Explicit On
 
-Imports TELTANORNetDatabases
+Imports TELTANORSystem.TELTANORNetDatabases
 
 Public Class SSNClass
     Friend ReadOnly Property lblSSNCaptionVisible As Boolean

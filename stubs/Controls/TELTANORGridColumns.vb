@@ -166,6 +166,35 @@ Namespace TELTANORSystem.GUI.Controls
         End Sub
     End Class
 
+    ' Mono's combo box cell shows and stores the list's text and opens on the first item: with a
+    ' ValueMember this one shows the DisplayMember text of its value, opens on it and stores the value of the text chosen.
+    Friend Class MonoComboBoxCell
+        Inherits DataGridViewComboBoxCell
+        Private Function Map(v As Object, toText As Boolean) As Object
+            Dim list As Collections.IList = If(TypeOf DataSource Is ComponentModel.IListSource, CType(DataSource, ComponentModel.IListSource).GetList(), TryCast(DataSource, Collections.IList))
+            If list Is Nothing OrElse v Is Nothing OrElse ValueMember = "" OrElse DisplayMember = "" Then Return Nothing
+            Dim fromM As String = If(toText, ValueMember, DisplayMember), toM As String = If(toText, DisplayMember, ValueMember)
+            For Each it As Object In list
+                Dim props As ComponentModel.PropertyDescriptorCollection = ComponentModel.TypeDescriptor.GetProperties(it)
+                If CStr(props(fromM).GetValue(it)) = CStr(v) Then Return props(toM).GetValue(it)
+            Next
+            Return Nothing
+        End Function
+        Protected Overrides Function GetFormattedValue(value As Object, rowIndex As Integer, ByRef cellStyle As DataGridViewCellStyle, valueTypeConverter As ComponentModel.TypeConverter,
+                                                       formattedValueTypeConverter As ComponentModel.TypeConverter, context As DataGridViewDataErrorContexts) As Object
+            Return If(Map(value, True), MyBase.GetFormattedValue(value, rowIndex, cellStyle, valueTypeConverter, formattedValueTypeConverter, context))
+        End Function
+        Public Overrides Function ParseFormattedValue(formattedValue As Object, cellStyle As DataGridViewCellStyle, formattedValueTypeConverter As ComponentModel.TypeConverter,
+                                                      valueTypeConverter As ComponentModel.TypeConverter) As Object
+            Return If(Map(formattedValue, False), MyBase.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter))
+        End Function
+        Public Overrides Sub InitializeEditingControl(rowIndex As Integer, initialFormattedValue As Object, dataGridViewCellStyle As DataGridViewCellStyle)
+            MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
+            Dim box = TryCast(DataGridView.EditingControl, ComboBox)
+            If box IsNot Nothing AndAlso initialFormattedValue IsNot Nothing Then box.SelectedIndex = box.FindStringExact(CStr(initialFormattedValue))
+        End Sub
+    End Class
+
     ' A text column edited with a TELTANORTextBoxEditingControl.
     Public Class TELTANORTextBoxColumn
         Inherits DataGridViewTextBoxColumn

@@ -107,7 +107,17 @@ Namespace TELTANORSystem.GUI.Controls
         Public Sub SetCellValue(col As Integer, row As Integer, value As Object)
             ' an icon set into an image cell is kept as its bitmap (the image cell draws images)
             If TypeOf value Is Icon AndAlso TypeOf Rows(row).Cells(col) Is DataGridViewImageCell Then value = CType(value, Icon).ToBitmap()
+            ' set by a CellValidating handler into the cell being committed, it replaces the typed text (Mono stores that afterwards)
+            If _validating AndAlso CurrentCell IsNot Nothing AndAlso CurrentCell.ColumnIndex = col AndAlso CurrentCell.RowIndex = row Then _committed = {col, row, value}
             Rows(row).Cells(col).Value = value
+        End Sub
+        Private _committed() As Object
+        Protected Overrides Sub OnCellValueChanged(e As DataGridViewCellEventArgs)
+            MyBase.OnCellValueChanged(e)
+            Dim c() As Object = _committed
+            If c Is Nothing OrElse _validating OrElse CInt(c(0)) <> e.ColumnIndex OrElse CInt(c(1)) <> e.RowIndex Then Return
+            _committed = Nothing
+            Rows(e.RowIndex).Cells(e.ColumnIndex).Value = c(2)
         End Sub
 
         ' Adds a row (with the values given, in column order); returns its index.
@@ -146,6 +156,20 @@ Namespace TELTANORSystem.GUI.Controls
             Return Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()
         End Function
 
+        ' Mono's grid never sets its first displayed cell: then it is the first visible column's cell of the top row shown.
+        Public Shadows Property FirstDisplayedCell As DataGridViewCell
+            Get
+                If MyBase.FirstDisplayedCell IsNot Nothing Then Return MyBase.FirstDisplayedCell
+                Dim cols As List(Of DataGridViewColumn) = VisibleColumns()
+                Dim r As Integer = If(FirstDisplayedScrollingRowIndex >= 0, FirstDisplayedScrollingRowIndex, Rows.GetFirstRow(DataGridViewElementStates.Visible))
+                If cols.Count = 0 OrElse r < 0 OrElse r >= Rows.Count Then Return Nothing
+                Return Rows(r).Cells(cols(0).Index)
+            End Get
+            Set(value As DataGridViewCell)
+                MyBase.FirstDisplayedCell = value
+            End Set
+        End Property
+
         ' Makes the first visible cell of the row current (scrolling to it).
         Public Sub GoToRow(row As Integer)
             If row < 0 OrElse row >= Rows.Count Then Return
@@ -165,7 +189,7 @@ Namespace TELTANORSystem.GUI.Controls
             RaiseEvent Dirty("CellChanged")
         End Sub
         Protected Overrides Sub OnCellBeginEdit(e As DataGridViewCellCancelEventArgs)
-            _dirtyRaised = False
+            _dirtyRaised = False : _committed = Nothing
             MyBase.OnCellBeginEdit(e)
         End Sub
         Protected Overrides Sub OnCurrentCellDirtyStateChanged(e As EventArgs)
@@ -214,6 +238,17 @@ Namespace TELTANORSystem.GUI.Controls
                 End Try
             End If
             MyBase.OnCellMouseDown(e)
+        End Sub
+
+        ' On Mono a combo box column gets the cell that maps its values to the list's texts (TELTANORGridColumns.vb).
+        Protected Overrides Sub OnColumnAdded(e As DataGridViewColumnEventArgs)
+            Dim t = TryCast(e.Column.CellTemplate, DataGridViewComboBoxCell)
+            If GridEditing.OnMono AndAlso t IsNot Nothing AndAlso t.GetType() Is GetType(DataGridViewComboBoxCell) Then
+                Dim c As New MonoComboBoxCell With {.DataSource = t.DataSource, .ValueMember = t.ValueMember, .DisplayMember = t.DisplayMember}
+                c.Items.AddRange(t.Items.Cast(Of Object)().ToArray())
+                e.Column.CellTemplate = c
+            End If
+            MyBase.OnColumnAdded(e)
         End Sub
 
         ' A program path (with backslashes) as this machine writes it.
