@@ -230,26 +230,6 @@ Namespace TELTANORSystem.GUI.Controls
             MyBase.OnUserAddedRow(e)
             RaiseEvent Dirty("RowAdded")
         End Sub
-        ' The top-left cell shown (the runtime here leaves the base property unset until it is assigned).
-        Public Shadows Property FirstDisplayedCell As DataGridViewCell
-            Get
-                Dim r = FirstDisplayedScrollingRowIndex, c = FirstDisplayedScrollingColumnIndex
-                If r < 0 OrElse c < 0 OrElse r >= Rows.Count Then Return Nothing
-                Return Rows(r).Cells(c)
-            End Get
-            Set(value As DataGridViewCell)
-                MyBase.FirstDisplayedCell = value
-            End Set
-        End Property
-
-        ' An icon put in an image cell is shown as its bitmap (the runtime's image cell draws only images).
-        Protected Overrides Sub OnCellFormatting(e As DataGridViewCellFormattingEventArgs)
-            MyBase.OnCellFormatting(e)
-            If TypeOf e.Value Is Icon AndAlso GetType(Image).IsAssignableFrom(e.DesiredType) Then
-                e.Value = CType(e.Value, Icon).ToBitmap()
-                e.FormattingApplied = True
-            End If
-        End Sub
         Protected Overrides Sub OnCellMouseDown(e As DataGridViewCellMouseEventArgs)
             If ChangeCellOnRightClick AndAlso e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
                 Try
