@@ -58,7 +58,11 @@ Namespace TELTANORSystem.TELTANORNetBase
 
         Public Sub setDataAccessMode(mode As DATA_FORM_MODE)
             DataMode = mode
-            DataAccessModePanel.Text = ModeString(mode)
+            Select Case CInt(mode)
+                Case 1 : DataAccessModePanel.Text = "Add"
+                Case 2 : DataAccessModePanel.Text = "Change"
+                Case Else : DataAccessModePanel.Text = "View"
+            End Select
         End Sub
     End Class
 
