@@ -8,6 +8,7 @@ Imports TELTANORSystem.TELTANORNetBase.SaveCustomSettings
 Imports TELTANORSystem.TELTANORNetBase.TELTANORGlobal
 Imports TELTANORSystem.TELTANORNetBase.CoreRoutines
 Imports TELTANORSystem.Databases
+Imports FenvaZo.GlobalServerCalls
 
 
 ''' <summary>
@@ -546,7 +547,7 @@ Public Class frmMFOfferOfCoverageCopy
     Private Sub UpdateFormCaption()
         Dim strCaption As String
         Dim strDistrict As String
-        Dim mydistrict As New DISTRICT
+        Dim mydistrict As New PERPAY.DISTRICT
 
 
         Try
