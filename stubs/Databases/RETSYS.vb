@@ -23,7 +23,7 @@ Namespace TELTANORSystem.Databases.RETSYS
         Public Property MrpAc As String : Public Property MrpPc As String : Public Property MrpCc As String : Public Property MrpRs As String()
     End Class
 
-    ' Reads an employee's retirement master rows (D_RET_MASTER layout) from the stand-in server's store, table D_RET_MASTER.
+    ' Reads an employee's retirement master rows (D_RET_MASTER layout) from the stand-in server (RETSYS/RETMAST 01/01).
     Public Class RetMaster
         Public Class RetMasterSearchParms
             Public District As String = "", SSN As String = "", Status As String = ""
@@ -33,22 +33,15 @@ Namespace TELTANORSystem.Databases.RETSYS
         Public Property Requested_RetMaster As New Collection
         Public Event NotifyGetRecordsDone()
 
-        ' Keeps the rows whose district, SSN and status match the search parms (a blank parm matches all).
+        ' Asks the server for the rows whose district, SSN and status match the search parms (a blank parm matches all).
         Public Sub GetRecords(socketProxy As Object)
             Requested_RetMaster = New Collection
-            Dim store = Type.GetType("TELTANORSystem.StandIn.Store")
-            Dim rows = If(store Is Nothing, Nothing, CType(store.GetMethod("Rows").Invoke(Nothing, {"D_RET_MASTER"}), IEnumerable(Of String)))
-            For Each line In If(rows, New String() {})
-                Dim r = D_RET_MASTER.FromString(line)
-                If Matches(r.DrmDiNo, SearchParms.District) AndAlso Matches(r.DrmSsn, SearchParms.SSN) AndAlso Matches(r.DrmStatus, SearchParms.Status) Then
-                    Requested_RetMaster.Add(line)
-                End If
+            Dim reply = StandIn.Server.Handle(New StandIn.ServerRequest With {.App = "RETSYS", .Module = "RETMAST", .Task = "GENERAL", .Cmd = "01", .Option = "01",
+                .Message = Left(SearchParms.District & Space(2), 2) & Left(SearchParms.SSN & Space(9), 9) & Left(SearchParms.Status & " ", 1)})
+            For Each m In reply.Messages.Where(Function(x) x.Status = "02")
+                Requested_RetMaster.Add(m.Info)
             Next
             RaiseEvent NotifyGetRecordsDone()
         End Sub
-
-        Private Shared Function Matches(value As String, wanted As String) As Boolean
-            Return Trim(wanted) = "" OrElse Trim(value) = Trim(wanted)
-        End Function
     End Class
 End Namespace
