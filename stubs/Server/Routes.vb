@@ -68,14 +68,14 @@ Namespace TELTANORSystem.StandIn
         End Function
 
         ' whole records in one 02 block, then 03 carrying the record size and count (cache-mode callers split on it)
-        Sub SendList(reply As ServerReply, recs As List(Of String), size As Integer)
+        Sub SendList(reply As ServerReply, recs As IEnumerable(Of String), size As Integer)
             reply.Records(recs, size)
-            reply.Message("03", "", size, recs.Count)
+            reply.Message("03", "", size, recs.Count())
         End Sub
 
         ' a result text as the only record (Records(0) of a cache-mode caller), then 03
         Sub SendText(reply As ServerReply, text As String)
-            SendList(reply, New List(Of String) From {text}, text.Length)
+            SendList(reply, {text}, text.Length)
         End Sub
 
     End Module

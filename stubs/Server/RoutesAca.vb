@@ -38,7 +38,7 @@ Namespace TELTANORSystem.StandIn
         ' 1094-C receipt/SID/status, 1094-C and 1094-B options (97)
         Shared Sub TransInfo(q As ServerRequest, r As ServerReply)
             Dim rows = Pick(ALE, False, 4, 4, Fld(q.Message, 1, 4)).Select(Function(a) Fld(a, 1, 3) & Fld(a, 52, 50) & Fld(a, 4, 4) &
-                Fld(a, 712, 12) & Fld(a, 724, 13) & Fld(a, 737, 13) & Fld(a, 41, 1) & Fld(a, 42, 1)).ToList()
+                Fld(a, 712, 12) & Fld(a, 724, 13) & Fld(a, 737, 13) & Fld(a, 41, 1) & Fld(a, 42, 1))
             SendList(r, rows, 97)
         End Sub
 
@@ -86,7 +86,7 @@ Namespace TELTANORSystem.StandIn
         ' 04/03: district(3) year(4) -> table id, EE pays, prorate base, prorate flag (51)
         Shared Sub ListBenTables(q As ServerRequest, r As ServerReply)
             Dim rows = Pick(BEN, False, 1, 3, Fld(q.Message, 1, 3), 4, 4, Fld(q.Message, 4, 4))
-            SendList(r, rows.Select(Function(b) Fld(b, 8, 6) & Fld(b, 58, 24) & Fld(b, 38, 1)).ToList(), 51)
+            SendList(r, rows.Select(Function(b) Fld(b, 8, 6) & Fld(b, 58, 24) & Fld(b, 38, 1)), 51)
         End Sub
 
         ' 04/01: district(3) year(4) table id(6)

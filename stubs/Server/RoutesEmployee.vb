@@ -17,8 +17,7 @@ Namespace TELTANORSystem.StandIn
     ''' ethnic 458-459, race/ethnic 460-461, race 462-464, home phone area 465-467 / number 468-474.
     ''' </summary>
     Public Class EmployeeRoutes
-        Public Const EMP As String = "EMPLOYEES"
-        Public Const REPLY_SIZE As Integer = 285
+        Friend Const EMP = "EMPLOYEES", REPLY_SIZE = 285
 
         Public Shared Sub RegisterRoutes()
             Server.Register("HRE", "HRELSX", "02", "01", AddressOf SearchRoute)
@@ -50,17 +49,10 @@ Namespace TELTANORSystem.StandIn
             {357, 30, 286, 36}, {387, 18, 358, 22}, {405, 2, 380, 2}, {407, 10, 382, 10}, {417, 3, 465, 3},
             {420, 7, 468, 7}, {427, 3, 247, 3}, {430, 7, 250, 7}, {437, 10, 257, 10}}
 
-        ' 1-based slice, space-filled past the end
-        Private Shared Function F(s As String, start As Integer, len As Integer) As String
-            s = If(s, "")
-            Return If(start > s.Length, "", Mid(s, start, len)).PadRight(len)
-        End Function
-
-        ' trimmed, upper case, digits without leading zeros ("01" = "1")
-        Private Shared Function N(s As String) As String
-            s = If(s, "").Trim().ToUpperInvariant()
-            If s <> "" AndAlso s.All(AddressOf Char.IsDigit) Then s = s.TrimStart("0"c).PadLeft(1, "0"c)
-            Return s
+        ' the employee of district d whose SSN (an id of 9 characters) or else external reference is id; Nothing when none
+        Friend Shared Function Employee(d As String, id As String) As String
+            id = id.Trim()
+            Return Store.Rows(EMP).FirstOrDefault(Function(e) Hit(e, False, {1, 2, d, If(id.Length = 9, 4, 13), If(id.Length = 9, 9, 6), id}))
         End Function
 
         ' whole records, at most 28 (7980 characters) a block, then 03 with the record size and count
@@ -78,51 +70,51 @@ Namespace TELTANORSystem.StandIn
         Private Shared Sub SearchRoute(req As ServerRequest, reply As ServerReply)
             Dim spec = If(req.Message, "")
             Dim hits = Store.Rows(EMP).Where(Function(r) Matches(r, spec)).ToList()
-            hits.Sort(Function(a, b) String.Compare(F(a, 19, 60) & F(a, 1, 12), F(b, 19, 60) & F(b, 1, 12), StringComparison.OrdinalIgnoreCase))
+            hits.Sort(Function(a, b) String.Compare(Fld(a, 19, 60) & Fld(a, 1, 12), Fld(b, 19, 60) & Fld(b, 1, 12), StringComparison.OrdinalIgnoreCase))
             SendEmployees(reply, hits, "No employees match the search.")
         End Sub
 
         Private Shared Function Matches(r As String, spec As String) As Boolean
-            Dim dist = F(spec, 2, 2)
-            If dist.Trim() <> "" AndAlso dist.Trim().ToUpperInvariant() <> "A" AndAlso dist.ToUpperInvariant() <> "AS" AndAlso N(dist) <> N(F(r, 1, 2)) Then Return False
-            Dim terminated = F(r, 231, 1) = "T"
-            Select Case F(spec, 46, 1)
+            Dim dist = Fld(spec, 2, 2)
+            If dist.Trim() <> "" AndAlso dist.Trim().ToUpperInvariant() <> "A" AndAlso dist.ToUpperInvariant() <> "AS" AndAlso Norm(dist) <> Norm(Fld(r, 1, 2)) Then Return False
+            Dim terminated = Fld(r, 231, 1) = "T"
+            Select Case Fld(spec, 46, 1)
                 Case "I"
                 Case "O" : If Not terminated Then Return False
                 Case Else : If terminated Then Return False
             End Select
-            Dim value = F(spec, 6, 40).Trim().ToUpperInvariant()
-            Select Case F(spec, 4, 2)
-                Case "SS" : If value <> "" AndAlso value.Replace("-", "") <> F(r, 4, 9) Then Return False
-                Case "ER" : If value <> "" AndAlso N(value) <> N(F(r, 13, 6)) Then Return False
-                Case "FN" : If Not NameStarts(F(r, 49, 30), value) AndAlso Not NameStarts(F(r, 169, 30), value) Then Return False
+            Dim value = Fld(spec, 6, 40).Trim().ToUpperInvariant()
+            Select Case Fld(spec, 4, 2)
+                Case "SS" : If value <> "" AndAlso value.Replace("-", "") <> Fld(r, 4, 9) Then Return False
+                Case "ER" : If value <> "" AndAlso Norm(value) <> Norm(Fld(r, 13, 6)) Then Return False
+                Case "FN" : If Not NameStarts(Fld(r, 49, 30), value) AndAlso Not NameStarts(Fld(r, 169, 30), value) Then Return False
                 Case Else
                     ' "Last" or "Last, First"; "*" or blank matches every name; previous names count too
                     Dim parts = value.Split(","c)
                     Dim first = If(parts.Length > 1, parts(1), "")
-                    If Not (NameStarts(F(r, 19, 30), parts(0)) AndAlso NameStarts(F(r, 49, 30), first)) AndAlso
-                       Not (NameStarts(F(r, 139, 30), parts(0)) AndAlso NameStarts(F(r, 169, 30), first)) Then Return False
+                    If Not (NameStarts(Fld(r, 19, 30), parts(0)) AndAlso NameStarts(Fld(r, 49, 30), first)) AndAlso
+                       Not (NameStarts(Fld(r, 139, 30), parts(0)) AndAlso NameStarts(Fld(r, 169, 30), first)) Then Return False
             End Select
             If spec.Length <= 49 Then Return True
 
             Dim isEx = spec.Length > 546
-            If F(spec, 50, 1).Trim() <> "" AndAlso F(spec, 50, 1) <> F(r, 242, 1) Then Return False
+            If Fld(spec, 50, 1).Trim() <> "" AndAlso Fld(spec, 50, 1) <> Fld(r, 242, 1) Then Return False
             Dim codes = If(isEx, CodesEx, CodesOld)
             For i As Integer = 0 To codes.GetUpperBound(0)
-                Dim c = i, op = If(codes(c, 0) = 0, "EQ", F(spec, codes(c, 0), 2))
-                Dim wanted = Enumerable.Range(0, codes(c, 2)).Select(Function(k) N(F(spec, codes(c, 1) + k * codes(c, 3), codes(c, 3)))).Where(Function(v) v <> "").ToList()
-                If Not CodeOK(N(F(r, codes(i, 4), codes(i, 5))), op, wanted) Then Return False
+                Dim c = i, op = If(codes(c, 0) = 0, "EQ", Fld(spec, codes(c, 0), 2))
+                Dim wanted = Enumerable.Range(0, codes(c, 2)).Select(Function(k) Norm(Fld(spec, codes(c, 1) + k * codes(c, 3), codes(c, 3)))).Where(Function(v) v <> "").ToList()
+                If Not CodeOK(Norm(Fld(r, codes(i, 4), codes(i, 5))), op, wanted) Then Return False
             Next
             Dim dates = If(isEx, DatesEx, DatesOld)
             For i As Integer = 0 To dates.GetUpperBound(0)
                 Dim w = If(dates(i, 3) = 1, 5, 10)
-                If Not DateOK(F(r, dates(i, 2), 8), F(spec, dates(i, 0), w), F(spec, dates(i, 1), w), dates(i, 3) = 1) Then Return False
+                If Not DateOK(Fld(r, dates(i, 2), 8), Fld(spec, dates(i, 0), w), Fld(spec, dates(i, 1), w), dates(i, 3) = 1) Then Return False
             Next
             Dim texts = If(isEx, TextsEx, TextsOld)
             For i As Integer = 0 To texts.GetUpperBound(0)
-                If Not NameStarts(F(r, texts(i, 2), texts(i, 3)), F(spec, texts(i, 0), texts(i, 1)).Trim().ToUpperInvariant()) Then Return False
+                If Not NameStarts(Fld(r, texts(i, 2), texts(i, 3)), Fld(spec, texts(i, 0), texts(i, 1)).Trim().ToUpperInvariant()) Then Return False
             Next
-            Return Not isEx OrElse AcaOK(r, F(spec, 1192, 4), F(spec, 1196, 4), F(spec, 1200, 1))
+            Return Not isEx OrElse AcaOK(r, Fld(spec, 1192, 4), Fld(spec, 1196, 4), Fld(spec, 1200, 1))
         End Function
 
         Private Shared Function NameStarts(stored As String, wanted As String) As Boolean
@@ -154,7 +146,7 @@ Namespace TELTANORSystem.StandIn
         Private Shared Function DateOK(stored As String, fromText As String, toText As String, md As Boolean) As Boolean
             Dim lo = Bound(fromText, md), hi = Bound(toText, md)
             If lo = "" AndAlso hi = "" Then Return True
-            Dim v = If(md, F(stored, 5, 4), stored)
+            Dim v = If(md, Fld(stored, 5, 4), stored)
             If v.Trim() = "" OrElse v.Trim("0"c) = "" Then Return False
             Return (lo = "" OrElse String.CompareOrdinal(v, lo) >= 0) AndAlso (hi = "" OrElse String.CompareOrdinal(v, hi) <= 0)
         End Function
@@ -169,24 +161,24 @@ Namespace TELTANORSystem.StandIn
         ' 1 (or blank) current, 2 previous, 3 model, 4 model or current
         Private Shared Function AcaOK(r As String, fromCode As String, toCode As String, assignment As String) As Boolean
             If fromCode.Trim() = "" AndAlso toCode.Trim() = "" Then Return True
-            Dim lo = N(If(fromCode.Trim() = "", toCode, fromCode)), hi = N(If(toCode.Trim() = "", fromCode, toCode))
+            Dim lo = Norm(If(fromCode.Trim() = "", toCode, fromCode)), hi = Norm(If(toCode.Trim() = "", fromCode, toCode))
             Dim positions As Integer() = {424}
             Select Case assignment
                 Case "2" : positions = {428}
                 Case "3" : positions = {432}
                 Case "4" : positions = {432, 424}
             End Select
-            Return positions.Any(Function(p) F(r, p, 4).Trim() <> "" AndAlso Cmp(N(F(r, p, 4)), lo) >= 0 AndAlso Cmp(N(F(r, p, 4)), hi) <= 0)
+            Return positions.Any(Function(p) Fld(r, p, 4).Trim() <> "" AndAlso Cmp(Norm(Fld(r, p, 4)), lo) >= 0 AndAlso Cmp(Norm(Fld(r, p, 4)), hi) <= 0)
         End Function
 
         ' 02/02: fiscal year 4, list type 2, key count 4, then DI0SSN keys of 12; the employees found, in key order
         Private Shared Sub ByKeysRoute(req As ServerRequest, reply As ServerReply)
             Dim m = If(req.Message, ""), count As Integer
-            Integer.TryParse(F(m, 7, 4), count)
+            Integer.TryParse(Fld(m, 7, 4), count)
             Dim found As New List(Of String)
             For i As Integer = 0 To count - 1
-                Dim key = F(m, 11 + i * 12, 12)
-                Dim row = Store.Rows(EMP).FirstOrDefault(Function(r) N(F(r, 1, 2)) = N(F(key, 1, 2)) AndAlso F(r, 4, 9) = F(key, 4, 9))
+                Dim key = Fld(m, 11 + i * 12, 12)
+                Dim row = Employee(Fld(key, 1, 2), Fld(key, 4, 9))
                 If row IsNot Nothing Then found.Add(row)
             Next
             SendEmployees(reply, found, "None of the selected employees was found.")
@@ -194,9 +186,9 @@ Namespace TELTANORSystem.StandIn
 
         ' 02/03: DI0SSN 12, last 30, first 30, middle initial 1, birth date 8; 04 when the SSN is taken in that district
         Private Shared Sub DuplicateCheckRoute(req As ServerRequest, reply As ServerReply)
-            Dim key = F(req.Message, 1, 12)
-            If Not F(key, 4, 9).All(AddressOf Char.IsDigit) Then reply.Fail("Error:  SSN entered is not valid.") : Return
-            If Store.Rows(EMP).Any(Function(r) N(F(r, 1, 2)) = N(F(key, 1, 2)) AndAlso F(r, 4, 9) = F(key, 4, 9)) Then
+            Dim key = Fld(req.Message, 1, 12)
+            If Not Fld(key, 4, 9).All(AddressOf Char.IsDigit) Then reply.Fail("Error:  SSN entered is not valid.") : Return
+            If Employee(Fld(key, 1, 2), Fld(key, 4, 9)) IsNot Nothing Then
                 reply.Fail("Error:  SSN entered already exists.")
             Else
                 reply.Done()

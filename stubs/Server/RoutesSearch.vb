@@ -8,19 +8,18 @@ Namespace TELTANORSystem.StandIn
         Const TBL = "LOOKUPS"
 
         Public Shared Sub RegisterRoutes()
-            Server.Register("HRE", "PCTSUB", "12", "03", Sub(q, r) Reply(r, Find("JOBCODE", F(q, 1, 2), "", F(q, 3, 6)), 46, Function(c) c(1).PadLeft(2, "0"c) & P(c(3), 6) & P(c(4), 30) & P(c(5), 8)))
-            Server.Register("HRE", "PCTSUB", "12", "01", Sub(q, r) Reply(r, Find("SALSCHED", F(q, 1, 2), F(q, 3, 2), ""), 89, Function(c) c(1).PadLeft(2, "0"c) & Right(c(2), 2) & P(c(3), 4) & P(c(4), 30) & P(c(5), 1)))
-            Server.Register("HRE", "HRXSUB", "12", "01", Sub(q, r) Reply(r, Find("PAYNAME", "", F(q, 1, 2), ""), 58, Function(c) Right(c(2), 2) & P(c(3), 6)))
-            Server.Register("HRE", "HRPPMN", "12", "13", Sub(q, r) Reply(r, Find("PAYSCHED", F(q, 1, 2), F(q, 3, 2), F(q, 6, 6)), 905, Function(c) P(c(3), 6) & P(c(4), 30)))
-            Server.Register("HRE", "HRPPMN", "12", "14", Sub(q, r) Reply(r, Find("STATDED", F(q, 1, 2), F(q, 3, 2), F(q, 6, 6)), 230, Function(c) P(c(3), 6) & P(c(4), 30)))
-            Server.Register("HRE", "HRPPMN", "12", "15", Sub(q, r) Reply(r, Find("PAYCODE", F(q, 1, 2), "", ""), 92, Function(c) P(c(3), 2) & P(c(4), 30) & P(c(5), 8) & P(c(3), 2) & P(c(4), 30)))
-            Server.Register("HRE", "HRPPMN", "12", "17", Sub(q, r) Reply(r, Find("WORKCAL", F(q, 1, 2), F(q, 3, 2), ""), 88, Function(c) c(1).PadLeft(2, "0"c) & Right(c(2), 2) & P(c(3), 4) & P(c(4), 30)))
-            Server.Register("HRE", "HRELSX", "02", "10", Sub(q, r) Reply(r, Find("SEARCHFLD", "", "", ""), 100, Function(c) P(c(3), 8) & P(c(4), 30) & P(c(4), 20) & P(c(5), 5)))
+            Server.Register("HRE", "PCTSUB", "12", "03", Sub(q, r) SendList(r, Find("JOBCODE", F(q, 1, 2), "", F(q, 3, 6)).Select(Function(c) c(1).PadLeft(2, "0"c) & P(c(3), 6) & P(c(4), 30) & P(c(5), 8)), 46))
+            Server.Register("HRE", "PCTSUB", "12", "01", Sub(q, r) SendList(r, Find("SALSCHED", F(q, 1, 2), F(q, 3, 2), "").Select(Function(c) c(1).PadLeft(2, "0"c) & Right(c(2), 2) & P(c(3), 4) & P(c(4), 30) & P(c(5), 1)), 89))
+            Server.Register("HRE", "HRXSUB", "12", "01", Sub(q, r) SendList(r, Find("PAYNAME", "", F(q, 1, 2), "").Select(Function(c) Right(c(2), 2) & P(c(3), 6)), 58))
+            Server.Register("HRE", "HRPPMN", "12", "13", Sub(q, r) SendList(r, Find("PAYSCHED", F(q, 1, 2), F(q, 3, 2), F(q, 6, 6)).Select(Function(c) P(c(3), 6) & P(c(4), 30)), 905))
+            Server.Register("HRE", "HRPPMN", "12", "14", Sub(q, r) SendList(r, Find("STATDED", F(q, 1, 2), F(q, 3, 2), F(q, 6, 6)).Select(Function(c) P(c(3), 6) & P(c(4), 30)), 230))
+            Server.Register("HRE", "HRPPMN", "12", "15", Sub(q, r) SendList(r, Find("PAYCODE", F(q, 1, 2), "", "").Select(Function(c) P(c(3), 2) & P(c(4), 30) & P(c(5), 8) & P(c(3), 2) & P(c(4), 30)), 92))
+            Server.Register("HRE", "HRPPMN", "12", "17", Sub(q, r) SendList(r, Find("WORKCAL", F(q, 1, 2), F(q, 3, 2), "").Select(Function(c) c(1).PadLeft(2, "0"c) & Right(c(2), 2) & P(c(3), 4) & P(c(4), 30)), 88))
+            Server.Register("HRE", "HRELSX", "02", "10", Sub(q, r) SendList(r, Find("SEARCHFLD", "", "", "").Select(Function(c) P(c(3), 8) & P(c(4), 30) & P(c(4), 20) & P(c(5), 5)), 100))
         End Sub
 
         Private Shared Function F(q As ServerRequest, start As Integer, len As Integer) As String
-            Dim m = If(q.Message, "")
-            Return If(start > m.Length, "", Mid(m, start, len)).Trim()
+            Return Fld(q.Message, start, len).Trim()
         End Function
 
         Private Shared Function P(s As String, len As Integer) As String
@@ -36,12 +35,6 @@ Namespace TELTANORSystem.StandIn
                           (fy = "" OrElse c(2) = "" OrElse Right(c(2), 2) = Right(fy, 2)) AndAlso c(3).StartsWith(code)).
                 OrderBy(Function(c) c(3)).ToList()
         End Function
-
-        ' Whole records of the size the caller splits by, in one block, then 03; nothing found is 03 without data.
-        Private Shared Sub Reply(r As ServerReply, found As List(Of String()), size As Integer, record As Func(Of String(), String))
-            r.Records(found.Select(record), size)
-            r.Message("03", "", size, found.Count)
-        End Sub
     End Class
 
 End Namespace

@@ -2,22 +2,10 @@
 Namespace TELTANORSystem.StandIn
 
     Public Class UploadRoutes
-        ' EMPLOYEES: Employee.EMP_DATA layout (285: district 1-2, SSN 4-12, ext ref 13-18, last/first/middle
-        ' 19/49/79 (30 each), term flag 231 ...) + address 1 286-321, address 2 322-357, city 358-379,
-        ' state 380-381, zip 382-391
-        Friend Const EMP = "EMPLOYEES"
-
         Public Shared Sub RegisterRoutes()
             Server.Register("HRE", "HRACA", "03", "01", AddressOf MonthlyUpload)
             Server.Register("HRE", "HRACA", "03", "02", AddressOf CoveredUpload)
         End Sub
-
-        ' district + EmpID (9 characters = SSN, else the external reference)
-        Friend Shared Function Employee(d As String, id As String) As String
-            id = id.Trim()
-            Return Store.Rows(EMP).FirstOrDefault(Function(e) Norm(Fld(e, 1, 2)) = Norm(d) AndAlso
-                Norm(If(id.Length = 9, Fld(e, 4, 9), Fld(e, 13, 6))) = Norm(id))
-        End Function
 
         ' header: count(2) mode(3) .. details from 24; Nothing (and a 04) when the header is bad
         Shared Function Details(q As ServerRequest, size As Integer, r As ServerReply) As List(Of String)
@@ -46,7 +34,7 @@ Namespace TELTANORSystem.StandIn
             If rows Is Nothing Then Return
             Dim res As New List(Of String)
             For Each x In rows
-                Dim emp = Employee(Fld(x, 1, 3), Fld(x, 4, 10)), msg = Common(x, emp)
+                Dim emp = EmployeeRoutes.Employee(Fld(x, 1, 3), Fld(x, 4, 10)), msg = Common(x, emp)
                 If msg = "" Then msg = CheckMonths(x)
                 If msg = "" Then msg = If(Fld(q.Message, 3, 1) = "Y", ApplyMonths(x, emp, q.User), "Validate OK")
                 res.Add(Fld(x, 4, 10) & msg)
@@ -133,7 +121,7 @@ Namespace TELTANORSystem.StandIn
         End Function
 
         Shared Function CheckCovered(x As String) As String
-            Dim msg = Common(x, Employee(Fld(x, 1, 3), Fld(x, 4, 10))), ssn = Fld(x, 146, 10).Trim(), dob = BirthDate(Fld(x, 156, 10))
+            Dim msg = Common(x, EmployeeRoutes.Employee(Fld(x, 1, 3), Fld(x, 4, 10))), ssn = Fld(x, 146, 10).Trim(), dob = BirthDate(Fld(x, 156, 10))
             If msg <> "" Then Return msg
             If Fld(x, 18, 36).Trim() = "" OrElse Fld(x, 54, 36).Trim() = "" Then Return "Covered individual needs a first and last name"
             If ssn <> "" AndAlso Not IsDigits(ssn) Then Return "Bad covered SSN '" & ssn & "'"
@@ -147,7 +135,7 @@ Namespace TELTANORSystem.StandIn
 
         ' adds the individual to the employee's set, or updates the one with the same SSN (or name and birth date)
         Shared Function ApplyCovered(x As String, user As String) As String
-            Dim d = Fld(x, 1, 3), y = Fld(x, 14, 4), emp = Employee(d, Fld(x, 4, 10)), ssn = Fld(x, 146, 10).Trim()
+            Dim d = Fld(x, 1, 3), y = Fld(x, 14, 4), emp = EmployeeRoutes.Employee(d, Fld(x, 4, 10)), ssn = Fld(x, 146, 10).Trim()
             Dim rec = Put(Put(Put(Put(Space(271), 1, 3, d), 4, 2, "EM"), 6, 10, Fld(emp, 4, 9)), 16, 4, y)
             rec = Put(Put(Put(Put(rec, 64, 36, Fld(x, 18, 36)), 100, 36, Fld(x, 54, 36)), 136, 36, Fld(x, 90, 36)), 172, 20, Fld(x, 126, 20))
             rec = Put(Put(Put(rec, 192, 10, If(ssn = "", "", ssn.PadLeft(10, "0"c))), 202, 8, BirthDate(Fld(x, 156, 10))), 210, 12, Fld(x, 166, 12).ToUpperInvariant())

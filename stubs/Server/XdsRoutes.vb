@@ -14,9 +14,9 @@ Namespace TELTANORSystem.StandIn
             ' RETSYS/RETMAST/01/01: D_RET_MASTER rows matching district (2), SSN (9) and status (1); a blank key part matches all
             Server.Register("RETSYS", "RETMAST", "01", "01",
                 Sub(req, reply)
-                    Dim k = Left(If(req.Message, "") & Space(12), 12)
-                    For Each r In Store.Rows("D_RET_MASTER")
-                        If {(0, 2), (2, 9), (11, 1)}.All(Function(p) k.Substring(p.Item1, p.Item2).Trim() = "" OrElse r.Substring(p.Item1, p.Item2).Trim() = k.Substring(p.Item1, p.Item2).Trim()) Then reply.Data(r, r.Length, 1)
+                    Dim k = req.Message
+                    For Each r In Pick("D_RET_MASTER", True, 1, 2, Fld(k, 1, 2), 3, 9, Fld(k, 3, 9), 12, 1, Fld(k, 12, 1))
+                        reply.Data(r, r.Length, 1)
                     Next
                     reply.Done()
                 End Sub)
