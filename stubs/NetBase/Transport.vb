@@ -57,10 +57,8 @@ Namespace TELTANORSystem.TELTANORNetBase
             CommandInfo = cmd
             Dim req As New StandIn.ServerRequest With {
                 .App = Trim(task.Task_App), .Module = Trim(task.Task_Module), .Task = Trim(task.Task_Task),
-                .Cmd = Trim(cmd.Command), .Option = Trim(cmd.Option), .Status = If(cmd.Status, "00"),
-                .Encrypt = If(cmd.EncryptFlag, "N"), .Message = If(cmd.Message, ""),
+                .Cmd = Trim(cmd.Command), .Option = Trim(cmd.Option), .Status = If(cmd.Status, "00"), .Message = If(cmd.Message, ""),
                 .RecordSize = If(String.IsNullOrEmpty(cmd.RecordSize), If(cmd.Message, "").Length.ToString("0000"), cmd.RecordSize),
-                .NumberOfRecords = If(String.IsNullOrEmpty(cmd.NumberOfRecords), "0001", cmd.NumberOfRecords),
                 .User = TELTANORClass.UserName}
             Dim reply = StandIn.Server.Handle(req)
             TELTANORGlobal.AddStatus(1, String.Format("{0} {1}/{2} {3}/{4} -> {5}", Name, req.App, req.Module, req.Cmd, req.Option,

@@ -64,7 +64,7 @@ Namespace TELTANORSystem.StandIn
                 vars.Add(New KeyValuePair(Of String, String)("SITE", u(3)))
             End If
             Dim num = NewJob(q, "")
-            r.MessageAs("00", "02", num.PadRight(10), 10, 1)
+            r.Message("02", num.PadRight(10), 10, 1, "00")
             r.Records(Script(num, q, "", vars), LINE)
             r.Done()
         End Sub

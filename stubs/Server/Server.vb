@@ -3,9 +3,8 @@ Namespace TELTANORSystem.StandIn
 
     Public Class ServerRequest
         Public App As String = "", [Module] As String = "", Task As String = ""
-        Public Cmd As String = "", [Option] As String = "", Status As String = "00", Encrypt As String = "N"
-        Public Message As String = "", RecordSize As String = "0000", NumberOfRecords As String = "0000"
-        Public User As String = ""
+        Public Cmd As String = "", [Option] As String = "", Status As String = "00"
+        Public Message As String = "", RecordSize As String = "0000", User As String = ""
     End Class
 
     Public Class ServerReply
@@ -15,13 +14,9 @@ Namespace TELTANORSystem.StandIn
         End Class
         Public ReadOnly Messages As New List(Of Msg)
 
-        Public Sub Message(status As String, info As String, recSize As Integer, numRecs As Integer)
-            Messages.Add(New Msg With {.Status = status, .Info = If(info, ""), .RecSize = recSize, .NumRecs = numRecs})
-        End Sub
-        ' A message whose header carries another option than the request's (the job menu's 03/00 job number).
-        Public Sub MessageAs(opt As String, status As String, info As String, recSize As Integer, numRecs As Integer)
-            Message(status, info, recSize, numRecs)
-            Messages.Last().Option = opt
+        ' opt: a header option other than the request's (the job menu's 03/00 job number)
+        Public Sub Message(status As String, info As String, recSize As Integer, numRecs As Integer, Optional opt As String = Nothing)
+            Messages.Add(New Msg With {.Status = status, .Info = If(info, ""), .RecSize = recSize, .NumRecs = numRecs, .Option = opt})
         End Sub
         Public Sub Data(info As String, recSize As Integer, numRecs As Integer)
             Message("02", info, recSize, numRecs)
@@ -121,10 +116,5 @@ Namespace TELTANORSystem.StandIn
             End SyncLock
         End Sub
 
-        Public Shared Sub Reset()
-            SyncLock Tables
-                Tables.Clear()
-            End SyncLock
-        End Sub
     End Class
 End Namespace
