@@ -7,9 +7,7 @@ Namespace TELTANORSystem.TELTANORNetBase
     Public Class TELTANORStatusStripManager
         Private Const UpperName As String = "tssUpperStatusStrip", LowerName As String = "tssLowerStatusStrip"
 
-        Public ReadOnly Property Form As Form
-        Public Property StripMode As TELTANORStatusStripMode
-        Public Property DataMode As DATA_FORM_MODE
+        Private ReadOnly Form As Form
         Public ReadOnly Property UpperStatusStrip As New StatusStrip With {.Name = UpperName, .SizingGrip = False}
         Public ReadOnly Property LowerStatusStrip As New StatusStrip With {.Name = LowerName}
         Public ReadOnly Property MessagePanel As New ToolStripStatusLabel With {.Name = "tsslMessage", .Spring = True, .TextAlign = ContentAlignment.MiddleLeft}
@@ -17,7 +15,7 @@ Namespace TELTANORSystem.TELTANORNetBase
         Public ReadOnly Property DataAccessModePanel As New ToolStripStatusLabel With {.Name = "tsslMode", .BorderSides = ToolStripStatusLabelBorderSides.Left}
 
         Public Sub New(f As Form, Optional mode As TELTANORStatusStripMode = TELTANORStatusStripMode.Standard, Optional dataMode As DATA_FORM_MODE = DATA_FORM_MODE.ViewMode)
-            Me.Form = f : StripMode = mode : Me.DataMode = dataMode
+            Form = f
             UpperStatusStrip.Items.AddRange(New ToolStripItem() {MessagePanel, ProgressbarPanel, DataAccessModePanel})
             LowerStatusStrip.Items.Add(New ToolStripStatusLabel(TELTANORClass.UserName & "  " & TELTANORClass.UserDiNo & " " & TELTANORClass.UserDiName) With {.Spring = True, .TextAlign = ContentAlignment.MiddleLeft})
             LowerStatusStrip.Items.Add(New ToolStripStatusLabel(TELTANORGlobal.ApplicationFriendlyName))
@@ -27,7 +25,6 @@ Namespace TELTANORSystem.TELTANORNetBase
                                      b6 As Boolean, b7 As Boolean, b8 As Boolean, b9 As Boolean,
                                      Optional mode As TELTANORStatusStripMode = TELTANORStatusStripMode.Standard,
                                      Optional dataMode As DATA_FORM_MODE = DATA_FORM_MODE.ViewMode)
-            StripMode = mode
             For Each n In {UpperName, LowerName}
                 For Each old In Form.Controls.Find(n, False)
                     Form.Controls.Remove(old)
@@ -57,12 +54,7 @@ Namespace TELTANORSystem.TELTANORNetBase
         End Sub
 
         Public Sub setDataAccessMode(mode As DATA_FORM_MODE)
-            DataMode = mode
-            Select Case CInt(mode)
-                Case 1 : DataAccessModePanel.Text = "Add"
-                Case 2 : DataAccessModePanel.Text = "Change"
-                Case Else : DataAccessModePanel.Text = "View"
-            End Select
+            DataAccessModePanel.Text = ModeString(mode)
         End Sub
     End Class
 
@@ -112,21 +104,16 @@ Namespace TELTANORSystem.TELTANORNetBase
         Sub ResetDirtyFlag()
     End Interface
 
-    ' Base of the report request screens (frmOP08/10/11); reportRequest is the program's ReportRequest.
+    ' Base of the report request screens (frmOP08/10/11); reportRequest is the program's ReportRequest. Of what the
+    ' constructors get, the screens read back only the reference node (for their captions).
     Public Class VirtualReportForm
         Inherits Form
 
-        Public Property Caller As Object
         Public Property CurrReferenceLinkNode As LinkNode
-        Public Property ReportRequest As Object
 
-        Public Sub New()
-        End Sub
         Public Sub New(caller As Object, reportRequest As Object)
-            Me.Caller = caller : Me.ReportRequest = reportRequest
         End Sub
         Public Sub New(caller As Object, referenceNode As LinkNode, reportRequest As Object)
-            Me.New(caller, reportRequest)
             CurrReferenceLinkNode = referenceNode
         End Sub
 

@@ -7,9 +7,6 @@ Namespace TELTANORSystem.TELTANORNetBase
 
         Friend Property SocketCallBack As ISocketCallBack
         Friend Property XDSCallBack As IXDSCallBack
-        Friend Property ServerTimerCallBack As IServerTimerCallBack
-        Friend Property ClientServerStatusCallBack As IClientServerStatusCallBack
-        Friend Property Terminator As Object
         Public Property ApplicationFriendlyName As String = "TELTANOR"
         Public Property GlobalWriteAccess As Boolean = True
         Public Property CmdLineDictionary As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
@@ -20,14 +17,12 @@ Namespace TELTANORSystem.TELTANORNetBase
         Public Sub RegisterXDSCallBack(cb As IXDSCallBack)
             XDSCallBack = cb
         End Sub
+        ' No server timer, connection status or shutdown to report here: nothing calls these back.
         Public Sub RegisterServerTimerCallBack(cb As IServerTimerCallBack)
-            ServerTimerCallBack = cb
         End Sub
         Public Sub RegisterClientServerStatusCallBack(cb As IClientServerStatusCallBack)
-            ClientServerStatusCallBack = cb
         End Sub
         Public Sub RegisterTerminator(terminatorObject As Object)
-            Terminator = terminatorObject
         End Sub
 
         ' Connection values of this machine (no remote server is ever called).

@@ -76,20 +76,6 @@ Namespace TELTANORSystem.TELTANORNetBase
 
     Public Class QSSExceptionManager
 
-        Public Shared Sub QSSUnhandledApplicationExceptionHandler(sender As Object, e As UnhandledExceptionEventArgs)
-            Dim ex = TryCast(e.ExceptionObject, Exception)
-            If ex Is Nothing Then ex = New Exception(CStr(e.ExceptionObject?.ToString()))
-            LogException(ex, True)
-            Console.Error.WriteLine(GetExceptionDetail(ex))
-        End Sub
-
-        Public Shared Sub QSSThreadExceptionHandler(sender As Object, e As Threading.ThreadExceptionEventArgs)
-            LogException(e.Exception, True)
-            Console.Error.WriteLine(GetExceptionDetail(e.Exception))
-            MessageBox.Show(e.Exception.Message & vbNewLine & vbNewLine & "Details were written to " & LogFile,
-                            TELTANORGlobal.ApplicationFriendlyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
-        End Sub
-
         Public Shared Function GetExceptionDetail(ex As Exception) As String
             If ex Is Nothing Then Return ""
             Return String.Format("{0:yyyy-MM-dd HH:mm:ss} {1} user {2}{3}{4}", Now, TELTANORGlobal.ApplicationFriendlyName,

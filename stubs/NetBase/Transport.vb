@@ -28,11 +28,8 @@ Namespace TELTANORSystem.TELTANORNetBase
             Public strRec_Size As String = "0000", strNum_Recs As String = "0000"
         End Class
 
-        ' Where a request stands: the status of the message being delivered and whether it is the last one.
+        ' Handed on with every message; the program reads nothing of it.
         Public Class ServerRequestStatus
-            Public Status As String = ""
-            Public Complete As Boolean
-            Public MessageNumber As Integer
         End Class
 
         Public Property Name As String = "MAINSOCKET"
@@ -40,9 +37,6 @@ Namespace TELTANORSystem.TELTANORNetBase
         Public Property CommandInfo As ServerCommandInfo
         Public Property ServerDataType As String = "QDBI"
         Public Property MyCallBack As ISocketCallBack
-        Public Property ServerAddress As String = "127.0.0.1"
-        Public Property ServerPort As String = ""
-        Public Property ServerResponded As Boolean
 
         Public Sub New(callback As ISocketCallBack)
             MyCallBack = callback
@@ -63,25 +57,23 @@ Namespace TELTANORSystem.TELTANORNetBase
             Dim reply = StandIn.Server.Handle(req)
             TELTANORGlobal.AddStatus(1, String.Format("{0} {1}/{2} {3}/{4} -> {5}", Name, req.App, req.Module, req.Cmd, req.Option,
                                                       If(reply.Messages.Count = 0, "(none)", reply.Messages.Last().Status)))
-            ServerResponded = True
             If MyCallBack Is Nothing Then Return
-            For i = 0 To reply.Messages.Count - 1
-                Dim m = reply.Messages(i)
+            For Each m In reply.Messages
                 Dim mh As New MessageHeaderNET With {
                     .strTask_App = req.App, .strTask_Module = req.Module, .strTask_Task = req.Task,
                     .strCmd = req.Cmd, .strOption = If(m.Option, req.Option), .strStatus = m.Status,
                     .strRec_Size = m.RecSize.ToString("0000"), .strNum_Recs = m.NumRecs.ToString("0000")}
-                MyCallBack.ProcessMessage(Me, mh, m.Info, New ServerRequestStatus With {
-                    .Status = m.Status, .Complete = (i = reply.Messages.Count - 1), .MessageNumber = i + 1})
+                MyCallBack.ProcessMessage(Me, mh, m.Info, New ServerRequestStatus)
             Next
         End Sub
 
+        ' Every request is answered before SendCommand returns: there is no wait to reset.
         Public Sub ResetServerRespondFlag(value As Boolean)
-            ServerResponded = Not value
         End Sub
 
+        ' Server and port are not used: the stand-in server runs in this process.
         Public Shared Function GetAdditionalSocket(name As String, task As ServerTaskInfo, server As String, port As String, callback As ISocketCallBack) As TELTANORSocketProxy
-            Return New TELTANORSocketProxy(callback) With {.Name = name, .TaskInfo = task, .ServerAddress = server, .ServerPort = port}
+            Return New TELTANORSocketProxy(callback) With {.Name = name, .TaskInfo = task}
         End Function
     End Class
 
