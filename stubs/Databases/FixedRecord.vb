@@ -15,8 +15,13 @@ Namespace TELTANORSystem.Databases
         End Sub
     End Class
 
+    ' What the masterfile readers (QSSXDSProxy) need of a record whose type they know only at run time.
+    Friend Interface ITextRecord
+        Function Read(data As String) As TELTANORNetBase.IMasterfileRetriever
+    End Interface
+
     <Serializable> Public MustInherit Class FixedRecord(Of T As {FixedRecord(Of T), New})
-        Implements TELTANORNetBase.IMasterfileRetriever
+        Implements TELTANORNetBase.IMasterfileRetriever, ITextRecord
 
         Private Class Slot
             Public Prop As PropertyInfo, Width As Integer, Count As Integer = 1, Zero As Boolean
@@ -125,6 +130,11 @@ Namespace TELTANORSystem.Databases
             Dim record As New T()
             record.Parse(If(data, ""))
             Return record
+        End Function
+
+        ' A new record of this type read from the string.
+        Private Function Read(data As String) As TELTANORNetBase.IMasterfileRetriever Implements ITextRecord.Read
+            Return FromString(data)
         End Function
 
         Public Function Item(name As String) As Object Implements TELTANORNetBase.IMasterfileRetriever.Item

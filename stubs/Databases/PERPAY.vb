@@ -9,32 +9,21 @@ Namespace TELTANORSystem.Databases.PERPAY
         End Sub
         Public Property No As String : Public Property Name As String
 
-        ' The signed-on user's district number (TELTANORNetBase.TELTANORClass.UserDiNo), as captions show it.
+        ' The signed-on user's district number, as captions show it.
         Public Shared ReadOnly Property CreateDiNoMask As String
             Get
-                Dim session = Type.GetType("TELTANORSystem.TELTANORNetBase.TELTANORClass")
-                If session Is Nothing Then Return ""
-                Return CStr(session.InvokeMember("UserDiNo", Reflection.BindingFlags.GetProperty Or Reflection.BindingFlags.GetField Or
-                            Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static, Nothing, Nothing, Nothing))
+                Return TELTANORNetBase.TELTANORClass.UserDiNo
             End Get
         End Property
     End Class
 
     <Layout("DiNo:2 No:4 Name:30 UseFlag:1")>
     Public Class LOCATION : Inherits FixedRecord(Of LOCATION)
-        Public Sub New() : End Sub
-        Public Sub New(data As String)
-            Parse(data)
-        End Sub
         Public Property DiNo As String : Public Property No As String : Public Property Name As String : Public Property UseFlag As String
     End Class
 
     <Layout("LvgDiNo:2 LvgCode:2 LvgName:30")>
     Public Class M_ABT_LV_GROUP : Inherits FixedRecord(Of M_ABT_LV_GROUP)
-        Public Sub New() : End Sub
-        Public Sub New(data As String)
-            Parse(data)
-        End Sub
         Public Property LvgDiNo As String : Public Property LvgCode As String : Public Property LvgName As String
     End Class
 
@@ -49,19 +38,11 @@ Namespace TELTANORSystem.Databases.PERPAY
 
     <Layout("McgDiNo:2 McgGroup:2 McgName:30")>
     Public Class M_CONTROL_GROUP : Inherits FixedRecord(Of M_CONTROL_GROUP)
-        Public Sub New() : End Sub
-        Public Sub New(data As String)
-            Parse(data)
-        End Sub
         Public Property McgDiNo As String : Public Property McgGroup As String : Public Property McgName As String
     End Class
 
     <Layout("Code:2 Kind:2 Name:30 NameAbbr:8 AuditId:8 AuditDate:8 AuditTime:8")>
     Public Class M_COUNTRY_STATE : Inherits FixedRecord(Of M_COUNTRY_STATE)
-        Public Sub New() : End Sub
-        Public Sub New(data As String)
-            Parse(data)
-        End Sub
         Public Property Code As String : Public Property Kind As String : Public Property Name As String : Public Property NameAbbr As String
         Public Property AuditId As String : Public Property AuditDate As Date : Public Property AuditTime As Integer
     End Class
@@ -77,19 +58,11 @@ Namespace TELTANORSystem.Databases.PERPAY
 
     <Layout("Code:2 Name:30")>
     Public Class M_ETHNIC : Inherits FixedRecord(Of M_ETHNIC)
-        Public Sub New() : End Sub
-        Public Sub New(data As String)
-            Parse(data)
-        End Sub
         Public Property Code As String : Public Property Name As String
     End Class
 
     <Layout("Dist:2 Code:2 Name:30")>
     Public Class M_JOB_CAT : Inherits FixedRecord(Of M_JOB_CAT)
-        Public Sub New() : End Sub
-        Public Sub New(data As String)
-            Parse(data)
-        End Sub
         Public Property Dist As String : Public Property Code As String : Public Property Name As String
     End Class
 
@@ -122,67 +95,39 @@ Namespace TELTANORSystem.Databases.PERPAY
 
     <Layout("MrsCode:2 MrsName:30")>
     Public Class M_RET_SYSTEM : Inherits FixedRecord(Of M_RET_SYSTEM)
-        Public Sub New() : End Sub
-        Public Sub New(data As String)
-            Parse(data)
-        End Sub
         Public Property MrsCode As String : Public Property MrsName As String
     End Class
 
     <Layout("Dist:2 Code:2 Name:30")>
     Public Class M_TERM_CODE : Inherits FixedRecord(Of M_TERM_CODE)
-        Public Sub New() : End Sub
-        Public Sub New(data As String)
-            Parse(data)
-        End Sub
         Public Property Dist As String : Public Property Code As String : Public Property Name As String
     End Class
 
     <Layout("No:4 Name:30")>
     Public Class VOL_DEDS : Inherits FixedRecord(Of VOL_DEDS)
-        Public Sub New() : End Sub
-        Public Sub New(data As String)
-            Parse(data)
-        End Sub
         Public Property No As String : Public Property Name As String
     End Class
 
     <Layout("AcaClDiNo:3z AcaClClassCode:4z AcaClName:30 AcaClAbbr:8 AcaClAuditId:8 AcaClAuditDate:8 AcaClAuditTime:8")>
     Public Class TXI_M_ACA_CLASS_CODE : Inherits FixedRecord(Of TXI_M_ACA_CLASS_CODE)
-        Public Sub New() : End Sub
-        Public Sub New(data As String)
-            Parse(data)
-        End Sub
         Public Property AcaClDiNo As String : Public Property AcaClClassCode As String : Public Property AcaClName As String : Public Property AcaClAbbr As String
         Public Property AcaClAuditId As String : Public Property AcaClAuditDate As Date : Public Property AcaClAuditTime As Integer
     End Class
 
     <Layout("AcaShTaxYear:4z AcaShSafeHarbor:2 AcaShName:30 AcaShAbbr:8 AcaShAuditId:8 AcaShAuditDate:8 AcaShAuditTime:8")>
     Public Class TXI_M_ACA_SAF_HARBOR : Inherits FixedRecord(Of TXI_M_ACA_SAF_HARBOR)
-        Public Sub New() : End Sub
-        Public Sub New(data As String)
-            Parse(data)
-        End Sub
         Public Property AcaShTaxYear As String : Public Property AcaShSafeHarbor As String : Public Property AcaShName As String : Public Property AcaShAbbr As String
         Public Property AcaShAuditId As String : Public Property AcaShAuditDate As Date : Public Property AcaShAuditTime As Integer
     End Class
 
     <Layout("AcaOcTaxYear:4z AcaOcOfferOfCov:2 AcaOcName:30 AcaOcAbbr:8 AcaOcAuditId:8 AcaOcAuditDate:8 AcaOcAuditTime:8")>
     Public Class TXI_M_ACA_OFF_OF_COV : Inherits FixedRecord(Of TXI_M_ACA_OFF_OF_COV)
-        Public Sub New() : End Sub
-        Public Sub New(data As String)
-            Parse(data)
-        End Sub
         Public Property AcaOcTaxYear As String : Public Property AcaOcOfferOfCov As String : Public Property AcaOcName As String : Public Property AcaOcAbbr As String
         Public Property AcaOcAuditId As String : Public Property AcaOcAuditDate As Date : Public Property AcaOcAuditTime As Integer
     End Class
 
     <Layout("DiSsn:2 Ssn:9 EmpNo:6 Appel:4 LastName:30 FirstName:30 MidInit:1 PrefName:30 Street:30 City:20 State:2 ZipCode:10 RestrictAddr:1 InetEmailHome:50 InetEmailWork:50 AreaCode:3 PhoneNo:7 PhoneType:1 RestrictPhone:1 WorkAreaCode:3 WorkPhoneNo:7 WorkPhoneExt:5 WorkPhoneType:1 HireDate:8 RehireDate:8 OrigHireDate:8 BirthDate:8 LongBaseDate:8 AnnBaseDate:8 TrNo:2 TermDate:8 OkToPay:1 EligibleForRehire:1 SeidFlag:1 Seid:10 EvalDueDate:8 FingerprintDate:8 FingerprintFlag:1 SenDate:8 PrevSenDate:8 MiscDate:8 EmpType:2 Group:2 Sex:1 I9BStat:1 I9CStat:1 BuNo:2 Ethnic:2 RaceEthnic:2 Race:3 HispanicLatino:1 RcNo:2 Handicapped:1 Fringe:1 Veteran:1 NoDependents:2 LoyaltyOath:1")>
     <Serializable> Public Class PER_PAY : Inherits FixedRecord(Of PER_PAY)
-        Public Sub New() : End Sub
-        Public Sub New(data As String)
-            Parse(data)
-        End Sub
         Public Property DiSsn As String : Public Property Ssn As Integer : Public Property EmpNo As String : Public Property Appel As String
         Public Property LastName As String : Public Property FirstName As String : Public Property MidInit As String : Public Property PrefName As String
         Public Property Street As String : Public Property City As String : Public Property State As String : Public Property ZipCode As String
@@ -243,78 +188,44 @@ Namespace TELTANORSystem.Databases.PERPAY
     <Layout(":174")>
     Public Class M_STA_DED_PROFLE : Inherits FixedRecord(Of M_STA_DED_PROFLE)
         Public Sub New() : End Sub
-        Public Sub New(data As String) : End Sub
+        Public Sub New(data As String)
+            Parse(data)
+        End Sub
     End Class
 
     ' 390 wide, as W4Manager's DEDUCTION_SCHEDULES_RECORD expects
     <Layout(":390")>
     Public Class M_DED_SCHEDULE : Inherits FixedRecord(Of M_DED_SCHEDULE)
         Public Sub New() : End Sub
-        Public Sub New(data As String) : End Sub
+        Public Sub New(data As String)
+            Parse(data)
+        End Sub
     End Class
 
     ' Types the program only names (arrays, table names, GetSize) without reading fields: no fields.
-    Public Class D_CALENDAR : Inherits FixedRecord(Of D_CALENDAR)
-        Public Sub New() : End Sub
-        Public Sub New(data As String) : End Sub
-    End Class
+    Public Class D_CALENDAR : Inherits FixedRecord(Of D_CALENDAR) : End Class
     Public Class D_EMP_NAME_HIST : Inherits FixedRecord(Of D_EMP_NAME_HIST)
-        Public Sub New() : End Sub
-        Public Sub New(data As String) : End Sub
-    End Class
-    ' One pay payment row of an employee's fiscal year; Rate in ten-thousandths.
-    <Layout("DiSsn:12 Fy:2 SeqNo:2 Active:1 PayType:4 PaySchedule:6 PayrollBeg:8 PayrollEnd:8 Rate:12")>
-    Public Class D_PAY_PAYMENT : Inherits FixedRecord(Of D_PAY_PAYMENT)
         Public Sub New() : End Sub
         Public Sub New(data As String)
             Parse(data)
         End Sub
+    End Class
+    ' One pay payment row of an employee's fiscal year; Rate in ten-thousandths.
+    <Layout("DiSsn:12 Fy:2 SeqNo:2 Active:1 PayType:4 PaySchedule:6 PayrollBeg:8 PayrollEnd:8 Rate:12")>
+    Public Class D_PAY_PAYMENT : Inherits FixedRecord(Of D_PAY_PAYMENT)
         Public Property DiSsn As String : Public Property Fy As String : Public Property SeqNo As Integer : Public Property Active As String
         Public Property PayType As String : Public Property PaySchedule As String : Public Property PayrollBeg As Date : Public Property PayrollEnd As Date
         Public Property Rate As Long
     End Class
-    Public Class D_PC_POSITION : Inherits FixedRecord(Of D_PC_POSITION)
-        Public Sub New() : End Sub
-        Public Sub New(data As String) : End Sub
-    End Class
-    Public Class D_PC_SCHEDULE : Inherits FixedRecord(Of D_PC_SCHEDULE)
-        Public Sub New() : End Sub
-        Public Sub New(data As String) : End Sub
-    End Class
-    Public Class D_SCHEDULE : Inherits FixedRecord(Of D_SCHEDULE)
-        Public Sub New() : End Sub
-        Public Sub New(data As String) : End Sub
-    End Class
-    Public Class M_BONUS_CODE : Inherits FixedRecord(Of M_BONUS_CODE)
-        Public Sub New() : End Sub
-        Public Sub New(data As String) : End Sub
-    End Class
-    Public Class M_EXP_TYPE : Inherits FixedRecord(Of M_EXP_TYPE)
-        Public Sub New() : End Sub
-        Public Sub New(data As String) : End Sub
-    End Class
-    Public Class M_JOB_CODE : Inherits FixedRecord(Of M_JOB_CODE)
-        Public Sub New() : End Sub
-        Public Sub New(data As String) : End Sub
-    End Class
-    Public Class M_PAF_CATEGORIES : Inherits FixedRecord(Of M_PAF_CATEGORIES)
-        Public Sub New() : End Sub
-        Public Sub New(data As String) : End Sub
-    End Class
-    Public Class M_PAF_CODES : Inherits FixedRecord(Of M_PAF_CODES)
-        Public Sub New() : End Sub
-        Public Sub New(data As String) : End Sub
-    End Class
-    Public Class M_PAY_NAME : Inherits FixedRecord(Of M_PAY_NAME)
-        Public Sub New() : End Sub
-        Public Sub New(data As String) : End Sub
-    End Class
-    Public Class M_PC_BONUS_CODE : Inherits FixedRecord(Of M_PC_BONUS_CODE)
-        Public Sub New() : End Sub
-        Public Sub New(data As String) : End Sub
-    End Class
-    Public Class PROG_OPTION : Inherits FixedRecord(Of PROG_OPTION)
-        Public Sub New() : End Sub
-        Public Sub New(data As String) : End Sub
-    End Class
+    Public Class D_PC_POSITION : Inherits FixedRecord(Of D_PC_POSITION) : End Class
+    Public Class D_PC_SCHEDULE : Inherits FixedRecord(Of D_PC_SCHEDULE) : End Class
+    Public Class D_SCHEDULE : Inherits FixedRecord(Of D_SCHEDULE) : End Class
+    Public Class M_BONUS_CODE : Inherits FixedRecord(Of M_BONUS_CODE) : End Class
+    Public Class M_EXP_TYPE : Inherits FixedRecord(Of M_EXP_TYPE) : End Class
+    Public Class M_JOB_CODE : Inherits FixedRecord(Of M_JOB_CODE) : End Class
+    Public Class M_PAF_CATEGORIES : Inherits FixedRecord(Of M_PAF_CATEGORIES) : End Class
+    Public Class M_PAF_CODES : Inherits FixedRecord(Of M_PAF_CODES) : End Class
+    Public Class M_PAY_NAME : Inherits FixedRecord(Of M_PAY_NAME) : End Class
+    Public Class M_PC_BONUS_CODE : Inherits FixedRecord(Of M_PC_BONUS_CODE) : End Class
+    Public Class PROG_OPTION : Inherits FixedRecord(Of PROG_OPTION) : End Class
 End Namespace

@@ -15,10 +15,6 @@ Namespace TELTANORSystem.Databases.RETSYS
     ' Pseudocode with its action/plan/coverage codes and the (up to 5) retirement systems it applies to.
     <Layout("MrpPseudoCode:6 MrpSeqNo:2 MrpAc:4 MrpPc:4 MrpCc:4 MrpRs:2x5")>
     Public Class M_RCA_PSEUDOCODE : Inherits FixedRecord(Of M_RCA_PSEUDOCODE)
-        Public Sub New() : End Sub
-        Public Sub New(data As String)
-            Parse(data)
-        End Sub
         Public Property MrpPseudoCode As String : Public Property MrpSeqNo As String
         Public Property MrpAc As String : Public Property MrpPc As String : Public Property MrpCc As String : Public Property MrpRs As String()
     End Class

@@ -146,7 +146,7 @@ Namespace TELTANORSystem.TELTANORNetBase
                 If Not String.Equals(p(0).Trim(), user, StringComparison.OrdinalIgnoreCase) Then Continue For
                 UserName = p(0).Trim() : UserDiNo = p(1).Trim() : UserYear = p(2).Trim() : UserSite = p(3).Trim()
                 TELTANORGlobal.GlobalWriteAccess = (p(4).Trim().ToUpper() = "Y")
-                Dim d = Store.Rows("DISTRICT").Select(Function(r) New Databases.PERPAY.DISTRICT(r)).FirstOrDefault(Function(r) Trim(r.No) = UserDiNo)
+                Dim d = Store.Rows("DISTRICT").Select(Function(r) Databases.PERPAY.DISTRICT.FromString(r)).FirstOrDefault(Function(r) Trim(r.No) = UserDiNo)
                 UserDiName = If(d Is Nothing, "", Trim(d.Name))
                 Return
             Next

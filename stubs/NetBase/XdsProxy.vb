@@ -1,5 +1,4 @@
 ' Stand-in for the missing TELTANOR framework: the XDS side (settings, masterfiles, module security) read from the stand-in server's store, and form/grid settings kept through it.
-Imports System.Reflection
 Imports TELTANORSystem.StandIn
 
 Namespace TELTANORSystem.TELTANORNetBase
@@ -70,49 +69,48 @@ Namespace TELTANORSystem.TELTANORNetBase
             parms("MF") = mf : parms("ALIAS") = [alias] : parms("KEY") = keyField
         End Sub
 
-        ' One record per stored line: New X(line), or X.FromString(line) for a type without that constructor.
-        Private Shared Function Records(parms As Dictionary(Of String, Object), t As Type) As List(Of Object)
-            Dim byCtor = t.GetConstructor({GetType(String)}) IsNot Nothing
-            Return Store.Rows(TableOf(CStr(parms("MF")))).Select(Function(l) If(byCtor, Activator.CreateInstance(t, New Object() {l}),
-                t.InvokeMember("FromString", BindingFlags.InvokeMethod Or BindingFlags.Public Or BindingFlags.Static Or BindingFlags.FlattenHierarchy Or BindingFlags.OptionalParamBinding,
-                               Nothing, Nothing, New Object() {l}))).ToList()
+        ' The given record, or a blank one of type T when none is given.
+        Private Shared Function Blank(Of T)(record As T) As Object
+            Return If(CObj(record), Activator.CreateInstance(GetType(T)))
         End Function
 
-        Private Shared Function Field(record As Object, name As String) As String
-            Dim flags = BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase
-            Dim p = record.GetType().GetProperty(name, flags)
-            If p IsNot Nothing Then Return Trim(CStr(p.GetValue(record)))
-            Dim f = record.GetType().GetField(name, flags)
-            Return If(f Is Nothing, "", Trim(CStr(f.GetValue(record))))
+        ' One record per stored line of the masterfile, in the layout of the blank record's type.
+        Private Shared Function Records(parms As Dictionary(Of String, Object), blank As Object) As List(Of IMasterfileRetriever)
+            Dim reader = CType(blank, Databases.ITextRecord)
+            Return Store.Rows(TableOf(CStr(parms("MF")))).Select(Function(l) reader.Read(l)).ToList()
+        End Function
+
+        ' The field's value, trimmed; "" for a name the record does not have.
+        Private Shared Function Field(record As IMasterfileRetriever, name As String) As String
+            Dim v = record.Item(name)
+            Return If(v Is record, "", Trim(CStr(v)))
         End Function
 
         Public Shared Function ReturnMFAsObjectDictionary(Of T)(parms As Dictionary(Of String, Object), record As T,
                                                                Optional serverDataType As String = "QDBI") As Dictionary(Of String, IMasterfileRetriever)
             Dim result As New Dictionary(Of String, IMasterfileRetriever)
-            For Each r In Records(parms, If(CObj(record) Is Nothing, GetType(T), record.GetType()))
+            For Each r In Records(parms, Blank(record))
                 Dim k = Field(r, CStr(parms("KEY")))
-                If Not result.ContainsKey(k) Then result.Add(k, CType(r, IMasterfileRetriever))
+                If Not result.ContainsKey(k) Then result.Add(k, r)
             Next
             Return result
         End Function
 
         Public Shared Function ReturnMFAsDataTable(Of T)(parms As Dictionary(Of String, Object), record As T,
                                                         serverDataType As String, columns() As String) As DataTable
-            Dim dp As New SettingsMFDataTable With {.SelectionParms = parms, .targetObject = record, .ServerDataType = serverDataType,
-                                                    .FieldsToBeIncluded = columns, .RecordType = GetType(T)}
-            Return ReturnMFAsDataTable(dp)
+            Return ReturnMFAsDataTable(New SettingsMFDataTable With {.SelectionParms = parms, .targetObject = Blank(record),
+                                                                     .ServerDataType = serverDataType, .FieldsToBeIncluded = columns})
         End Function
 
         Public Shared Function ReturnMFAsDataTable(dp As SettingsMFDataTable) As DataTable
-            Dim t = If(dp.targetObject IsNot Nothing, dp.targetObject.GetType(), dp.RecordType)
-            Dim dt As New DataTable(t.Name)
+            Dim dt As New DataTable(dp.targetObject.GetType().Name)
             Dim fields = If(dp.FieldsToBeIncluded, New String() {CStr(dp.SelectionParms("KEY"))})
             For Each f In fields
                 dt.Columns.Add(f, GetType(String))
             Next
             If dp.CreateDisplayColumn Then dt.Columns.Add("Display", GetType(String))
             If dp.ReturnTheObject Then dt.Columns.Add(If(dp.ReturnObjectColumnName, "DataObject"), GetType(Object))
-            Dim recs = Records(dp.SelectionParms, t)
+            Dim recs = Records(dp.SelectionParms, dp.targetObject)
             If dp.Sorted Then recs = recs.OrderBy(Function(r) Field(r, fields(0))).ToList()
             For Each r In recs
                 Dim row = dt.NewRow()
@@ -158,7 +156,6 @@ Namespace TELTANORSystem.TELTANORNetBase
     Public Class SettingsMFDataTable
         Public Property SelectionParms As Dictionary(Of String, Object)
         Public Property targetObject As Object
-        Public Property RecordType As Type
         Public Property ServerDataType As String = "QDBI"
         Public Property CreateDisplayColumn As Boolean
         Public FieldsToBeIncluded() As String
