@@ -52,8 +52,7 @@ Namespace TELTANORSystem.StandIn
         ' 05/02: district(3) SSN(9) year(4) mode(17), record from 38
         Shared Sub Put1095C(q As ServerRequest, r As ServerReply)
             Dim m = q.Message, d = Fld(m, 1, 3), ssn = Fld(m, 4, 9), y = Fld(m, 13, 4)
-            Dim rec = Put(Put(Put(Fld(m, 38, 1009), 1, 3, d), 6, 9, ssn), 16, 4, y)
-            If Fld(rec, 4, 2).Trim() = "" Then rec = Put(rec, 4, 2, "EM")
+            Dim rec = Keyed(Fld(m, 38, 1009), d, 9, ssn, y)
             If Write(C95, Find(C95, 1, 3, d, 6, 9, ssn, 16, 4, y), Fld(m, 17, 1), Stamp(rec, q.User, 20), r) Then r.Done()
         End Sub
 
@@ -71,8 +70,7 @@ Namespace TELTANORSystem.StandIn
             Dim keys() As Object = {1, 3, d, 6, 10, ssn, 16, 4, y}
             Dim old = Pick(CI, False, keys), rows = Store.Rows(CI), recs As New List(Of String)
             For i = 0 To n - 1
-                Dim rec = Put(Put(Put(Fld(m, 39 + i * 271, 271), 1, 3, d), 6, 10, ssn), 16, 4, y)
-                If Fld(rec, 4, 2).Trim() = "" Then rec = Put(rec, 4, 2, "EM")
+                Dim rec = Keyed(Fld(m, 39 + i * 271, 271), d, 10, ssn, y)
                 ' an unchanged individual keeps its audit fields
                 Dim same = old.FirstOrDefault(Function(o) Fld(o, 44, 228) = Fld(rec, 44, 228))
                 recs.Add(If(same, Stamp(rec, q.User, 20)))
@@ -82,6 +80,12 @@ Namespace TELTANORSystem.StandIn
             Store.Save(CI)
             SendText(r, n & " covered individual(s) saved.")
         End Sub
+
+        ' a 1095-C or covered-individual record with its key: district(3), record type(2, "EM" when blank), SSN(9 or 10), year(4) at 16
+        Friend Shared Function Keyed(rec As String, d As String, ssnLen As Integer, ssn As String, y As String) As String
+            rec = Put(Put(Put(rec, 1, 3, d), 6, ssnLen, ssn), 16, 4, y)
+            Return If(Fld(rec, 4, 2).Trim() = "", Put(rec, 4, 2, "EM"), rec)
+        End Function
 
         ' 04/03: district(3) year(4) -> table id, EE pays, prorate base, prorate flag (51)
         Shared Sub ListBenTables(q As ServerRequest, r As ServerReply)

@@ -70,7 +70,7 @@ Namespace TELTANORSystem.StandIn
             If i >= 0 Then
                 rec = rows(i)
             Else
-                rec = Put(Put(Put(Put(Put(Space(1009), 1, 3, d), 4, 2, "EM"), 6, 9, ssn), 16, 4, y), 74, 2, "00")
+                rec = Put(AcaRoutes.Keyed(Space(1009), d, 9, ssn, y), 74, 2, "00")
                 ' names and address from the employee: record position, employee position, length
                 Dim f() As Integer = {532, 19, 30, 568, 49, 30, 604, 79, 30, 660, 286, 36, 696, 322, 36, 732, 358, 22, 754, 380, 2, 756, 382, 10}
                 For j = 0 To f.Length - 1 Step 3
@@ -136,7 +136,7 @@ Namespace TELTANORSystem.StandIn
         ' adds the individual to the employee's set, or updates the one with the same SSN (or name and birth date)
         Shared Function ApplyCovered(x As String, user As String) As String
             Dim d = Fld(x, 1, 3), y = Fld(x, 14, 4), emp = EmployeeRoutes.Employee(d, Fld(x, 4, 10)), ssn = Fld(x, 146, 10).Trim()
-            Dim rec = Put(Put(Put(Put(Space(271), 1, 3, d), 4, 2, "EM"), 6, 10, Fld(emp, 4, 9)), 16, 4, y)
+            Dim rec = AcaRoutes.Keyed(Space(271), d, 10, Fld(emp, 4, 9), y)
             rec = Put(Put(Put(Put(rec, 64, 36, Fld(x, 18, 36)), 100, 36, Fld(x, 54, 36)), 136, 36, Fld(x, 90, 36)), 172, 20, Fld(x, 126, 20))
             rec = Put(Put(Put(rec, 192, 10, If(ssn = "", "", ssn.PadLeft(10, "0"c))), 202, 8, BirthDate(Fld(x, 156, 10))), 210, 12, Fld(x, 166, 12).ToUpperInvariant())
             Dim rows = Store.Rows(AcaRoutes.CI), i = rows.FindIndex(Function(o) Hit(o, False, {1, 3, d, 6, 10, Fld(emp, 4, 9), 16, 4, y}) AndAlso
