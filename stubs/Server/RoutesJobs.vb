@@ -41,7 +41,7 @@ Namespace TELTANORSystem.StandIn
             Return num
         End Function
 
-        Private Shared Function Script(num As String, q As ServerRequest, stream As String, vars As List(Of KeyValuePair(Of String, String))) As List(Of String)
+        Private Shared Function Script(num As String, q As ServerRequest, stream As String, vars As List(Of (Key As String, Value As String))) As List(Of String)
             Dim s As New List(Of String) From {
                 "!JOB " & If(stream = "", "QJSMENU", stream) & "," & q.User & ".ACA",
                 "!COMMENT JOB " & num & " SUBMITTED " & Now.ToString("yyyy-MM-dd HH:mm") & " BY " & q.User}
@@ -56,13 +56,8 @@ Namespace TELTANORSystem.StandIn
         ' Job menu launch (payload: the menu entry, may be empty): 03/00 with the job number, the script as 03/01 02 blocks, then 03.
         Shared Sub MenuJob(q As ServerRequest, r As ServerReply)
             Dim u = Store.Rows("USERS").Select(Function(x) (x & "||||").Split("|"c)).FirstOrDefault(Function(p) String.Equals(p(0).Trim(), q.User, StringComparison.OrdinalIgnoreCase))
-            Dim vars As New List(Of KeyValuePair(Of String, String))
-            vars.Add(New KeyValuePair(Of String, String)("MENUENTRY", If(Trim(q.Message) = "", "(none)", q.Message)))
-            If u IsNot Nothing Then
-                vars.Add(New KeyValuePair(Of String, String)("DIST", u(1)))
-                vars.Add(New KeyValuePair(Of String, String)("YEAR", u(2)))
-                vars.Add(New KeyValuePair(Of String, String)("SITE", u(3)))
-            End If
+            Dim vars As New List(Of (Key As String, Value As String)) From {("MENUENTRY", If(Trim(q.Message) = "", "(none)", q.Message))}
+            If u IsNot Nothing Then vars.AddRange({("DIST", u(1)), ("YEAR", u(2)), ("SITE", u(3))})
             Dim num = NewJob(q, "")
             r.Message("02", num.PadRight(10), 10, 1, "00")
             r.Records(Script(num, q, "", vars), LINE)
@@ -75,20 +70,18 @@ Namespace TELTANORSystem.StandIn
             Dim m = If(q.Message, "").PadRight(4000)
             Dim stream = Trim(m.Substring(11, 30)), name = stream.Split({".!"}, StringSplitOptions.None)(0)
             If name = "" Then r.Fail("No job stream in the request.") : Return
-            Dim vars As New List(Of KeyValuePair(Of String, String))
-            For Each f In {({"USERDIST", 0, 3}), ({"USERYEAR", 3, 4}), ({"SITE", 7, 4}), ({"DIST", 41, 3}), ({"YEAR", 44, 4})}
-                vars.Add(New KeyValuePair(Of String, String)(CStr(f(0)), m.Substring(CInt(f(1)), CInt(f(2)))))
-            Next
+            Dim vars As New List(Of (Key As String, Value As String)) From {
+                ("USERDIST", m.Substring(0, 3)), ("USERYEAR", m.Substring(3, 4)), ("SITE", m.Substring(7, 4)), ("DIST", m.Substring(41, 3)), ("YEAR", m.Substring(44, 4))}
             Dim layout As Object()() = Nothing, pos = 48
             If Layouts.TryGetValue(name, layout) Then
                 For Each f In layout
                     For i = 1 To CInt(f(2))
-                        vars.Add(New KeyValuePair(Of String, String)(CStr(f(0)) & If(CInt(f(2)) > 1, i.ToString(), ""), m.Substring(pos, CInt(f(1)))))
+                        vars.Add((CStr(f(0)) & If(CInt(f(2)) > 1, i.ToString(), ""), m.Substring(pos, CInt(f(1)))))
                         pos += CInt(f(1))
                     Next
                 Next
             Else
-                vars.Add(New KeyValuePair(Of String, String)("PARMS", m.Substring(pos).TrimEnd()))
+                vars.Add(("PARMS", m.Substring(pos).TrimEnd()))
             End If
             Dim req As String(,) = Nothing
             If Required.TryGetValue(name, req) Then
