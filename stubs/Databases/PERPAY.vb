@@ -27,13 +27,17 @@ Namespace TELTANORSystem.Databases.PERPAY
         Public Property LvgDiNo As String : Public Property LvgCode As String : Public Property LvgName As String
     End Class
 
+    ' A district's code table row (bargaining units, employee types, job categories, report and termination codes).
     <Layout("Dist:2 Code:2 Name:30")>
-    Public Class M_BARG_UNIT : Inherits FixedRecord(Of M_BARG_UNIT)
+    Public MustInherit Class DistrictCode(Of T As {DistrictCode(Of T), New}) : Inherits FixedRecord(Of T)
+        Public Property Dist As String : Public Property Code As String : Public Property Name As String
+    End Class
+
+    Public Class M_BARG_UNIT : Inherits DistrictCode(Of M_BARG_UNIT)
         Public Sub New() : End Sub
         Public Sub New(data As String)
             Parse(data)
         End Sub
-        Public Property Dist As String : Public Property Code As String : Public Property Name As String
     End Class
 
     <Layout("McgDiNo:2 McgGroup:2 McgName:30")>
@@ -47,13 +51,11 @@ Namespace TELTANORSystem.Databases.PERPAY
         Public Property AuditId As String : Public Property AuditDate As Date : Public Property AuditTime As Integer
     End Class
 
-    <Layout("Dist:2 Code:2 Name:30")>
-    Public Class M_EMP_TYPE : Inherits FixedRecord(Of M_EMP_TYPE)
+    Public Class M_EMP_TYPE : Inherits DistrictCode(Of M_EMP_TYPE)
         Public Sub New() : End Sub
         Public Sub New(data As String)
             Parse(data)
         End Sub
-        Public Property Dist As String : Public Property Code As String : Public Property Name As String
     End Class
 
     <Layout("Code:2 Name:30")>
@@ -61,10 +63,7 @@ Namespace TELTANORSystem.Databases.PERPAY
         Public Property Code As String : Public Property Name As String
     End Class
 
-    <Layout("Dist:2 Code:2 Name:30")>
-    Public Class M_JOB_CAT : Inherits FixedRecord(Of M_JOB_CAT)
-        Public Property Dist As String : Public Property Code As String : Public Property Name As String
-    End Class
+    Public Class M_JOB_CAT : Inherits DistrictCode(Of M_JOB_CAT) : End Class
 
     <Layout("No:2 Name:30")>
     Public Class M_PAY_CODE : Inherits FixedRecord(Of M_PAY_CODE)
@@ -84,13 +83,11 @@ Namespace TELTANORSystem.Databases.PERPAY
         Public Property Code As String : Public Property Name As String
     End Class
 
-    <Layout("Dist:2 Code:2 Name:30")>
-    Public Class M_REPORT_CODE : Inherits FixedRecord(Of M_REPORT_CODE)
+    Public Class M_REPORT_CODE : Inherits DistrictCode(Of M_REPORT_CODE)
         Public Sub New() : End Sub
         Public Sub New(data As String)
             Parse(data)
         End Sub
-        Public Property Dist As String : Public Property Code As String : Public Property Name As String
     End Class
 
     <Layout("MrsCode:2 MrsName:30")>
@@ -98,10 +95,7 @@ Namespace TELTANORSystem.Databases.PERPAY
         Public Property MrsCode As String : Public Property MrsName As String
     End Class
 
-    <Layout("Dist:2 Code:2 Name:30")>
-    Public Class M_TERM_CODE : Inherits FixedRecord(Of M_TERM_CODE)
-        Public Property Dist As String : Public Property Code As String : Public Property Name As String
-    End Class
+    Public Class M_TERM_CODE : Inherits DistrictCode(Of M_TERM_CODE) : End Class
 
     <Layout("No:4 Name:30")>
     Public Class VOL_DEDS : Inherits FixedRecord(Of VOL_DEDS)
