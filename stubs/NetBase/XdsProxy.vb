@@ -64,9 +64,10 @@ Namespace TELTANORSystem.TELTANORNetBase
             Return spec
         End Function
 
+        ' Keeps what the readers below use: the masterfile and its key field.
         Public Shared Sub SetupMF(mf As String, [alias] As String, parms As Dictionary(Of String, Object), keyField As String,
                                   ParamArray options() As String)
-            parms("MF") = mf : parms("ALIAS") = [alias] : parms("KEY") = keyField
+            parms("MF") = mf : parms("KEY") = keyField
         End Sub
 
         ' The given record, or a blank one of type T when none is given.
