@@ -1,13 +1,14 @@
 ' Stand-in for the missing TELTANOR framework: the RETSYS (retirement) record types and the RetMaster reader.
 Namespace TELTANORSystem.Databases.RETSYS
 
-    <Layout("DrmDiNo:2 DrmSsn:9 DrmStatus:1 DrmLastName:30 DrmFirstName:30 DrmMidInit:1 DrmAuditId:8 DrmAuditDate:8 DrmAuditTime:8")>
+    ' District (2) and SSN (9) lead the record; only the stand-in server's RETMAST route reads them.
+    <Layout(":11 DrmStatus:1 DrmLastName:30 DrmFirstName:30 DrmMidInit:1 DrmAuditId:8 DrmAuditDate:8 DrmAuditTime:8")>
     Public Class D_RET_MASTER : Inherits FixedRecord(Of D_RET_MASTER)
         Public Sub New() : End Sub
         Public Sub New(data As String)
             Parse(data)
         End Sub
-        Public Property DrmDiNo As String : Public Property DrmSsn As String : Public Property DrmStatus As String
+        Public Property DrmStatus As String
         Public Property DrmLastName As String : Public Property DrmFirstName As String : Public Property DrmMidInit As String
         Public Property DrmAuditId As String : Public Property DrmAuditDate As Date : Public Property DrmAuditTime As Integer
     End Class
