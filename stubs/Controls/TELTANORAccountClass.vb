@@ -3,14 +3,12 @@
 Namespace TELTANORSystem.GUI.Controls.SharedClasses
 
     ' A district's account number layout: FldCount fields, each FldLen long, numeric or not, and
-    ' followed by its delimiter. Setup builds Mask (9 = digit, X = any character) and Length.
+    ' followed by its delimiter. The program (SetUpAccountClass) sets it and reads nothing back.
     Public Class TELTANORAccountClass
         Private _len(-1) As Integer, _delim(-1) As Char, _numeric(-1) As Boolean, _count As Integer
         Public Property AcctTitle As String
         Public Property AllowLookUp As Boolean
         Public Property DataName As String
-        Public Property Mask As String = ""
-        Public Property Length As Integer
 
         Public Property FldCount As Integer
             Get
@@ -47,13 +45,6 @@ Namespace TELTANORSystem.GUI.Controls.SharedClasses
         End Property
 
         Public Sub Setup()
-            Dim sb As New Text.StringBuilder
-            For i As Integer = 0 To _count - 1
-                sb.Append(If(_numeric(i), "9"c, "X"c), Math.Max(0, _len(i)))
-                If i < _count - 1 AndAlso _delim(i) <> ChrW(0) AndAlso _delim(i) <> " "c Then sb.Append(_delim(i))
-            Next
-            Mask = sb.ToString()
-            Length = Mask.Length
         End Sub
     End Class
 

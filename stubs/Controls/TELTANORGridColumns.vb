@@ -3,22 +3,17 @@ Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 
 Namespace TELTANORSystem.GUI.Controls
 
-    ' The text box that edits a TELTANORTextBoxColumn cell; the grid's EditingControlShowing
-    ' handlers set its ContentSpec, MaxLength and Editable for the column.
-    Public Class TELTANORTextBoxEditingControl
-        Inherits TELTANORTextBox
+    ' Every TELTANOR text box can edit a grid cell: the two editing controls below are text boxes
+    ' without border or tab stop. A box that no grid has taken for editing behaves as before.
+    Partial Public Class TELTANORTextBox
         Implements IDataGridViewEditingControl
 
-        Public Sub New()
-            TabStop = False
-            BorderStyle = BorderStyle.None
-        End Sub
-        Public Property EditingControlDataGridView As DataGridView Implements IDataGridViewEditingControl.EditingControlDataGridView
-        Public Property EditingControlRowIndex As Integer Implements IDataGridViewEditingControl.EditingControlRowIndex
-        Public Property EditingControlValueChanged As Boolean Implements IDataGridViewEditingControl.EditingControlValueChanged
-        Public ReadOnly Property EditingPanelCursor As Cursor = Cursors.IBeam Implements IDataGridViewEditingControl.EditingPanelCursor
-        Public ReadOnly Property RepositionEditingControlOnValueChange As Boolean Implements IDataGridViewEditingControl.RepositionEditingControlOnValueChange
-        Public Property EditingControlFormattedValue As Object Implements IDataGridViewEditingControl.EditingControlFormattedValue
+        Private Property EditingControlDataGridView As DataGridView Implements IDataGridViewEditingControl.EditingControlDataGridView
+        Private Property EditingControlRowIndex As Integer Implements IDataGridViewEditingControl.EditingControlRowIndex
+        Private Property EditingControlValueChanged As Boolean Implements IDataGridViewEditingControl.EditingControlValueChanged
+        Private ReadOnly Property EditingPanelCursor As Cursor = Cursors.IBeam Implements IDataGridViewEditingControl.EditingPanelCursor
+        Private ReadOnly Property RepositionEditingControlOnValueChange As Boolean Implements IDataGridViewEditingControl.RepositionEditingControlOnValueChange
+        Private Property EditingControlFormattedValue As Object Implements IDataGridViewEditingControl.EditingControlFormattedValue
             Get
                 Return Text
             End Get
@@ -26,144 +21,93 @@ Namespace TELTANORSystem.GUI.Controls
                 Text = If(value Is Nothing, "", value.ToString())
             End Set
         End Property
-        Public Function GetEditingControlFormattedValue(context As DataGridViewDataErrorContexts) As Object Implements IDataGridViewEditingControl.GetEditingControlFormattedValue
+        Private Function GetEditingControlFormattedValue(context As DataGridViewDataErrorContexts) As Object Implements IDataGridViewEditingControl.GetEditingControlFormattedValue
             Return Text
         End Function
-        Public Sub ApplyCellStyleToEditingControl(style As DataGridViewCellStyle) Implements IDataGridViewEditingControl.ApplyCellStyleToEditingControl
-            GridEditing.ApplyStyle(Me, style)
+        Private Sub ApplyCellStyleToEditingControl(style As DataGridViewCellStyle) Implements IDataGridViewEditingControl.ApplyCellStyleToEditingControl
+            Font = style.Font
+            ForeColor = style.ForeColor
+            If style.BackColor.A = 255 Then BackColor = style.BackColor
+            Select Case style.Alignment
+                Case DataGridViewContentAlignment.TopRight, DataGridViewContentAlignment.MiddleRight, DataGridViewContentAlignment.BottomRight
+                    TextAlign = HorizontalAlignment.Right
+                Case DataGridViewContentAlignment.TopCenter, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.BottomCenter
+                    TextAlign = HorizontalAlignment.Center
+                Case Else
+                    TextAlign = HorizontalAlignment.Left
+            End Select
         End Sub
-        Public Function EditingControlWantsInputKey(keyData As Keys, dataGridViewWantsInputKey As Boolean) As Boolean Implements IDataGridViewEditingControl.EditingControlWantsInputKey
-            Return GridEditing.WantsKey(Me, keyData, dataGridViewWantsInputKey)
+        Private Function EditingControlWantsInputKey(keyData As Keys, dataGridViewWantsInputKey As Boolean) As Boolean Implements IDataGridViewEditingControl.EditingControlWantsInputKey
+            Select Case keyData And Keys.KeyCode
+                Case Keys.Left : Return SelectionStart > 0 OrElse SelectionLength > 0
+                Case Keys.Right : Return SelectionStart + SelectionLength < TextLength
+                Case Keys.Home, Keys.End, Keys.Delete : Return True
+                Case Else : Return Not dataGridViewWantsInputKey
+            End Select
         End Function
-        Public Sub PrepareEditingControlForEdit(selectAll As Boolean) Implements IDataGridViewEditingControl.PrepareEditingControlForEdit
+        Private Sub PrepareEditingControlForEdit(selectAll As Boolean) Implements IDataGridViewEditingControl.PrepareEditingControlForEdit
             If selectAll Then Me.SelectAll() Else SelectionStart = TextLength
+        End Sub
+        ' Back to plain settings before the grid's EditingControlShowing handlers set the box up for a column.
+        Friend Sub ResetForCell()
+            _typed = False : Editable = True : ContentSpec = TELTANORTextSpec.None
         End Sub
         Protected Overrides Sub OnTextChanged(e As EventArgs)
             MyBase.OnTextChanged(e)
-            If EditingControlDataGridView IsNot Nothing AndAlso (Focused OrElse UserTyped) Then
+            If EditingControlDataGridView IsNot Nothing AndAlso (Focused OrElse _typed) Then
                 EditingControlValueChanged = True
                 EditingControlDataGridView.NotifyCurrentCellDirty(True)
                 If TypeOf EditingControlDataGridView Is TELTANORGridNET Then CType(EditingControlDataGridView, TELTANORGridNET).UserChangedCell()
             End If
+        End Sub
+    End Class
+
+    ' The text box that edits a TELTANORTextBoxColumn cell; the grid's EditingControlShowing
+    ' handlers set its ContentSpec, MaxLength and Editable for the column.
+    Public Class TELTANORTextBoxEditingControl
+        Inherits TELTANORTextBox
+        Public Sub New()
+            TabStop = False : BorderStyle = BorderStyle.None
         End Sub
     End Class
 
     ' The money box that edits a TELTANORMoneyTextBoxColumn2 cell.
     Public Class TELTANORMoneyTextBoxEditingControl
         Inherits TELTANORMoneyTextBoxControl
-        Implements IDataGridViewEditingControl
-
         Public Sub New()
-            TabStop = False
-            BorderStyle = BorderStyle.None
-        End Sub
-        Public Property EditingControlDataGridView As DataGridView Implements IDataGridViewEditingControl.EditingControlDataGridView
-        Public Property EditingControlRowIndex As Integer Implements IDataGridViewEditingControl.EditingControlRowIndex
-        Public Property EditingControlValueChanged As Boolean Implements IDataGridViewEditingControl.EditingControlValueChanged
-        Public ReadOnly Property EditingPanelCursor As Cursor = Cursors.IBeam Implements IDataGridViewEditingControl.EditingPanelCursor
-        Public ReadOnly Property RepositionEditingControlOnValueChange As Boolean Implements IDataGridViewEditingControl.RepositionEditingControlOnValueChange
-        Public Property EditingControlFormattedValue As Object Implements IDataGridViewEditingControl.EditingControlFormattedValue
-            Get
-                Return Text
-            End Get
-            Set(value As Object)
-                Text = If(value Is Nothing, "", value.ToString())
-            End Set
-        End Property
-        Public Function GetEditingControlFormattedValue(context As DataGridViewDataErrorContexts) As Object Implements IDataGridViewEditingControl.GetEditingControlFormattedValue
-            Return Text
-        End Function
-        Public Sub ApplyCellStyleToEditingControl(style As DataGridViewCellStyle) Implements IDataGridViewEditingControl.ApplyCellStyleToEditingControl
-            GridEditing.ApplyStyle(Me, style)
-        End Sub
-        Public Function EditingControlWantsInputKey(keyData As Keys, dataGridViewWantsInputKey As Boolean) As Boolean Implements IDataGridViewEditingControl.EditingControlWantsInputKey
-            Return GridEditing.WantsKey(Me, keyData, dataGridViewWantsInputKey)
-        End Function
-        Public Sub PrepareEditingControlForEdit(selectAll As Boolean) Implements IDataGridViewEditingControl.PrepareEditingControlForEdit
-            If selectAll Then Me.SelectAll() Else SelectionStart = TextLength
-        End Sub
-        Protected Overrides Sub OnTextChanged(e As EventArgs)
-            MyBase.OnTextChanged(e)
-            If EditingControlDataGridView IsNot Nothing AndAlso (Focused OrElse UserTyped) Then
-                EditingControlValueChanged = True
-                EditingControlDataGridView.NotifyCurrentCellDirty(True)
-                If TypeOf EditingControlDataGridView Is TELTANORGridNET Then CType(EditingControlDataGridView, TELTANORGridNET).UserChangedCell()
-            End If
+            TabStop = False : BorderStyle = BorderStyle.None
         End Sub
     End Class
 
-    Friend Module GridEditing
-        ' Mono's text box cell swaps in its own editing control when it initializes one.
-        Friend ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
-        Friend Sub Init(grid As DataGridView, value As Object, maxLength As Integer)
-            Dim box As TextBox = TryCast(grid.EditingControl, TextBox)
-            If box Is Nothing Then Return
-            box.MaxLength = maxLength
-            box.Text = If(value Is Nothing, "", value.ToString())
-        End Sub
-        Friend Sub ApplyStyle(box As TextBox, style As DataGridViewCellStyle)
-            box.Font = style.Font
-            box.ForeColor = style.ForeColor
-            If style.BackColor.A = 255 Then box.BackColor = style.BackColor
-            Select Case style.Alignment
-                Case DataGridViewContentAlignment.TopRight, DataGridViewContentAlignment.MiddleRight, DataGridViewContentAlignment.BottomRight
-                    box.TextAlign = HorizontalAlignment.Right
-                Case DataGridViewContentAlignment.TopCenter, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.BottomCenter
-                    box.TextAlign = HorizontalAlignment.Center
-                Case Else
-                    box.TextAlign = HorizontalAlignment.Left
-            End Select
-        End Sub
-        Friend Function WantsKey(box As TextBox, keyData As Keys, gridWants As Boolean) As Boolean
-            Select Case keyData And Keys.KeyCode
-                Case Keys.Left : Return box.SelectionStart > 0 OrElse box.SelectionLength > 0
-                Case Keys.Right : Return box.SelectionStart + box.SelectionLength < box.TextLength
-                Case Keys.Home, Keys.End, Keys.Delete : Return True
-                Case Else : Return Not gridWants
-            End Select
-        End Function
-        ' Puts the editing box back to plain settings before the grid's handlers set it up for a column.
-        Friend Sub Reset(grid As DataGridView)
-            Dim box As TELTANORTextBox = TryCast(grid.EditingControl, TELTANORTextBox)
-            If box Is Nothing Then Return
-            box.ClearTyped()
-            box.Editable = True
-            If Not TypeOf box Is TELTANORMoneyTextBoxControl Then box.ContentSpec = TELTANORTextSpec.None
-        End Sub
-    End Module
-
-    Public Class TELTANORTextBoxCell
+    ' The cell of a TELTANORTextBoxColumn.
+    Friend Class TELTANORTextBoxCell
         Inherits DataGridViewTextBoxCell
         Public Overrides ReadOnly Property EditType As Type
             Get
                 Return GetType(TELTANORTextBoxEditingControl)
             End Get
         End Property
+        ' On Mono the base call would swap in Mono's own editing control, so the box is given the cell's length and text here.
         Public Overrides Sub InitializeEditingControl(rowIndex As Integer, initialFormattedValue As Object, dataGridViewCellStyle As DataGridViewCellStyle)
-            GridEditing.Reset(DataGridView)
-            If GridEditing.OnMono Then
-                GridEditing.Init(DataGridView, initialFormattedValue, MaxInputLength)
-            Else
+            Dim box As TELTANORTextBox = TryCast(DataGridView.EditingControl, TELTANORTextBox)
+            If box IsNot Nothing Then box.ResetForCell()
+            If Not TELTANORGridNET.OnMono Then
                 MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
+            ElseIf box IsNot Nothing Then
+                box.MaxLength = MaxInputLength
+                box.Text = If(initialFormattedValue Is Nothing, "", initialFormattedValue.ToString())
             End If
         End Sub
     End Class
 
-    Public Class TELTANORMoneyTextBoxCell
-        Inherits DataGridViewTextBoxCell
+    ' The cell of a TELTANORMoneyTextBoxColumn2: edited with the money box.
+    Friend Class TELTANORMoneyTextBoxCell
+        Inherits TELTANORTextBoxCell
         Public Overrides ReadOnly Property EditType As Type
             Get
                 Return GetType(TELTANORMoneyTextBoxEditingControl)
             End Get
         End Property
-        Public Overrides Sub InitializeEditingControl(rowIndex As Integer, initialFormattedValue As Object, dataGridViewCellStyle As DataGridViewCellStyle)
-            GridEditing.Reset(DataGridView)
-            If GridEditing.OnMono Then
-                GridEditing.Init(DataGridView, initialFormattedValue, MaxInputLength)
-            Else
-                MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
-            End If
-        End Sub
     End Class
 
     ' Mono's combo box cell shows and stores the list's text and opens on the first item: with a

@@ -240,10 +240,12 @@ Namespace TELTANORSystem.GUI.Controls
             MyBase.OnCellMouseDown(e)
         End Sub
 
+        Friend Shared ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+
         ' On Mono a combo box column gets the cell that maps its values to the list's texts (TELTANORGridColumns.vb).
         Protected Overrides Sub OnColumnAdded(e As DataGridViewColumnEventArgs)
             Dim t = TryCast(e.Column.CellTemplate, DataGridViewComboBoxCell)
-            If GridEditing.OnMono AndAlso t IsNot Nothing AndAlso t.GetType() Is GetType(DataGridViewComboBoxCell) Then
+            If OnMono AndAlso t IsNot Nothing AndAlso t.GetType() Is GetType(DataGridViewComboBoxCell) Then
                 Dim c As New MonoComboBoxCell With {.DataSource = t.DataSource, .ValueMember = t.ValueMember, .DisplayMember = t.DisplayMember}
                 c.Items.AddRange(t.Items.Cast(Of Object)().ToArray())
                 e.Column.CellTemplate = c

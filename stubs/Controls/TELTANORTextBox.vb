@@ -5,8 +5,9 @@ Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 Namespace TELTANORSystem.GUI.Controls
 
     ' A text box that filters what is typed or pasted by its ContentSpec, can be made read-only
-    ' (Editable) and colours itself on focus and when not editable.
-    Public Class TELTANORTextBox
+    ' (Editable) and colours itself on focus and when not editable; it also edits grid cells
+    ' (TELTANORGridColumns.vb).
+    Partial Public Class TELTANORTextBox
         Inherits TextBox
         Private _editable As Boolean = True, _focus As Boolean, _inner As Boolean, _typed As Boolean
         Private _normalBack As Color = SystemColors.Window
@@ -71,10 +72,6 @@ Namespace TELTANORSystem.GUI.Controls
             End Get
         End Property
 
-        Friend Sub ClearTyped()
-            _typed = False
-        End Sub
-
         Private Sub ShowBackColor()
             _inner = True
             If Not _editable Then
@@ -113,36 +110,28 @@ Namespace TELTANORSystem.GUI.Controls
             MyBase.OnLeave(e)
         End Sub
 
-        ' 0 any, 1 letters/digits, 2 same upper case, 3 any upper case, 5 number, 6 digits, 7 money, 8 word capitals
-        Protected Overridable Function SpecKind() As Integer
-            Select Case ContentSpec
-                Case TELTANORTextSpec.Alphanumeric : Return 1
-                Case TELTANORTextSpec.UpperCaseAlphaNumeric : Return 2
-                Case TELTANORTextSpec.Uppercase : Return 3
-                Case TELTANORTextSpec.Numeric : Return 5
-                Case TELTANORTextSpec.Integers : Return 6
-                Case TELTANORTextSpec.MoneyValue : Return 7
-                Case TELTANORTextSpec.UppercaseFirstWordLetters : Return 8
-                Case Else : Return 0
-            End Select
+        ' What the box accepts: its ContentSpec (a money box always takes an amount).
+        Protected Overridable Function Spec() As TELTANORTextSpec
+            Return ContentSpec
         End Function
 
         ' The character as the box stores it (case rules), given the text before it.
         Private Function CaseOf(c As Char, before As String) As Char
-            Dim k As Integer = SpecKind()
-            If EnforceUpperCase OrElse k = 2 OrElse k = 3 Then Return Char.ToUpper(c)
+            Dim k As TELTANORTextSpec = Spec()
+            If EnforceUpperCase OrElse k = TELTANORTextSpec.UpperCaseAlphaNumeric OrElse k = TELTANORTextSpec.Uppercase Then Return Char.ToUpper(c)
             If EnforceLowerCase Then Return Char.ToLower(c)
-            If k = 8 AndAlso (before = "" OrElse before.EndsWith(" ")) Then Return Char.ToUpper(c)
+            If k = TELTANORTextSpec.UppercaseFirstWordLetters AndAlso (before = "" OrElse before.EndsWith(" ")) Then Return Char.ToUpper(c)
             Return c
         End Function
 
         ' Whether the text is acceptable as the content of the box.
         Protected Overridable Function Accepts(s As String) As Boolean
-            Dim k As Integer = SpecKind()
-            Select Case k
-                Case 1, 2 : Return s.All(Function(c) Char.IsLetterOrDigit(c) OrElse " -.,'/&()#".IndexOf(c) >= 0)
-                Case 6 : Return s.All(Function(c) Char.IsDigit(c)) OrElse (AllowNegativeNumbers AndAlso s.StartsWith("-") AndAlso s.Substring(1).All(Function(c) Char.IsDigit(c)))
-                Case 5, 7
+            Select Case Spec()
+                Case TELTANORTextSpec.Alphanumeric, TELTANORTextSpec.UpperCaseAlphaNumeric
+                    Return s.All(Function(c) Char.IsLetterOrDigit(c) OrElse " -.,'/&()#".IndexOf(c) >= 0)
+                Case TELTANORTextSpec.Integers
+                    Return s.All(Function(c) Char.IsDigit(c)) OrElse (AllowNegativeNumbers AndAlso s.StartsWith("-") AndAlso s.Substring(1).All(Function(c) Char.IsDigit(c)))
+                Case TELTANORTextSpec.Numeric, TELTANORTextSpec.MoneyValue
                     Dim t As String = If(AllowNegativeNumbers AndAlso s.StartsWith("-"), s.Substring(1), s)
                     Dim p As Integer = t.IndexOf("."c)
                     If Not t.All(Function(c) Char.IsDigit(c) OrElse c = "."c) Then Return False
@@ -222,8 +211,8 @@ Namespace TELTANORSystem.GUI.Controls
             TextAlign = HorizontalAlignment.Right
         End Sub
 
-        Protected Overrides Function SpecKind() As Integer
-            Return 7
+        Protected Overrides Function Spec() As TELTANORTextSpec
+            Return TELTANORTextSpec.MoneyValue
         End Function
         Protected Overrides Function Accepts(s As String) As Boolean
             If Not MyBase.Accepts(s) Then Return False
@@ -232,7 +221,7 @@ Namespace TELTANORSystem.GUI.Controls
         End Function
 
         ' The amount the box holds (0 when empty or not a number).
-        Public ReadOnly Property Amount As Decimal
+        Private ReadOnly Property Amount As Decimal
             Get
                 Dim d As Decimal
                 Decimal.TryParse(Text.Replace("$", "").Replace(",", "").Trim(), NumberStyles.Number, Inv, d)
