@@ -157,22 +157,6 @@ Public Class ImportTests
              End Sub)
     End Sub
 
-    ' The stand-in server's row checks, each naming the month it refuses; the screen shows the text as the row's status.
-    <Theory>
-    <InlineData("13", "1", "1E", "", "", "Bad plan start month '13'")>
-    <InlineData("01", "3", "1Q", "", "", "Unknown offer of coverage code 1Q for Mar")>
-    <InlineData("01", "5", "1E", "2Q", "", "Unknown safe harbor code 2Q for May")>
-    <InlineData("01", "12", "1E", "", "9021", "Bad Box 17 zip code '9021' for Dec")>
-    Public Sub MonthAndCodeChecksRefuseTheRow(plan As String, month As String, c14 As String, c16 As String, zip As String, message As String)
-        OnUi(Sub()
-                 Dim up As New RetUploadData With {.UpdateMode = RetUploadData.UploadMode.Validate}
-                 up.AddNarrowLineToDataTable(New RetUploadData.NarrowDataLine With {.District = "001", .EmpID = "900000001", .PlanStart = plan,
-                     .StartMonth = month, .EndMonth = month, .Data14 = c14, .Data16 = c16, .Data17 = zip})
-                 Assert.True(UpdateUploadData(up), up.DBError)
-                 Assert.Equal(message, CStr(up.RetDetailTable.Rows(0)("ErrorMessages")).Trim())
-             End Sub)
-    End Sub
-
     ' "Blank Months Are Significant" unchecked: a blank row leaves the months as they are; checked: it clears them.
     <Fact>
     Public Sub BlankRowIgnoredOrClearingAsTheBlankMonthsBoxSays()

@@ -60,6 +60,7 @@ Public Class Op09Tests
     Private Shared Sub Restore(orig As The1095CData)
         orig.UpdateMode = If(Stored(orig.RecordData.SSN) Is Nothing, The1095CData.UploadMode.Add, The1095CData.UploadMode.Change)
         Assert.True(Update1095CData(orig), orig.DBError)
+        Assert.Equal(orig.RecordData.LastName, Stored(orig.RecordData.SSN).RecordData.LastName)
     End Sub
 
     Private Shared Function EmployeeShown(f As frmOP09) As String

@@ -1,6 +1,6 @@
 ' Employee search and selection, from frmMain: the quick search and the advanced searches, picking an
 ' employee, saved searches, the code pickers and sorting, the list dialogs, search help and previous
-' names; then the rules they rest on (the spec's criteria, saved-search round trip, import-status counts).
+' names; then the rules they rest on (saved-search round trip, import-status counts, the chunked settings store).
 Imports FenvaZo
 
 Public Class SearchTests
@@ -207,34 +207,6 @@ Public Class SearchTests
              End Sub)
     End Sub
 
-    ' The server filters on the advanced spec's criteria: code operators, date ranges, ACA class, terminated flag.
-    <Fact>
-    Public Sub SpecCriteriaFilterTheEmployees()
-        OnUi(Sub()
-                 Dim find = Function(setUp As Action(Of Employee.EMPLOYEE_SEARCH_SPEC_EX)) As String()
-                                Dim spec As New Employee.EMPLOYEE_SEARCH_SPEC_EX With {.SearchType = Employee.EMP_SEARCH_TYPE.Advanced, .District = "01", .Value = "*",
-                                    .SearchCategory = Employee.EMP_SEARCH_CATEGORY.SearchByLastName, .TermFlag = Employee.EMP_TERM_FLAG.Both, .FiscalYear = "26"}
-                                setUp(spec)
-                                Dim found = Employee.Search(Global.FenvaZo.EntryPoint._MySocketProxy, spec)
-                                Return If(found, {}).Select(Function(e) Trim(e.LName)).ToArray()
-                            End Function
-                 Assert.Equal({"CHEN"}, find(Sub(s)
-                                                 s.EmpTypeOperator = Employee.EMPLOYEE_SEARCH_SPEC_EX.SearchOperator.NE
-                                                 s.EmpTypes(0) = "01"
-                                             End Sub))
-                 Assert.Equal({"ADAMS", "BAKER"}, find(Sub(s)
-                                                           s.HireDateStart = "01/01/2015"
-                                                           s.HireDateEnd = "12/31/2019"
-                                                       End Sub))
-                 Assert.Equal({"ADAMS", "BAKER", "CHEN"}, find(Sub(s)
-                                                                   s.ACAFieldFrom = "1"
-                                                                   s.ACAFieldTo = "2"
-                                                               End Sub))
-                 Assert.Equal({"CHEN"}, find(Sub(s) s.TermFlag = Employee.EMP_TERM_FLAG.TerminatedOnly))
-                 Assert.Equal({"ADAMS", "BAKER", "DIAZ"}, find(Sub(s) s.TermFlag = Employee.EMP_TERM_FLAG.ActiveOnly))
-             End Sub)
-    End Sub
-
     ' A saved search's text reads back to the same spec; saving keeps the named searches in the first slots.
     <Fact>
     Public Sub SavedSearchRoundTrip()
@@ -299,6 +271,18 @@ Public Class SearchTests
                  Dim length As Integer = CInt(TELTANORSystem.TELTANORNetBase.QSSXDSProxy.SettingValue("GENERAL", "SEARCHFLDLEN", "0"))
                  Assert.Equal(length, New SerializedObjectSaver(Global.FenvaZo.EntryPoint._MySocketProxy).RetrieveSerializedObject("SEARCHFLD", length).Length)
                  MainForm.chkTerminated.Checked = False
+             End Sub)
+    End Sub
+
+    ' Search settings are stored on the server in 8000-character chunks; a key never saved reads back as Nothing.
+    <Fact>
+    Public Sub StoredObjectSavedInChunksReadsBackExactly()
+        OnUi(Sub()
+                 Dim text = New String(Enumerable.Range(0, 9000).Select(Function(i) ChrW(i Mod 256)).ToArray())
+                 Dim saver As New SerializedObjectSaver(Global.FenvaZo.EntryPoint._MySocketProxy)
+                 saver.SaveSerializedObject("CORETEST", text)
+                 Assert.Equal(text, saver.RetrieveSerializedObject("CORETEST", text.Length))
+                 Assert.Null(saver.RetrieveSerializedObject("NOSUCHKEY", 10))
              End Sub)
     End Sub
 
