@@ -244,13 +244,14 @@ Public Class CodesTests
              End Sub)
     End Sub
 
+    ' Import reports a code that is not numeric, one that exists and one the file repeats; the good rows are saved.
     <Fact>
-    Public Sub ClassCodeImportSavesTheGoodRowsAndReportsTheBadOne()
+    Public Sub ClassCodeImportSavesTheGoodRowsAndReportsTheBadOnes()
         OnUi(Sub()
                  Dim f = Open(Of frmMFClassCode)("MFCC"), report As New List(Of String)
                  Try
-                     Assert.Equal("Add requests : 3|Added : 2|Failed : 1", Import(f, {"Class Code,Name,Abbrev", "10,Coaches,COACH", "AB,Bad code,BAD", "11,Aides,AIDE"}, report))
-                     Assert.Equal({"2,AB,Bad code,BAD,Class Code must be numeric."}, report)
+                     Assert.Equal("Add requests : 5|Added : 2|Failed : 3", Import(f, {"Class Code,Name,Abbrev", "10,Coaches,COACH", "AB,Bad code,BAD", "1,Again,AGAIN", "11,Aides,AIDE", "0011,Aides,AIDE"}, report))
+                     Assert.Equal({"2,AB,Bad code,BAD,Class Code must be numeric.", "3,0001,Again,AGAIN,Class Code already exists.", "5,0011,Aides,AIDE,Class Code already exists."}, report)
                      Click(f, "tsbSave")
                      f.Close()
                      f = Open(Of frmMFClassCode)("MFCC")
@@ -262,16 +263,6 @@ Public Class CodesTests
                          UpdateClassCodeMasterfile(New ClassCodeData With {.District = "01", .ClassCode = c, .UpdateMode = ClassCodeData.CCUpdateMode.Delete})
                      Next
                  End Try
-             End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub ClassCodeImportRefusesCodesThatExistOrRepeat()
-        OnUi(Sub()
-                 Dim f = Open(Of frmMFClassCode)("MFCC"), report As New List(Of String)
-                 Assert.Equal("Add requests : 3|Added : 1|Failed : 2", Import(f, {"Class Code,Name,Abbrev", "1,Again,AGAIN", "12,Nurses,NURSE", "0012,Nurses,NURSE"}, report))
-                 Assert.Equal({"1,0001,Again,AGAIN,Class Code already exists.", "3,0012,Nurses,NURSE,Class Code already exists."}, report)
-                 f.Close()
              End Sub)
     End Sub
 
