@@ -4,59 +4,15 @@
 ' What a test adds is taken out again (the tests share one copy of the data).
 Imports FenvaZo
 Imports FenvaZo.GlobalServerCalls
-Imports TELTANORSystem.TELTANORNetBase
 
 Public Class CodesTests
 
 #Region "Helpers"
-    ' Opens the module-tree node with this MasterFileID as a user does; returns the screen it shows.
-    Private Shared Function Open(Of T As Form)(id As String) As T
-        Dim nodes As New List(Of TreeNode), walk As Action(Of TreeNodeCollection) = Nothing
-        walk = Sub(c)
-                   For Each n As TreeNode In c
-                       nodes.Add(n) : walk(n.Nodes)
-                   Next
-               End Sub
-        walk(MainForm.treeMain.Nodes)
-        MainForm.OpenLinkNode(nodes.Select(Function(n) TryCast(n.Tag, LinkNode)).First(Function(l) l IsNot Nothing AndAlso Trim(l.MasterFileID) = id))
-        Return Application.OpenForms.OfType(Of T)().Last()
-    End Function
-
-    ' A modal dialog is worked by act once it is up (queued before the call that opens it).
-    Private Class Pending
-        Public Ran As Boolean, Err As Exception
-        Public Sub Check()
-            If Err IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(Err).Throw()
-            Assert.True(Ran, "the dialog did not open")
-        End Sub
-    End Class
-    Private Shared Function WhenShown(Of T As Form)(act As Action(Of T), Optional cond As Func(Of T, Boolean) = Nothing) As Pending
-        Dim p As New Pending, tm As New Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso x.Modal AndAlso (cond Is Nothing OrElse cond(x)))
-                                If f Is Nothing Then Return
-                                tm.Stop() : tm.Dispose() : p.Ran = True
-                                Try
-                                    act(f)
-                                Catch ex As Exception
-                                    p.Err = ex : f.Close()
-                                End Try
-                            End Sub
-        tm.Start()
-        Return p
-    End Function
-
     Private Shared Sub Click(f As Form, name As String)
-        Dim item = AllStrips(f).SelectMany(Function(s) s.Items.Find(name, True)).First()
+        Dim item = Strips(f).SelectMany(Function(s) s.Items.Find(name, True)).First()
         Assert.True(item.Enabled, name & " is disabled")
         item.PerformClick()
     End Sub
-    Private Shared Function AllStrips(c As Control) As IEnumerable(Of ToolStrip)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) If(TypeOf x Is ToolStrip, {CType(x, ToolStrip)}, AllStrips(x)))
-    End Function
-    Private Shared Function Status(f As Form) As String
-        Return String.Join("", AllStrips(f).SelectMany(Function(s) s.Items.Find("tsslMessage", False)).Select(Function(i) i.Text))
-    End Function
     Private Shared Function Grid(f As Form) As DataGridView
         Return CType(f.Controls.Find("grdMain", True).First(), DataGridView)
     End Function
@@ -73,17 +29,6 @@ Public Class CodesTests
         m.GroupBox2.Controls("txtFTELow" & i).Text = low
         m.GroupBox2.Controls("txtFTEHigh" & i).Text = high
     End Sub
-    ' Picks the second code of a picker's list through frmMasterFileSelect.
-    Private Shared Sub PickSecond(button As Button)
-        Dim sel = WhenShown(Of frmMasterFileSelect)(Sub(s)
-                                                        s.qlstBxFrom.SelectedIndex = 1
-                                                        s.qbttnAdd.PerformClick()
-                                                        s.tlStrpBttnReturn.PerformClick()
-                                                    End Sub)
-        button.PerformClick()
-        sel.Check()
-    End Sub
-
     <Fact>
     Public Sub BenefitTablesListTheUsersDistrictTablesForTheYear()
         OnUi(Sub()
@@ -100,30 +45,28 @@ Public Class CodesTests
         OnUi(Sub()
                  Dim f = Open(Of frmOP05)("OP05"), before = Messages.Count
                  Try
-                     Dim add = WhenShown(Of frmOP05Maint)(Sub(m)
-                                                              m.txtTableID.Text = "BT05" : m.txtEEPays.Text = "88.50" : m.chkProrate.Checked = True
-                                                              Band(m, 1, "0.0000", "0.4999") : m.txtFTE1.Text = "0.5000"
-                                                              Band(m, 2, "0.5000", "1.0000") : m.chkUseActual2.Checked = True
-                                                              m.qtxtClassFrom1.Text = "0001" : m.qtxtClassTo1.Text = "0002" : m.qcmbRangeType1.SelectedValue = "1"
-                                                              PickSecond(m.ucEmpType.btnPayCodeSelections)
-                                                              PickSecond(m.ucBargainingUnit.btnPayCodeSelections)
-                                                              PickSecond(m.ucRepCode.btnPayCodeSelections)
-                                                              m.tsbSaveAndReturn.PerformClick()
-                                                          End Sub)
+                     WhenShown(Of frmOP05Maint)(Sub(m)
+                                                    m.txtTableID.Text = "BT05" : m.txtEEPays.Text = "88.50" : m.chkProrate.Checked = True
+                                                    Band(m, 1, "0.0000", "0.4999") : m.txtFTE1.Text = "0.5000"
+                                                    Band(m, 2, "0.5000", "1.0000") : m.chkUseActual2.Checked = True
+                                                    m.qtxtClassFrom1.Text = "0001" : m.qtxtClassTo1.Text = "0002" : m.qcmbRangeType1.SelectedValue = "1"
+                                                    PickSecond(m.ucEmpType.btnPayCodeSelections)
+                                                    PickSecond(m.ucBargainingUnit.btnPayCodeSelections)
+                                                    PickSecond(m.ucRepCode.btnPayCodeSelections)
+                                                    m.tsbSaveAndReturn.PerformClick()
+                                                End Sub)
                      f.tsbAdd.PerformClick()
-                     add.Check()
-                     Assert.Equal("Record successfully added.", Status(f))
+                     Assert.Equal("Record successfully added.", StatusText(f))
                      f.grdMain.CurrentCell = RowOf(f.grdMain, "colTableID", "BT05").Cells(0)
                      Dim seen As New List(Of String)
-                     Dim change = WhenShown(Of frmOP05Maint)(Sub(m)
-                                                                 seen.AddRange({m.txtEEPays.Text, CStr(m.chkProrate.Checked), m.txtFTEHigh1.Text, m.txtFTE1.Text, m.txtFTELow2.Text,
-                                                                                m.txtFTEHigh2.Text, CStr(m.chkUseActual2.Checked), m.qtxtClassTo1.Text, CStr(m.qcmbRangeType1.SelectedValue),
-                                                                                m.ucEmpType.GetValues(False)(0), m.ucBargainingUnit.GetValues(False)(0), m.ucRepCode.GetValues(False)(0)})
-                                                                 m.txtEEPays.Text = "90.00"
-                                                                 m.tsbSaveAndReturn.PerformClick()
-                                                             End Sub)
+                     WhenShown(Of frmOP05Maint)(Sub(m)
+                                                    seen.AddRange({m.txtEEPays.Text, CStr(m.chkProrate.Checked), m.txtFTEHigh1.Text, m.txtFTE1.Text, m.txtFTELow2.Text,
+                                                                   m.txtFTEHigh2.Text, CStr(m.chkUseActual2.Checked), m.qtxtClassTo1.Text, CStr(m.qcmbRangeType1.SelectedValue),
+                                                                   m.ucEmpType.GetValues(False)(0), m.ucBargainingUnit.GetValues(False)(0), m.ucRepCode.GetValues(False)(0)})
+                                                    m.txtEEPays.Text = "90.00"
+                                                    m.tsbSaveAndReturn.PerformClick()
+                                                End Sub)
                      f.tsbChange.PerformClick()
-                     change.Check()
                      Assert.Equal({"88.50", "True", "0.4999", "0.5000", "0.5000", "1.0000", "True", "0002", "1", "02", "02", "02"}, seen)
                      Assert.Equal("90.00", RowOf(f.grdMain, "colTableID", "BT05").Cells(1).Value)
                      Assert.DoesNotContain("Save changes?", Messages.Skip(before))
@@ -140,18 +83,17 @@ Public Class CodesTests
         OnUi(Sub()
                  Dim f = Open(Of frmOP05)("OP05")
                  Dim refusals As New List(Of String)
-                 Dim add = WhenShown(Of frmOP05Maint)(Sub(m)
-                                                          Band(m, 1, "0.0000", "0.4000") : Band(m, 2, "0.6000", "1.0000")
-                                                          m.tsbSaveAndReturn.PerformClick() : refusals.Add(Status(m))
-                                                          m.txtTableID.Text = "BT06"
-                                                          m.tsbSaveAndReturn.PerformClick() : refusals.Add(Status(m))
-                                                          Band(m, 2, "", "")
-                                                          m.tsbSaveAndReturn.PerformClick() : refusals.Add(Status(m))
-                                                          refusals.Add(CStr(m.Visible))
-                                                          m.tsbExit.PerformClick()
-                                                      End Sub)
+                 WhenShown(Of frmOP05Maint)(Sub(m)
+                                                Band(m, 1, "0.0000", "0.4000") : Band(m, 2, "0.6000", "1.0000")
+                                                m.tsbSaveAndReturn.PerformClick() : refusals.Add(StatusText(m))
+                                                m.txtTableID.Text = "BT06"
+                                                m.tsbSaveAndReturn.PerformClick() : refusals.Add(StatusText(m))
+                                                Band(m, 2, "", "")
+                                                m.tsbSaveAndReturn.PerformClick() : refusals.Add(StatusText(m))
+                                                refusals.Add(CStr(m.Visible))
+                                                m.tsbExit.PerformClick()
+                                            End Sub)
                  f.tsbAdd.PerformClick()
-                 add.Check()
                  Assert.Equal({"TableID can't be empty", "Missing/Overlapping FTE ranges specified.", "FTE ranges must be specified all the way up to 1.0000", "True"}, refusals)
                  Assert.DoesNotContain("BT06", Cells(f.grdMain, "colTableID"))
                  f.Close()
@@ -187,49 +129,22 @@ Public Class CodesTests
     ' (refused). Returns the dialog's "can copy" marks of the codes before and after the copy.
     Private Shared Function CopyToNextYear(Of T As Form, TCopy As Form)(id As String, col As String, codes As String()) As String
         Dim f = Open(Of T)(id), marks As String = ""
-        Dim dlg = WhenShown(Of TCopy)(Sub(d)
-                                      Dim g = Grid(d), copy = CType(d.Controls.Find("btnCopy", True).First(), Button)
-                                      Dim mark = Function() String.Join(",", codes.Select(Function(c) Convert.ToString(RowOf(g, col, c).Cells("CanChange").Value)))
-                                      marks = mark()
-                                      For Each c In codes
-                                          RowOf(g, col, c).Cells("CopySelect").Value = True
-                                      Next
-                                      copy.PerformClick()
-                                      marks &= "/" & mark()
-                                      RowOf(g, col, codes(0)).Cells("CopySelect").Value = True
-                                      copy.PerformClick()
-                                      d.Close()
-                                  End Sub)
+        WhenShown(Of TCopy)(Sub(d)
+                                Dim g = Grid(d), copy = CType(d.Controls.Find("btnCopy", True).First(), Button)
+                                Dim mark = Function() String.Join(",", codes.Select(Function(c) Convert.ToString(RowOf(g, col, c).Cells("CanChange").Value)))
+                                marks = mark()
+                                For Each c In codes
+                                    RowOf(g, col, c).Cells("CopySelect").Value = True
+                                Next
+                                copy.PerformClick()
+                                marks &= "/" & mark()
+                                RowOf(g, col, codes(0)).Cells("CopySelect").Value = True
+                                copy.PerformClick()
+                                d.Close()
+                            End Sub)
         Click(f, "tsbCopy")
-        dlg.Check()
         f.Close()
         Return marks
-    End Function
-
-    ' Bulk Import of a class-code file into district 01's screen: the counts frmErrStatus shows and the
-    ' rows of frmErrReport (Details) when some failed.
-    Private Shared Function Import(f As frmMFClassCode, lines As String(), report As List(Of String)) As String
-        Dim file = Path.Combine(Path.GetTempPath(), "classcodes-" & Guid.NewGuid().ToString("N") & ".csv"), counts As String = ""
-        IO.File.WriteAllLines(file, lines)
-        Dim ask = WhenShown(Of Form)(Sub(d)
-                                         d.Controls.OfType(Of TextBox)().First().Text = file
-                                         d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Import").PerformClick()
-                                     End Sub, Function(d) d.Text = "Import Data")
-        Dim summary = WhenShown(Of frmErrStatus)(Sub(s)
-                                                      counts = s.lblAddReqest.Text & "|" & s.lblAdded.Text & "|" & s.lblFailed.Text
-                                                      If Not s.btnDetails.Enabled Then s.btnOK.PerformClick() : Return
-                                                      Dim details = WhenShown(Of frmErrReport)(Sub(r)
-                                                                                                   For Each row As DataGridViewRow In r.grdMain.Rows
-                                                                                                       If Not row.IsNewRow Then report.Add(String.Join(",", row.Cells.Cast(Of DataGridViewCell)().Select(Function(c) Trim(Convert.ToString(c.Value)))))
-                                                                                                   Next
-                                                                                                   r.tsbExit.PerformClick()
-                                                                                               End Sub)
-                                                      s.btnDetails.PerformClick()
-                                                      details.Check()
-                                                  End Sub)
-        f.tsbBulkImport.PerformClick()
-        ask.Check() : summary.Check()
-        Return counts
     End Function
 
     <Fact>
@@ -244,13 +159,25 @@ Public Class CodesTests
              End Sub)
     End Sub
 
-    ' Import reports a code that is not numeric, one that exists and one the file repeats; the good rows are saved.
+    ' Bulk Import: frmErrStatus counts the rows and frmErrReport (Details) lists the refused ones with why (a code
+    ' not numeric, one that exists, one the file repeats); the good rows are saved.
     <Fact>
     Public Sub ClassCodeImportSavesTheGoodRowsAndReportsTheBadOnes()
         OnUi(Sub()
-                 Dim f = Open(Of frmMFClassCode)("MFCC"), report As New List(Of String)
+                 Dim f = Open(Of frmMFClassCode)("MFCC"), counts As String = Nothing, report As New List(Of String)
                  Try
-                     Assert.Equal("Add requests : 5|Added : 2|Failed : 3", Import(f, {"Class Code,Name,Abbrev", "10,Coaches,COACH", "AB,Bad code,BAD", "1,Again,AGAIN", "11,Aides,AIDE", "0011,Aides,AIDE"}, report))
+                     WhenShown(Of frmErrStatus)(Sub(s)
+                                                    counts = s.lblAddReqest.Text & "|" & s.lblAdded.Text & "|" & s.lblFailed.Text
+                                                    WhenShown(Of frmErrReport)(Sub(r)
+                                                                                   For Each row As DataGridViewRow In r.grdMain.Rows
+                                                                                       If Not row.IsNewRow Then report.Add(String.Join(",", row.Cells.Cast(Of DataGridViewCell)().Select(Function(c) Trim(Convert.ToString(c.Value)))))
+                                                                                   Next
+                                                                                   r.tsbExit.PerformClick()
+                                                                               End Sub)
+                                                    s.btnDetails.PerformClick()
+                                                End Sub)
+                     ImportFile(f.tsbBulkImport, "Class Code,Name,Abbrev", "10,Coaches,COACH", "AB,Bad code,BAD", "1,Again,AGAIN", "11,Aides,AIDE", "0011,Aides,AIDE")
+                     Assert.Equal("Add requests : 5|Added : 2|Failed : 3", counts)
                      Assert.Equal({"2,AB,Bad code,BAD,Class Code must be numeric.", "3,0001,Again,AGAIN,Class Code already exists.", "5,0011,Aides,AIDE,Class Code already exists."}, report)
                      Click(f, "tsbSave")
                      f.Close()

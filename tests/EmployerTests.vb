@@ -4,27 +4,6 @@ Imports FenvaZo.GlobalServerCalls
 
 Public Class EmployerTests
 
-    ' Opens the module-tree node of the MasterFileID as a double-click does and returns the screen shown.
-    Private Shared Function Open(Of T As Form)(id As String, district As String) As T
-        MainForm.cboDistrict.SelectedValue = district
-        Dim find As Func(Of TreeNodeCollection, TELTANORSystem.TELTANORNetBase.LinkNode) = Nothing
-        find = Function(nodes) nodes.Cast(Of TreeNode)().Select(Function(n) If(TryCast(n.Tag, TELTANORSystem.TELTANORNetBase.LinkNode) IsNot Nothing AndAlso Trim(CType(n.Tag, TELTANORSystem.TELTANORNetBase.LinkNode).MasterFileID) = id, CType(n.Tag, TELTANORSystem.TELTANORNetBase.LinkNode), find(n.Nodes))).FirstOrDefault(Function(l) l IsNot Nothing)
-        MainForm.OpenLinkNode(find(MainForm.treeMain.Nodes))
-        Return Application.OpenForms.OfType(Of T)().Last()
-    End Function
-
-    ' Runs work on the modal dialog of type T once the code has shown it.
-    Private Shared Sub WhenShown(Of T As Form)(work As Action(Of T))
-        Dim tm As New Windows.Forms.Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
-                                If f Is Nothing Then Return
-                                tm.Stop()
-                                work(f)
-                            End Sub
-        tm.Start()
-    End Sub
-
     Private Shared Function Stored(district As String, year As String) As The1095ALEData
         Dim d As New The1095ALEData
         Return If(Get1095ALEData(d, district, year), d, Nothing)

@@ -2,21 +2,15 @@
 ' on an employee picked from the search list. What a test changes is put back.
 Imports FenvaZo
 Imports FenvaZo.GlobalServerCalls
-Imports TELTANORSystem.TELTANORNetBase
 
 Public Class Op09Tests
 
     ' Searches every active employee of district 01, picks the one named, and opens the OP09 node as a double-click does.
     Private Shared Function OpenOP09(lastName As String) As frmOP09
         MainForm.cboDistrict.SelectedValue = "01"
-        MainForm.cboSearchBy.SelectedIndex = 0
-        MainForm.txtSearch.Text = "*"
-        MainForm.btnSearch.PerformClick()
+        Search(0, "*")
         MainForm.PickRow(MainForm.grdResults.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Name").Value).StartsWith(lastName, StringComparison.OrdinalIgnoreCase)).Index)
-        Dim find As Func(Of TreeNodeCollection, LinkNode) = Nothing
-        find = Function(nodes) nodes.Cast(Of TreeNode)().Select(Function(n) If(TryCast(n.Tag, LinkNode) IsNot Nothing AndAlso Trim(CType(n.Tag, LinkNode).MasterFileID) = "OP09", CType(n.Tag, LinkNode), find(n.Nodes))).FirstOrDefault(Function(l) l IsNot Nothing)
-        MainForm.OpenLinkNode(find(MainForm.treeMain.Nodes))
-        Return Application.OpenForms.OfType(Of frmOP09)().Last()
+        Return Open(Of frmOP09)("OP09")
     End Function
 
     ' Key presses into a control, one character at a time, as typing sends them.
@@ -39,28 +33,11 @@ Public Class Op09Tests
         Return CStr(f.grdMain.Rows(row).Cells(col).Value).Trim()
     End Function
 
-    ' Runs work on the modal dialog of type T once the code has shown it.
-    Private Shared Sub WhenShown(Of T As Form)(work As Action(Of T))
-        Dim tm As New Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                Dim d = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
-                                If d Is Nothing Then Return
-                                tm.Stop()
-                                work(d)
-                            End Sub
-        tm.Start()
-    End Sub
-
-    Private Shared Function Stored(ssn As String) As The1095CData
-        Dim c As New The1095CData
-        Return If(Get1095CData(c, "01", ssn, "2026"), c, Nothing)
-    End Function
-
     ' Puts a record read before the test back as it was.
     Private Shared Sub Restore(orig As The1095CData)
-        orig.UpdateMode = If(Stored(orig.RecordData.SSN) Is Nothing, The1095CData.UploadMode.Add, The1095CData.UploadMode.Change)
+        orig.UpdateMode = If(Stored1095C(orig.RecordData.SSN) Is Nothing, The1095CData.UploadMode.Add, The1095CData.UploadMode.Change)
         Assert.True(Update1095CData(orig), orig.DBError)
-        Assert.Equal(orig.RecordData.LastName, Stored(orig.RecordData.SSN).RecordData.LastName)
+        Assert.Equal(orig.RecordData.LastName, Stored1095C(orig.RecordData.SSN).RecordData.LastName)
     End Sub
 
     Private Shared Function EmployeeShown(f As frmOP09) As String
@@ -70,7 +47,7 @@ Public Class Op09Tests
     <Fact>
     Public Sub RecordChangesAreSavedAndDeleteRemovesTheRecord()
         OnUi(Sub()
-                 Dim orig = Stored("900000001")
+                 Dim orig = Stored1095C("900000001")
                  Dim f = OpenOP09("ADAMS")
                  Try
                      Assert.Equal({"ADAMS", "MARY", "1E", "2C", "105.00"}, {f.txtLastName.Text, f.txtFirstName.Text, Cell(f, 0, 1), Cell(f, 0, 2), Cell(f, 0, 3)})
@@ -90,7 +67,7 @@ Public Class Op09Tests
                      Assert.Equal({"1A", "2B", "99.50", "1E"}, {Cell(f, 0, 1), Cell(f, 0, 2), Cell(f, 0, 3), Cell(f, 1, 1)})
 
                      f.tsbDelete.PerformClick()
-                     Assert.Null(Stored("900000001"))
+                     Assert.Null(Stored1095C("900000001"))
                      Assert.False(f.tsbDelete.Enabled)
                      Assert.Equal("", f.txtLastName.Text)
                  Finally
@@ -104,13 +81,13 @@ Public Class Op09Tests
     <Fact>
     Public Sub MonthCellsRefuseWhatTheirChecksDoNotAllow()
         OnUi(Sub()
-                 Dim orig = Stored("900000001")
+                 Dim orig = Stored1095C("900000001")
                  Dim f = OpenOP09("ADAMS")
                  Try
                      TypeCell(f, 4, 1, "1*H9") : TypeCell(f, 4, 2, "2-%") : TypeCell(f, 4, 3, "12a.345") : TypeCell(f, 4, 8, "9A02199")
                      Assert.Equal({"1H", "2-", "12.34", "90219"}, {Cell(f, 4, 1), Cell(f, 4, 2), Cell(f, 4, 3), Cell(f, 4, 8)})
                      f.tsbSaveAndStay.PerformClick()
-                     Dim m = Stored("900000001").RecordData
+                     Dim m = Stored1095C("900000001").RecordData
                      Assert.Equal({"1H", "2-", "12.34", "90219"}, {m.OfferOfCoverage(4), m.SafeHarbor(4), m.MVCAmountYr(4).Trim(), m.MonthZip(4)})
                  Finally
                      f.Close()
@@ -135,7 +112,7 @@ Public Class Op09Tests
                      Assert.Equal({"A name is required if the Name Flag is set to Override Name.",
                                    "A valid SSN is required if the Override 'MA' SSN is selected.",
                                    "A valid State must be entered when the Address Flag is set to Override Address (US)."}, Messages.Skip(before))
-                     Assert.Equal(" ", Stored("900000001").RecordData.NameFlag)
+                     Assert.Equal(" ", Stored1095C("900000001").RecordData.NameFlag)
                  Finally
                      f.IsDirty = False
                      f.Close()
@@ -151,11 +128,11 @@ Public Class Op09Tests
                      Assert.Equal({"Printed", "Enable Reprint", "P", "01/20/2026"}, {f.txtPrintStatus.Text, f.btnReprint.Text, f.txtFlag1.Text, f.txtDate1.Text})
                      f.btnReprint.PerformClick()
                      f.tsbSaveAndStay.PerformClick()
-                     Assert.Equal("C", Stored("900000002").RecordData.PrintFlag)
+                     Assert.Equal("C", Stored1095C("900000002").RecordData.PrintFlag)
                      Assert.Equal({"Will be reprinted", "Undo Reprint"}, {f.txtPrintStatus.Text, f.btnReprint.Text})
                      f.btnReprint.PerformClick()
                      f.tsbSaveAndStay.PerformClick()
-                     Assert.Equal("P", Stored("900000002").RecordData.PrintFlag)
+                     Assert.Equal("P", Stored1095C("900000002").RecordData.PrintFlag)
                      Assert.Equal("Printed", f.txtPrintStatus.Text)
                  Finally
                      f.Close()
@@ -167,7 +144,7 @@ Public Class Op09Tests
     <Fact>
     Public Sub TransmissionFieldsAreSavedAndCorrectedNeedsAReceipt()
         OnUi(Sub()
-                 Dim orig = Stored("900000001")
+                 Dim orig = Stored1095C("900000001")
                  Dim f = OpenOP09("ADAMS")
                  Dim before = Messages.Count, refusedStaysOpen = False
                  Try
@@ -186,7 +163,7 @@ Public Class Op09Tests
                      Assert.Equal("Corrected for retransmission", f.txtIRSTransStatus.Text)
                      f.tsbSaveAndStay.PerformClick()
                      f.Close()
-                     Dim r = Stored("900000001").RecordData
+                     Dim r = Stored1095C("900000001").RecordData
                      Assert.Equal({"C", "AB12345678", "7", "42"}, {r.IRSTransStatus, r.EMReceipt, CStr(r.EMSID), CStr(r.EMRID)})
                      f = OpenOP09("ADAMS")
                      Assert.Equal({"07", "AB", "12345678", "00042"}, {f.txtSubNum.Text, f.txtReceiptID1.Text, f.txtReceiptID2.Text, f.txtRecordID.Text})

@@ -5,54 +5,16 @@ Imports TELTANORSystem.TELTANORNetBase
 
 Public Class PreferencesTests
 
-    ' The program's dialogs are modal: the user's part runs from a timer on the UI thread once a
-    ' matching form shows. A failure there closes the form and fails the test afterwards.
-    Private Shared _failure As Exception
-
-    Private Shared Sub WhenShown(match As Func(Of Form, Boolean), action As Action(Of Form))
-        Dim t As New Timer With {.Interval = 20}
-        AddHandler t.Tick, Sub()
-                               Dim f = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso match(x))
-                               If f Is Nothing Then Return
-                               t.Stop()
-                               Try
-                                   action(f)
-                               Catch ex As Exception
-                                   _failure = ex
-                                   f.Close()
-                               End Try
-                           End Sub
-        t.Start()
-    End Sub
-
-    Private Shared Sub WhenShown(Of T As Form)(action As Action(Of T))
-        WhenShown(Function(f) TypeOf f Is T, Sub(f) action(CType(f, T)))
-    End Sub
-
     ' The user's pick in the colour dialog that the next click opens.
     Private Shared Sub ChooseColor(dialog As ColorDialog, c As Color)
-        WhenShown(Function(f) f.GetType().Name = "DialogForm", Sub(f)
-                                                                  dialog.Color = c
-                                                                  f.DialogResult = DialogResult.OK
-                                                              End Sub)
-    End Sub
-
-    Private Shared Sub Ui(action As Action)
-        _failure = Nothing
-        OnUi(action)
-        If _failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(_failure).Throw()
+        WhenShown(Of Form)(Sub(f)
+                               dialog.Color = c
+                               f.DialogResult = DialogResult.OK
+                           End Sub, Function(f) f.GetType().Name = "DialogForm")
     End Sub
 
     Private Shared Function Setting(key As String) As String
         Return QSSXDSProxy.SettingValue("GENERAL", key, "")
-    End Function
-
-    Private Shared Sub SelectNode(masterFileID As String)
-        MainForm.treeMain.SelectedNode = AllNodes(MainForm.treeMain.Nodes).First(Function(n) CType(n.Tag, LinkNode).MasterFileID = masterFileID)
-    End Sub
-
-    Private Shared Function AllNodes(nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
-        Return nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
     End Function
 
     Private Shared Function OpenForms(Of T As Form)() As List(Of T)
@@ -67,7 +29,7 @@ Public Class PreferencesTests
 
     <Fact>
     Public Sub TreeColoursShowAreKeptAndDefaultRestoresThem()
-        Ui(Sub()
+        OnUi(Sub()
                WhenShown(Of frmPreferences)(Sub(p)
                                                 ChooseColor(p.ColorDialog1, Color.Navy)
                                                 p.btnMainTreeForeColor.PerformClick()
@@ -85,7 +47,7 @@ Public Class PreferencesTests
                  Assert.Equal({Color.Navy.ToArgb().ToString(), Color.LightYellow.ToArgb().ToString(), "False"},
                               {Setting("MainTreeForeColor"), Setting("MainTreeBackColor"), Setting("MainTreeBold")})
              End Sub)
-        Ui(Sub()
+        OnUi(Sub()
                WhenShown(Of frmPreferences)(Sub(p)
                                                 p.btnDefault.PerformClick()
                                                 p.btnOK.PerformClick()
@@ -101,8 +63,8 @@ Public Class PreferencesTests
 
     <Fact>
     Public Sub HotKeyOpensItsScreenIsKeptAndATakenKeyIsRefused()
-        Ui(Sub()
-               SelectNode("XMLP")
+        OnUi(Sub()
+               MainForm.treeMain.SelectedNode = Node("XMLP")
                WhenShown(Of frmHotKeySetting)(Sub(h)
                                                   h.chkCtrl.Checked = True
                                                   h.cmbKeys.SelectedIndex = 3     ' D3
@@ -116,7 +78,7 @@ Public Class PreferencesTests
                Dim saved = HotkeyManager.DeserializeHKM(MainForm.Name)
                Assert.Equal("XMLP", CType(saved.UserDefinedHotKeys((Keys.Control Or Keys.D3).ToString()).Tag, LinkNode).MasterFileID)
 
-               SelectNode("OP06")
+               MainForm.treeMain.SelectedNode = Node("OP06")
                WhenShown(Of frmHotKeySetting)(Sub(h)
                                                   h.chkCtrl.Checked = True
                                                   h.cmbKeys.SelectedIndex = 3
@@ -143,12 +105,10 @@ Public Class PreferencesTests
                           MainForm.LoadRecentlyViewedEmployees()
                           Return MainForm.RecentlyViewedEmployeesListMgr.SubQueue.Select(Function(e) e.DI0SSNKey).ToArray()
                       End Function
-        Ui(Sub()
+        OnUi(Sub()
                setUp("2", True)
                MainForm.RecentlyViewedEmployeesListMgr.ClearEmployee()
-               MainForm.cboSearchBy.SelectedIndex = 0
-               MainForm.txtSearch.Text = "*"
-               MainForm.btnSearch.PerformClick()
+               Search(0, "*")
                MainForm.PickRow(1)
                MainForm.PickRow(2)
                Dim viewed = {2, 1}.Select(Function(i) CType(MainForm.grdResults.Rows(i).Tag, Employee.EMP_DATA).DI0SSNKey).ToArray()
@@ -169,7 +129,7 @@ Public Class PreferencesTests
                        g.Button1.PerformClick()
                        g.btnOK.PerformClick()
                    End Sub
-        Ui(Sub()
+        OnUi(Sub()
                pick(Color.Honeydew)
                pick(Color.Yellow)
            End Sub)
@@ -185,14 +145,14 @@ Public Class PreferencesTests
                        Return CType(parser.grdMain.DataSource, BindingSource).Cast(Of DataRowView)().
                            Select(Function(r) r("SubmissionID").ToString() & "/" & r("RecordID").ToString() & "/" & r("ErrorCode").ToString() & "/" & r("District").ToString()).ToArray()
                    End Function
-        Ui(Sub()
-               SelectNode("XMLP")
+        OnUi(Sub()
+               MainForm.treeMain.SelectedNode = Node("XMLP")
                MainForm.mnuFileOpen.PerformClick()
                parser = OpenForms(Of frmXMLParser)().Last()
-               WhenShown(Function(f) f.GetType().Name = "DialogForm", Sub(f)
-                                                                         parser.dlgFile.FileName = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "data", "irs-errors.xml")
-                                                                         f.DialogResult = DialogResult.OK
-                                                                     End Sub)
+               WhenShown(Of Form)(Sub(f)
+                                      parser.dlgFile.FileName = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "data", "irs-errors.xml")
+                                      f.DialogResult = DialogResult.OK
+                                  End Sub, Function(f) f.GetType().Name = "DialogForm")
                parser.btnOK.PerformClick()
            End Sub)
         OnUi(Sub()
@@ -262,12 +222,12 @@ Public Class PreferencesTests
                          IO.File.WriteAllText(file, content)
                          Dim before = Messages.Count
                          Dim parser As New frmXMLParser
-                         Ui(Sub()
+                         OnUi(Sub()
                                 parser.Show()
-                                WhenShown(Function(f) f.GetType().Name = "DialogForm", Sub(f)
-                                                                                          parser.dlgFile.FileName = file
-                                                                                          f.DialogResult = DialogResult.OK
-                                                                                      End Sub)
+                                WhenShown(Of Form)(Sub(f)
+                                                       parser.dlgFile.FileName = file
+                                                       f.DialogResult = DialogResult.OK
+                                                   End Sub, Function(f) f.GetType().Name = "DialogForm")
                                 parser.btnOK.PerformClick()
                                 Assert.Empty(parser.treeMain.Nodes)
                                 parser.Close()

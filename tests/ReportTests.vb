@@ -6,22 +6,6 @@ Imports TELTANORSystem.GUI.Controls
 
 Public Class ReportTests
 
-    ' Opens the module tree's node as a double click does and returns the window it opened.
-    Private Shared Function Open(Of T As Form)(masterFileID As String) As T
-        Dim nodes = MainForm.treeMain.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) Flatten(n))
-        Dim ln = nodes.Select(Function(n) TryCast(n.Tag, TELTANORSystem.TELTANORNetBase.LinkNode)).First(Function(l) l IsNot Nothing AndAlso l.MasterFileID = masterFileID)
-        MainForm.OpenLinkNode(ln)
-        Return Application.OpenForms.OfType(Of T)().Last()
-    End Function
-
-    Private Shared Function Flatten(n As TreeNode) As IEnumerable(Of TreeNode)
-        Return {n}.Concat(n.Nodes.Cast(Of TreeNode)().SelectMany(Function(c) Flatten(c)))
-    End Function
-
-    Private Shared Function Status(f As Form) As String
-        Return f.Controls.Find("tssUpperStatusStrip", False).Cast(Of StatusStrip)().First().Items("tsslMessage").Text
-    End Function
-
     Private Shared Function Script(r As ReportLauncher.ReportRequestResponse) As String
         Return Squeeze(String.Join(vbLf, r.JobScriptInfo))
     End Function
@@ -45,7 +29,7 @@ Public Class ReportTests
                  f.tsbSubmitJob.PerformClick()
                  Dim r = f.CurrReportRequestResponse
                  Assert.True(r.IsOK, r.ToString())
-                 Assert.Equal("Job launched: " & r.JobNumber, Status(f))
+                 Assert.Equal("Job launched: " & r.JobNumber, StatusText(f))
                  Assert.Contains(TELTANORSystem.StandIn.Store.Rows("JOBS"), Function(j) j.StartsWith(r.JobNumber & "|") AndAlso j.Contains("T95070ST"))
                  f.tsmViewJobScript.PerformClick()
                  Dim shown = Squeeze(EntryPoint.JobScriptForm.RichText)
@@ -84,7 +68,7 @@ Public Class ReportTests
                  f.tsbSubmitJob.PerformClick()
                  Dim r = f.CurrReportRequestResponse
                  Assert.True(r.IsOK, r.ToString())
-                 Assert.Equal("Job launched: " & r.JobNumber, Status(f))
+                 Assert.Equal("Job launched: " & r.JobNumber, StatusText(f))
                  Dim s = Script(r)
                  For Each line In {"!RUN T95050ST", "FORMAT ""3""", "EXTRACT ""5""", "FORMFLAG ""4""", "INCLUDE ""Y""",
                                    "CLASS2 ""001002003""", "BU1 ""02""", "EMPTYPE1 ""CL""", "EMPLIST ""L:NEWHIR""",
@@ -108,7 +92,7 @@ Public Class ReportTests
                  f.tsbSubmitJob.PerformClick()
                  Dim r = f.CurrReportRequestResponse
                  Assert.True(r.IsOK, r.ToString())
-                 Assert.Equal("Job launched: " & r.JobNumber, Status(f))
+                 Assert.Equal("Job launched: " & r.JobNumber, StatusText(f))
                  Dim s = Script(r)
                  For Each line In {"!RUN T95060ST", "TITLE ""Build June""", "IGNOREBEFORE ""06/30/2026""", "LASTPAID ""Y""",
                                    "PAYROLL ""N""", "BENEFITS ""Y""", "CLASS1 ""000100991""", "EMPID3 ""4567"""}
@@ -186,7 +170,7 @@ Public Class ReportTests
                  Dim f = Open(Of frmOP10)("OP10")
                  Dim refusal = Function() As String
                                    Assert.False(f.ValidateData())
-                                   Dim s = Status(f)
+                                   Dim s = StatusText(f)
                                    f.ClearForm()
                                    Return s
                                End Function
@@ -210,11 +194,11 @@ Public Class ReportTests
                  Dim f = Open(Of frmOP11)("OP11")
                  f.qtxtClassTo2.Text = "0050"
                  Assert.False(f.ValidateData())
-                 Assert.Equal("From Class is required when To Class is entered.", Status(f))
+                 Assert.Equal("From Class is required when To Class is entered.", StatusText(f))
                  f.ClearForm()
                  f.qtxtSSN1.Text = "1234567"
                  Assert.False(f.ValidateData())
-                 Assert.Equal("SSN/EXTREF must be length 1-6 or 9 digits.", Status(f))
+                 Assert.Equal("SSN/EXTREF must be length 1-6 or 9 digits.", StatusText(f))
                  f.ClearForm()
                  Assert.True(f.ValidateData())
                  f.Close()

@@ -5,18 +5,6 @@ Imports FenvaZo
 
 Public Class SearchTests
 
-    ' Runs the action once on the first visible form of type T (a dialog the code shows modally).
-    Private Shared Sub WhenShown(Of T As Form)(action As Action(Of T), Optional pick As Func(Of T, Boolean) = Nothing)
-        Dim tm As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler tm.Tick, Sub()
-                                Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso (pick Is Nothing OrElse pick(x)))
-                                If f Is Nothing Then Return
-                                tm.Stop()
-                                action(f)
-                            End Sub
-        tm.Start()
-    End Sub
-
     ' Types the text into the InputBox the code opens and presses OK.
     Private Shared Sub AnswerInput(text As String)
         WhenShown(Of Form)(Sub(f)
@@ -32,18 +20,6 @@ Public Class SearchTests
         MainForm.mnuEmployeeClear.PerformClick()
     End Sub
 
-    Private Shared Function Listed() As String()
-        Return MainForm.grdResults.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("Name").Value)).ToArray()
-    End Function
-
-    ' Quick search from the main window: by (0) last name, (1) first name, (2) SSN, (3) external reference.
-    Private Shared Function Quick(by As Integer, value As String) As String()
-        MainForm.cboSearchBy.SelectedIndex = by
-        MainForm.txtSearch.Text = value
-        MainForm.btnSearch.PerformClick()
-        Return Listed()
-    End Function
-
     Private Shared Function Status() As String
         Return MainForm.tsslStatus.Text
     End Function
@@ -58,18 +34,18 @@ Public Class SearchTests
     Public Sub Job1_SearchesFindExactlyTheMatchingEmployees()
         OnUi(Sub()
                  ResetMain()
-                 Assert.Equal({"ADAMS, MARY L"}, Quick(0, "ad"))
-                 Assert.Equal({"BAKER, JOHN"}, Quick(2, "900-00-0002"))
-                 Assert.Equal({"DIAZ, ROBERT"}, Quick(3, "104"))
-                 Assert.Empty(Quick(0, "CHEN"))
+                 Assert.Equal({"ADAMS, MARY L"}, Search(0, "ad"))
+                 Assert.Equal({"BAKER, JOHN"}, Search(2, "900-00-0002"))
+                 Assert.Equal({"DIAZ, ROBERT"}, Search(3, "104"))
+                 Assert.Empty(Search(0, "CHEN"))
                  Assert.Equal("No employees match the search.", Status())
                  MainForm.chkTerminated.Checked = True
-                 Assert.Equal({"CHEN, LINDA R"}, Quick(0, "CHEN"))
+                 Assert.Equal({"CHEN, LINDA R"}, Search(0, "CHEN"))
                  MainForm.chkTerminated.Checked = False
                  MainForm.cboDistrict.SelectedValue = "02"
-                 Assert.Equal({"EVANS, PAUL J"}, Quick(1, "PAUL"))
+                 Assert.Equal({"EVANS, PAUL J"}, Search(1, "PAUL"))
                  MainForm.cboDistrict.SelectedValue = "01"
-                 Quick(0, " ")
+                 Search(0, " ")
                  Assert.Equal("Enter a name, SSN or external reference to search for.", Status())
 
                  Dim f = Advanced()
@@ -88,13 +64,13 @@ Public Class SearchTests
     Public Sub Job2_PickingSetsTheEmployeeAndCumulativeModeAddsToTheList()
         OnUi(Sub()
                  ResetMain()
-                 Quick(0, "BAKER")
+                 Search(0, "BAKER")
                  Assert.Equal("900000002", MainForm.SelectedEmployee.SSN)
                  MainForm.IsCumulativeSearchMode = True
-                 Quick(0, "DIAZ")
+                 Search(0, "DIAZ")
                  MainForm.PickRow(1)
                  Assert.Equal("900000004", MainForm.SelectedEmployee.SSN)
-                 Assert.Equal({"BAKER, JOHN", "DIAZ, ROBERT"}, Quick(0, "BAKER"))
+                 Assert.Equal({"BAKER, JOHN", "DIAZ, ROBERT"}, Search(0, "BAKER"))
                  Assert.Equal({"900000002", "900000004"}, EmployeeLoader.EmployeePoolArray.Select(Function(e) e.SSN).ToArray())
                  Assert.Contains("Employee: DIAZ, ROBERT (01)", MainForm.lblEmployee.Text)
                  ResetMain()
@@ -135,15 +111,7 @@ Public Class SearchTests
                  Dim f = Advanced()
                  f.tsbSortByName.PerformClick()
                  Assert.Equal("Alder Unified (01)", f.cmbDistrict.Text)
-                 Dim shown As String = Nothing
-                 WhenShown(Of frmMasterFileSelect)(Sub(p)
-                                                       shown = p.qlstBxFrom.GetItemText(p.qlstBxFrom.Items(1))
-                                                       p.qlstBxFrom.SelectedIndex = 1
-                                                       p.qbttnAdd.PerformClick()
-                                                       p.tlStrpBttnReturn.PerformClick()
-                                                   End Sub)
-                 f.ucEmpType.btnPayCodeSelections.PerformClick()
-                 Assert.Equal("Classified (02)", shown)
+                 Assert.Equal("Classified (02)", PickSecond(f.ucEmpType.btnPayCodeSelections))
                  Assert.Equal("02", f.ucEmpType.GetValues(False)(0))
                  f.tsmSortByCode.PerformClick()
                  Assert.Equal("01 - Alder Unified", f.cmbDistrict.Text)
@@ -161,9 +129,9 @@ Public Class SearchTests
                  Dim recent = MainForm.RecentlyViewedEmployeesListMgr, size As Integer = recent.SubQueueSize
                  recent.ClearEmployee()
                  recent.SubQueueSize = 10
-                 Quick(0, "ADAMS")
-                 Quick(0, "BAKER")
-                 Quick(0, "DIAZ")
+                 Search(0, "ADAMS")
+                 Search(0, "BAKER")
+                 Search(0, "DIAZ")
                  WhenShown(Of dlgCopyEmployeesFromListToGrid)(Sub(d)
                                                                   d.chkAddToGrid.Checked = True
                                                                   d.tsbReturnSelected.PerformClick()
@@ -196,7 +164,7 @@ Public Class SearchTests
                                                 End Sub)
                  MainForm.mnuHelpSearch.PerformClick()
                  Assert.Contains("press Perform Search (F3)", help)
-                 Quick(0, "ADAMS")
+                 Search(0, "ADAMS")
                  Dim names As String() = Nothing
                  WhenShown(Of frmPrevNames)(Sub(p)
                                                 names = p.grdMain.Rows.Cast(Of DataGridViewRow)().Select(Function(r) Trim(CStr(r.Cells("LastName").Value)) & " " & Trim(CStr(r.Cells("FirstName").Value))).ToArray()
@@ -238,7 +206,7 @@ Public Class SearchTests
     Public Sub ImportStatusCounts()
         OnUi(Sub()
                  ResetMain()
-                 Quick(0, "ADAMS")
+                 Search(0, "ADAMS")
                  Dim st = MainForm.LoadEmployeeIDs({"01900000001", "01-900-00-0002", "010900000002", "1234", "01-9A0000003", "01999999999", "03900000009", "02900000006"})
                  Assert.Equal({8, 2, 2, 3, 1}, {st.TotalRequested, st.TotalImported, st.DuplicateCount, st.InvalidDiSSNCount, st.InAccessibleCount})
                  Assert.Equal({"1234", "01-9A0000003", "01999999999"}, st.InvalidDiSSNDataTable.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
@@ -261,7 +229,7 @@ Public Class SearchTests
                                    MainForm.mnuEmployeeRefreshOptions.PerformClick()
                                End Sub
                  setUpto(2)
-                 Assert.Equal(3, Quick(0, "*").Length)
+                 Assert.Equal(3, Search(0, "*").Length)
                  MainForm.chkTerminated.Checked = True
                  Assert.Equal(3, Listed().Length)
                  setUpto(5)
