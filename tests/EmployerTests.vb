@@ -1,4 +1,5 @@
 ' Employer (ALE) screens as frmMain opens them: frmOP06 (+ frmOP06XML, frmOP06AllDist, frmOP06Copy) and frmOP07.
+' A test that saves puts the employer records back afterwards.
 Imports FenvaZo
 Imports FenvaZo.GlobalServerCalls
 
@@ -27,7 +28,7 @@ Public Class EmployerTests
                  Assert.True(f.chkSection4980H.Checked)
                  Assert.Equal("TESTUSER", Stored("01", "2026").RecordData.AuditID.Trim())
                  f.Close()
-             End Sub)
+             End Sub, "ACAALE")
     End Sub
 
     ' Edit 1094C: "Replacement" is refused until the last IRS response is R or E; then the status is saved with the record.
@@ -52,7 +53,7 @@ Public Class EmployerTests
                  f.Close()
                  Dim rec = Stored("01", "2026").RecordData
                  Assert.Equal({"R", "R"}, {rec.MiscFlags(9), rec.LastStatusC})
-             End Sub)
+             End Sub, "ACAALE")
     End Sub
 
     <Fact>
@@ -98,13 +99,12 @@ Public Class EmployerTests
                  Assert.Equal(src.T94Name, rec.T94Name)
                  Assert.Equal({0, 0, 0}, {rec.T94Count1095C, rec.T94MonthCountFE(0), rec.AuthSIDC})
                  Assert.Equal("", rec.T94MonthFlag1(0).Trim() & rec.MiscFlags(9).Trim() & rec.LastStatusC.Trim())
-             End Sub)
+             End Sub, "ACAALE")
     End Sub
 
     <Fact>
     Public Sub MonthlyCountsAreSavedAndDeleteRemovesTheRecord()
         OnUi(Sub()
-                 Dim seed As New List(Of String)(TELTANORSystem.StandIn.Store.Rows("ACAALE"))
                  Dim f = Open(Of frmOP07)("OP07", "02")
                  f.grdMain.CurrentCell = f.grdMain.Rows(2).Cells("MonthFlag4")
                  f.grdMain.BeginEdit(True)
@@ -123,11 +123,7 @@ Public Class EmployerTests
                  f.tsmSaveAndStay.PerformClick()
                  f.Close()
                  Assert.Equal(5, Stored("02", "2026").RecordData.T94Count1095C)
-                 ' The re-added record lacks the seed's transmission fields that other tests read: put the seed back.
-                 TELTANORSystem.StandIn.Store.Rows("ACAALE").Clear()
-                 TELTANORSystem.StandIn.Store.Rows("ACAALE").AddRange(seed)
-                 TELTANORSystem.StandIn.Store.Save("ACAALE")
-             End Sub)
+             End Sub, "ACAALE")
     End Sub
 
     ' Print screen and Show status (joined on frmOP06) do what the stand-ins provide: a page image and the status window.

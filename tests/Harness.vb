@@ -44,10 +44,11 @@ Public Module Harness
     End Sub
 
     ' Runs the action on the program's UI thread; an exception it or a dialog's work throws fails the test,
-    ' as does a dialog awaited by WhenShown that never opened.
-    Public Sub OnUi(action As Action)
+    ' as does a dialog awaited by WhenShown that never opened. The stand-in server's tables named in
+    ' restoring are put back as they were afterwards (the tests share one copy of the data).
+    Public Sub OnUi(action As Action, ParamArray restoring() As String)
         Start()
-        Dim err As Exception = Nothing
+        Dim err As Exception = Nothing, store = restoring.ToDictionary(Function(t) t, Function(t) TELTANORSystem.StandIn.Store.Rows(t).ToList())
         MainForm.Invoke(Sub()
                         Try
                             action()
@@ -57,6 +58,11 @@ Public Module Harness
                         End Try
                         err = If(_failure, err)
                         _waiting.ForEach(Sub(t) t.Dispose()) : _waiting.Clear() : _failure = Nothing
+                        For Each t In store
+                            TELTANORSystem.StandIn.Store.Rows(t.Key).Clear()
+                            TELTANORSystem.StandIn.Store.Rows(t.Key).AddRange(t.Value)
+                            TELTANORSystem.StandIn.Store.Save(t.Key)
+                        Next
                     End Sub)
         If err IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(err).Throw()
     End Sub

@@ -106,6 +106,7 @@ Public Class PreferencesTests
                           Return MainForm.RecentlyViewedEmployeesListMgr.SubQueue.Select(Function(e) e.DI0SSNKey).ToArray()
                       End Function
         OnUi(Sub()
+               Dim count = Setting("NoOfRecentlyViewedEmployees"), keep = Setting("SaveEmployeeHistoryList")
                setUp("2", True)
                MainForm.RecentlyViewedEmployeesListMgr.ClearEmployee()
                Search(0, "*")
@@ -116,8 +117,9 @@ Public Class PreferencesTests
                Assert.Equal(viewed, restart())
                setUp("2", False)
                Assert.Empty(restart())
+               Assert.Equal({"2", "False"}, {Setting("NoOfRecentlyViewedEmployees"), Setting("SaveEmployeeHistoryList")})
+               setUp(count, CBool(keep))
            End Sub)
-        Assert.Equal({"2", "False"}, {Setting("NoOfRecentlyViewedEmployees"), Setting("SaveEmployeeHistoryList")})
     End Sub
 
     <Fact>
@@ -132,9 +134,9 @@ Public Class PreferencesTests
         OnUi(Sub()
                pick(Color.Honeydew)
                pick(Color.Yellow)
-           End Sub)
-        OnUi(Sub() Assert.Equal(Color.Honeydew, MainForm.grdResults.AlternatingRowsDefaultCellStyle.BackColor))
-        Assert.Equal("Honeydew", Setting("SearchGridAlternatingColor"))
+               Assert.Equal(Color.Honeydew, MainForm.grdResults.AlternatingRowsDefaultCellStyle.BackColor)
+               Assert.Equal("Honeydew", Setting("SearchGridAlternatingColor"))
+           End Sub, "SETTINGS")
     End Sub
 
     <Fact>
@@ -154,20 +156,18 @@ Public Class PreferencesTests
                                       f.DialogResult = DialogResult.OK
                                   End Sub, Function(f) f.GetType().Name = "DialogForm")
                parser.btnOK.PerformClick()
-           End Sub)
-        OnUi(Sub()
-                 Assert.Equal({"Receipt ID: 1095C-26-00000101", "All Submission Errors (1)", "All Form Errors (3)", "Submission: 001 - Rejected",
-                               "Submission Errors (1)", "Form Errors (2)", "Submission: 002 - Accepted with Errors", "Submission Errors (0)", "Form Errors (1)"},
-                              AllNodes(parser.treeMain.Nodes).Select(Function(n) n.Text))
-                 Assert.Equal({"001/000002/AIRSH100/", "001/000005/AIRSH102/"}, rows("Form Errors (2)"))
-                 parser.mnuLoadDistrict.PerformClick()
-                 Assert.Equal({"001//MANIFEST-025/001", "002/000001/AIRSH103/002"},
-                              rows("All Submission Errors (1)").Concat(rows("Form Errors (1)")))
-                 parser.tsmClear.PerformClick()
-                 Assert.Empty(parser.treeMain.Nodes)
-                 Assert.Null(parser.grdMain.DataSource)
-                 parser.Close()
-             End Sub)
+               Assert.Equal({"Receipt ID: 1095C-26-00000101", "All Submission Errors (1)", "All Form Errors (3)", "Submission: 001 - Rejected",
+                             "Submission Errors (1)", "Form Errors (2)", "Submission: 002 - Accepted with Errors", "Submission Errors (0)", "Form Errors (1)"},
+                            AllNodes(parser.treeMain.Nodes).Select(Function(n) n.Text))
+               Assert.Equal({"001/000002/AIRSH100/", "001/000005/AIRSH102/"}, rows("Form Errors (2)"))
+               parser.mnuLoadDistrict.PerformClick()
+               Assert.Equal({"001//MANIFEST-025/001", "002/000001/AIRSH103/002"},
+                            rows("All Submission Errors (1)").Concat(rows("Form Errors (1)")))
+               parser.tsmClear.PerformClick()
+               Assert.Empty(parser.treeMain.Nodes)
+               Assert.Null(parser.grdMain.DataSource)
+               parser.Close()
+           End Sub, "SETTINGS")
     End Sub
 
     <Fact>

@@ -133,7 +133,7 @@ Public Class ReportTests
                  f11.tsbRetrieveReportPreset.PerformClick()
                  Assert.Equal({"Preset 11", "2026-01-15", "True"}, {f11.txtReportTitle.Text, f11.dtpIgnoreBefore.DateOnScreen.ToString("yyyy-MM-dd"), f11.chkCheckPayroll.Checked.ToString()})
                  f11.Close()
-             End Sub)
+             End Sub, "SETTINGS")
     End Sub
 
     <Fact>
