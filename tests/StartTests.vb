@@ -29,4 +29,18 @@ Public Class CommandLineStartTests
         Assert.Equal("Masterfile for OP01 not found", Refusal("QPAYROLL CARTRM"))
     End Sub
 
+    <Fact>
+    Public Sub RefusesAModuleWhoseSecurityFlagIsX()
+        Start()
+        Dim modsec = TELTANORSystem.StandIn.Store.Rows("MODSEC")
+        Dim i = modsec.FindIndex(Function(r) r.StartsWith("QPAYROLL|ACAOP08|"))
+        Dim seed = modsec(i)
+        modsec(i) = "QPAYROLL|ACAOP08|X|Y"
+        Try
+            Assert.Equal("Access to module CARTPCS is not allowed", Refusal("QPAYROLL CARTPCS"))
+        Finally
+            modsec(i) = seed
+        End Try
+    End Sub
+
 End Class
