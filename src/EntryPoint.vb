@@ -3,13 +3,16 @@
 Imports System.Text
 Imports System.Threading
 
-Imports TELTANORSystem
-Imports TELTANORSystem.TELTANORNetBase
-Imports TELTANORSystem.ConstantsAndStructures
+Imports QSSSystem = TELTANORSystem
+Imports QSSNetBase = TELTANORSystem.TELTANORNetBase
+Imports QSSDataStructures = TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 Imports TELTANORSystem.Databases
 Imports System.Windows.Forms
 
 Imports TELTANORSystem.TELTANORNetBase.TELTANORGlobal
+Imports QSSGlobal = TELTANORSystem.TELTANORNetBase.TELTANORGlobal
+Imports QSSClass = TELTANORSystem.TELTANORNetBase.TELTANORClass
+Imports QSSSocketProxy = TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy
 
 #End Region
 
@@ -171,7 +174,7 @@ Module EntryPoint
 
 
 #Region "Global Variables, Constants, Enums and Structures "
-    Friend _QSSStartup As New TELTANORNetBase.QSSStartup
+    Friend _QSSStartup As New QSSNetBase.QSSStartup
     Friend _mainForm As frmMain = New frmMain
 
     Friend _TaskInformation As TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures.ServerTaskInfo
@@ -189,15 +192,15 @@ Module EntryPoint
                                             ByVal e As System.UnhandledExceptionEventArgs)
         Try
             Dim theException As Exception = CType(e.ExceptionObject, Exception)
-            Dim theExceptionDetail As String = TELTANORNetBase.QSSExceptionManager.GetExceptionDetail(theException)
+            Dim theExceptionDetail As String = QSSNetBase.QSSExceptionManager.GetExceptionDetail(theException)
             Dim theAlertMessage As String =
             "An exception has occurred in the program. " & vbNewLine & vbNewLine &
             "Would you like to let QSS know about this?" & vbNewLine & vbNewLine
             ' The exception is logged before any dialog appears, so it is recorded even if every
             ' question is answered No.
-            TELTANORNetBase.QSSExceptionManager.LogException(theException, False)
+            QSSNetBase.QSSExceptionManager.LogException(theException, False)
             If MsgBox(theAlertMessage, MsgBoxStyle.Critical Or MsgBoxStyle.YesNo, Nothing) = MsgBoxResult.Yes Then
-                TELTANORNetBase.QSSExceptionManager.EmailException(theException)
+                QSSNetBase.QSSExceptionManager.EmailException(theException)
                 If MsgBox("Would you like to see the exception information?",
                            MsgBoxStyle.Information Or MsgBoxStyle.YesNo, Nothing) = MsgBoxResult.Yes Then
                     MsgBox("Exception Information:" & vbNewLine & vbNewLine & theExceptionDetail & vbNewLine,
@@ -222,13 +225,13 @@ Module EntryPoint
                                          ByVal e As Threading.ThreadExceptionEventArgs)
         Try
             Dim theException As Exception = e.Exception
-            Dim theExceptionDetail As String = TELTANORNetBase.QSSExceptionManager.GetExceptionDetail(theException)
+            Dim theExceptionDetail As String = QSSNetBase.QSSExceptionManager.GetExceptionDetail(theException)
             Dim theAlertMessage As String =
             "An exception has occurred in the program. " & vbNewLine & vbNewLine &
             "Would you like to let QSS know about this?" & vbNewLine & vbNewLine
-            TELTANORNetBase.QSSExceptionManager.LogException(theException, False)
+            QSSNetBase.QSSExceptionManager.LogException(theException, False)
             If MsgBox(theAlertMessage, MsgBoxStyle.Critical Or MsgBoxStyle.YesNo, Nothing) = MsgBoxResult.Yes Then
-                TELTANORNetBase.QSSExceptionManager.EmailException(theException)
+                QSSNetBase.QSSExceptionManager.EmailException(theException)
                 If MsgBox("Would you like to see the exception information?",
                            MsgBoxStyle.Information Or MsgBoxStyle.YesNo, Nothing) = MsgBoxResult.Yes Then
                     MsgBox("Exception Information:" & vbNewLine & vbNewLine & theExceptionDetail & vbNewLine,
@@ -265,7 +268,7 @@ Module EntryPoint
 
     Friend _ReportForm As New frmReport
 
-    Friend _QStartup As New TELTANORNetBase.QSSStartup
+    Friend _QStartup As New QSSNetBase.QSSStartup
 
 
 #End Region
@@ -286,7 +289,7 @@ Module EntryPoint
 
             'Here we parse the cmdArgs into a Dictionary(Of String, String) in QSSGlobal.CmdLineDictionary
             'so it can be access as a Global var.
-            If TELTANORNetBase.QSSCommandLineParser.ParseCmdLineString(Join(cmdArgs, " ")) Then
+            If QSSNetBase.QSSCommandLineParser.ParseCmdLineString(Join(cmdArgs, " ")) Then
                 CmdLineDictionary = QSSCommandLineParser.GetCmdLineKeyPairs
 
                 'If the modid parameter was used then we parse that and call a special routine
@@ -301,25 +304,25 @@ Module EntryPoint
 
             'Since we did not get any port or server, time to improvise.
             'we will default to the QSS set port and server then.
-            CmdLineDictionary.Add("PORT", TELTANORGlobal.GetQSSStringRes("PORT"))
+            CmdLineDictionary.Add("PORT", QSSGlobal.GetQSSStringRes("PORT"))
             ' These defaults apply only when there are no arguments at all. SetupJobMenuSocket
             ' later reads the PORT entry.
-            CmdLineDictionary.Add("SID", TELTANORGlobal.GetQSSStringRes("SID"))
+            CmdLineDictionary.Add("SID", QSSGlobal.GetQSSStringRes("SID"))
         End If
 
         'Here we instruct all the HookUpHandlers what the form's Close button does in their own Window Tasks 
-        TELTANORClass.RegisterMainForm(CType(_mainForm, Form))
+        QSSClass.RegisterMainForm(CType(_mainForm, Form))
 
         'Here we instruct all the HookUpHandlers what the Settings property page do. 
-        TELTANORGlobal.RegisterTerminator(_mainForm)
+        QSSGlobal.RegisterTerminator(_mainForm)
 
         'RegisterSocketCallBack here
-        TELTANORGlobal.RegisterSocketCallBack(_SCB)
-        TELTANORGlobal.RegisterXDSCallBack(_XDSCB)
-        TELTANORGlobal.RegisterServerTimerCallBack(_STCB)
-        TELTANORGlobal.RegisterClientServerStatusCallBack(_SSCB)
+        QSSGlobal.RegisterSocketCallBack(_SCB)
+        QSSGlobal.RegisterXDSCallBack(_XDSCB)
+        QSSGlobal.RegisterServerTimerCallBack(_STCB)
+        QSSGlobal.RegisterClientServerStatusCallBack(_SSCB)
 
-        TELTANORGlobal.ApplicationFriendlyName = "ACA Management"
+        QSSGlobal.ApplicationFriendlyName = "ACA Management"
         TELTANORGlobal.UpdateProgressIcon(TELTANORGlobal.GetTELTANORIcon("icoCONTACT24"))
 
         'Here we call the QSSGlobal.QSSStartup routine to connect now to the server
@@ -358,11 +361,11 @@ Module EntryPoint
 
         'Here we also want to tack on the form loading and handling before the ShowProgress and ShowForm
         'methods are fired.
-        QSSStartup.GetSettings(TELTANORClass.UserName, "HRE", "NETACA", "GENERAL", Nothing, False, False)
+        QSSStartup.GetSettings(QSSClass.UserName, "HRE", "NETACA", "GENERAL", Nothing, False, False)
 
         Application.DoEvents()
 
-        TELTANORGlobal.ShowProgress(ApplicationFriendlyName, "Requested XDS for Settings. Waiting for reply...",
+        QSSGlobal.ShowProgress(ApplicationFriendlyName, "Requested XDS for Settings. Waiting for reply...",
                          84, True, False, 0)
 
         ' DoEvents keeps the message loop running so the settings callback can arrive and set
@@ -374,14 +377,14 @@ Module EntryPoint
 
         Application.DoEvents()
 
-        TELTANORGlobal.ShowProgress(ApplicationFriendlyName, "Settings received. Requesting UserSec from XDS..",
+        QSSGlobal.ShowProgress(ApplicationFriendlyName, "Settings received. Requesting UserSec from XDS..",
                                90, True, False, 0)
 
         'Here we get the UserSecurity with the server, in this case, QCC
         GetUserSecurity()
         Application.DoEvents()
 
-        TELTANORGlobal.ShowProgress(ApplicationFriendlyName, "Received User Security...",
+        QSSGlobal.ShowProgress(ApplicationFriendlyName, "Received User Security...",
                          93, True, False, 0)
 
 
@@ -390,7 +393,7 @@ Module EntryPoint
 
         Application.DoEvents()
 
-        TELTANORGlobal.ShowProgress(ApplicationFriendlyName,
+        QSSGlobal.ShowProgress(ApplicationFriendlyName,
                                "Requested XDS for master files. Waiting for reply...",
                                96,
                                True, False, 0)
@@ -588,7 +591,7 @@ ReadyToStartApp:
 
     Friend Sub ShowAbout()
 
-        TELTANORSystem.GUI.GlobalDialogs.QSSAbout.LaunchAbout()
+        QSSSystem.GUI.GlobalDialogs.QSSAbout.LaunchAbout()
 
     End Sub
 
@@ -596,28 +599,28 @@ ReadyToStartApp:
 
         Dim variableName As String = Nothing
 
-        variableName = TELTANORClass.ProcessRequestForUSERSEC(EMPMASK, 1, 70)
+        variableName = QSSClass.ProcessRequestForUSERSEC(EMPMASK, 1, 70)
 
         Dim theSB_EMPMASK As New StringBuilder(variableName)
 
-        variableName = TELTANORClass.ProcessRequestForUSERSEC(GUIEMPID, 1, 70)
+        variableName = QSSClass.ProcessRequestForUSERSEC(GUIEMPID, 1, 70)
 
         Dim theSB_GUIEMPID As New StringBuilder(variableName)
 
-        variableName = TELTANORClass.ProcessRequestForUSERSEC(GETEMX, 1, 70)
+        variableName = QSSClass.ProcessRequestForUSERSEC(GETEMX, 1, 70)
 
         Dim theSB_GETEMX As New StringBuilder(variableName)
 
 #Region "Sec Grp 1 for PositionMaint"
 
-        variableName = TELTANORClass.ProcessRequestForUSERSEC(POSCTL, 1, 70)
+        variableName = QSSClass.ProcessRequestForUSERSEC(POSCTL, 1, 70)
 
         Dim theSB_POSCTL As New StringBuilder(variableName)
 
 #End Region
 
 
-        variableName = TELTANORClass.ProcessRequestForUSERSEC(CHGDIS0, 1, 70)
+        variableName = QSSClass.ProcessRequestForUSERSEC(CHGDIS0, 1, 70)
 
         variableName = Trim(variableName)
 
@@ -625,15 +628,15 @@ ReadyToStartApp:
 
         ' Each half is forced to exactly 50 characters. This keeps the CHGDIS1 part starting at
         ' index 50 of the combined string, however long the raw reply was.
-        variableName = TELTANORNetBase.CoreRoutines.GetFixedLengthString(variableName, FiftyChars, " "c, True)
+        variableName = QSSNetBase.CoreRoutines.GetFixedLengthString(variableName, FiftyChars, " "c, True)
 
         Dim theSB_CHGDIS As New StringBuilder(variableName)
 
-        variableName = TELTANORClass.ProcessRequestForUSERSEC(CHGDIS1, 1, 70)
+        variableName = QSSClass.ProcessRequestForUSERSEC(CHGDIS1, 1, 70)
 
         variableName = Trim(variableName)
 
-        variableName = TELTANORNetBase.CoreRoutines.GetFixedLengthString(variableName, FiftyChars, " "c, True)
+        variableName = QSSNetBase.CoreRoutines.GetFixedLengthString(variableName, FiftyChars, " "c, True)
 
         theSB_CHGDIS = theSB_CHGDIS.Append(variableName)
 
@@ -644,7 +647,7 @@ ReadyToStartApp:
             ' For example, district 57 sets index 56, which is the seventh character of the
             ' CHGDIS1 half. A district number that is non-numeric or past the 100 characters is
             ' ignored by the empty Catch.
-            theSB_CHGDIS.Chars(CInt(TELTANORClass.UserDiNo) - 1) = "Y"c
+            theSB_CHGDIS.Chars(CInt(QSSClass.UserDiNo) - 1) = "Y"c
 
         Catch ex As Exception
 
@@ -988,7 +991,7 @@ ReadyToStartApp:
         Dim percentCompleted As Integer = CInt(CurrentItem / TotalItems * 100)
 
         ' setup the datatable picker to build the dataset needed by the combo
-        Dim dpSetup As New TELTANORNetBase.SettingsMFDataTable
+        Dim dpSetup As New QSSNetBase.SettingsMFDataTable
         With dpSetup
             .SelectionParms = selectionParms
             .targetObject = New PERPAY.DISTRICT(Nothing)
@@ -1073,7 +1076,7 @@ ReadyToStartApp:
     End Sub
 
 
-    Private Sub _XDSCB_DoneGettingSettings(ByVal sender As System.Object, ByVal settingsEntry() As TELTANORNetBase.QSSXDSProxy.SettingsEntryNET) Handles _XDSCB.DoneGettingSettings
+    Private Sub _XDSCB_DoneGettingSettings(ByVal sender As System.Object, ByVal settingsEntry() As QSSNetBase.QSSXDSProxy.SettingsEntryNET) Handles _XDSCB.DoneGettingSettings
 
         'Here we put all the values of the settings which are needed in ShowForm()
 
@@ -1698,11 +1701,11 @@ ReadyToStartApp:
 
             Else
 
-                empsearchSpec.District = TELTANORClass.UserDiNo
+                empsearchSpec.District = QSSClass.UserDiNo
 
             End If
 
-            empsearchSpec.FiscalYear = TELTANORClass.UserYear
+            empsearchSpec.FiscalYear = QSSClass.UserYear
             ' The search value is sent padded to 40 characters. A 6-character key gets 34 trailing
             ' spaces.
             empsearchSpec.Value = empKey.PadRight(40)
@@ -1836,19 +1839,19 @@ Exiting:
 
     Private Sub SetupJobMenuSocket()
 
-        TELTANORGlobal.ShowProgress(ApplicationFriendlyName, "Connecting JobMenu socket 1...", 20, True, False, 0)
+        QSSGlobal.ShowProgress(ApplicationFriendlyName, "Connecting JobMenu socket 1...", 20, True, False, 0)
 
-        TELTANORGlobal.RegisterSocketCallBack(_SCBJobMenu)
-        TELTANORGlobal.RegisterServerTimerCallBack(_STCBJobMenu)
-        TELTANORGlobal.RegisterClientServerStatusCallBack(_SSCBJobMenu)
+        QSSGlobal.RegisterSocketCallBack(_SCBJobMenu)
+        QSSGlobal.RegisterServerTimerCallBack(_STCBJobMenu)
+        QSSGlobal.RegisterClientServerStatusCallBack(_SSCBJobMenu)
 
-        TELTANORGlobal.ShowProgress(ApplicationFriendlyName, "Connecting JobMenu socket 2...", 30, True, False, 0)
+        QSSGlobal.ShowProgress(ApplicationFriendlyName, "Connecting JobMenu socket 2...", 30, True, False, 0)
 
         'Here we're getting the Port and Server of QCC from ModuleList
-        Dim theQCCPort As String = TELTANORClass.GetServerPortFromModuleName("QSYSTEM", "JOBMENU", CmdLineDictionary("PORT"))
+        Dim theQCCPort As String = QSSClass.GetServerPortFromModuleName("QSYSTEM", "JOBMENU", CmdLineDictionary("PORT"))
         ' CmdLineDictionary must already hold PORT at this point. The command-line port and
         ' QSSClass.Server are passed as the third arguments to these lookups.
-        Dim theQCCServer As String = TELTANORClass.GetServerIPFromModuleName("QSYSTEM", "JOBMENU", TELTANORClass.Server)
+        Dim theQCCServer As String = QSSClass.GetServerIPFromModuleName("QSYSTEM", "JOBMENU", QSSClass.Server)
         'Here we setup the TaskInfo for QCC which can be a combination of App, Module and Task
         ' listed in QSSNetBase.TaskType
         Dim myTaskCodeQCC As String = "QCC"
@@ -1857,7 +1860,7 @@ Exiting:
 
         ' taskInfoQCC is used for the connection, and a separate instance with the same three
         ' codes is then set as the socket's TaskInfo.
-        Dim taskInfoQCC As New TELTANORDataStructures.ServerTaskInfo(myTaskCodeQCC, myModuleCodeQCC, myGeneralTaskCodeQCC)
+        Dim taskInfoQCC As New QSSDataStructures.ServerTaskInfo(myTaskCodeQCC, myModuleCodeQCC, myGeneralTaskCodeQCC)
 
         ' A failure while connecting is swallowed. Startup then continues without the JobMenu
         ' socket, and _SocketProxyJobMenu may stay Nothing.
@@ -1866,7 +1869,7 @@ Exiting:
             'TaskInfo for QCC and the Server and Port of QCC
 
             'from ModuleList already
-            TELTANORGlobal.ShowProgress(ApplicationFriendlyName, _
+            QSSGlobal.ShowProgress(ApplicationFriendlyName, _
                                    "Connecting JobMenu socket 3..." & _
                                    "Server>" & theQCCServer & "<" & _
                                    "TI.tasPort>" & theQCCPort & "<" & _
@@ -1877,20 +1880,20 @@ Exiting:
 
             ' The JobMenu callbacks were registered above, before this socket is created and
             ' handed _SCBJobMenu.
-            _SocketProxyJobMenu = TELTANORSocketProxy.GetAdditionalSocket("JOBMENUSOCKET", taskInfoQCC, theQCCServer, theQCCPort, _SCBJobMenu)
+            _SocketProxyJobMenu = QSSSocketProxy.GetAdditionalSocket("JOBMENUSOCKET", taskInfoQCC, theQCCServer, theQCCPort, _SCBJobMenu)
 
-            TELTANORGlobal.ShowProgress(ApplicationFriendlyName, "Connecting JobMenu socket 4...", 40, True, False, 0)
+            QSSGlobal.ShowProgress(ApplicationFriendlyName, "Connecting JobMenu socket 4...", 40, True, False, 0)
 
             'Here we set _TaskInformationQCC and we will set the taskinfo into _ServerProxyQCC  using the 2nd constructor
             'of SetCommsKeyResponse()
-            _TaskInformationJobMenu = New TELTANORDataStructures.ServerTaskInfo(myTaskCodeQCC, myModuleCodeQCC, myGeneralTaskCodeQCC)
+            _TaskInformationJobMenu = New QSSDataStructures.ServerTaskInfo(myTaskCodeQCC, myModuleCodeQCC, myGeneralTaskCodeQCC)
 
-            TELTANORGlobal.ShowProgress(ApplicationFriendlyName, "Connecting JobMenu socket 5...", 40, True, False, 0)
+            QSSGlobal.ShowProgress(ApplicationFriendlyName, "Connecting JobMenu socket 5...", 40, True, False, 0)
             'Here we are setting the SocketProxy for this socket with the specific TaskInfo by 
             'directly initializing the property's namesake variable in QSSApplicationBase
             _SocketProxyJobMenu.TaskInfo = _TaskInformationJobMenu
 
-            TELTANORGlobal.ShowProgress(ApplicationFriendlyName,
+            QSSGlobal.ShowProgress(ApplicationFriendlyName,
                                    "JobMenu socket connected ",
                                    50, True, False, 0)
 
@@ -1920,7 +1923,7 @@ Exiting:
     Friend WithEvents _SCBJobMenu As New MySocketCallBack
     Friend WithEvents _STCBJobMenu As New MyServerTimerCallBack
     Friend WithEvents _SSCBJobMenu As New MyServerStatusCallBack
-    Friend _SocketProxyJobMenu As TELTANORSocketProxy
+    Friend _SocketProxyJobMenu As QSSSocketProxy
     Friend _TaskInformationJobMenu As TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures.ServerTaskInfo
 
 #End Region

@@ -3,6 +3,7 @@ Imports System.Text
 Imports TELTANORSystem.TELTANORNetBase.CoreRoutines
 Imports TELTANORSystem.ConstantsAndStructures.GlobalConstants
 Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
+Imports QSSSocketProxy = TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy
 
 Partial Friend NotInheritable Class UserSecurityManager
 
@@ -935,7 +936,7 @@ Partial Friend NotInheritable Class UserSecurityManager
             End Try
         End Sub
 
-        Public Shared Function GetForDistrict(ByRef SearchSocket As TELTANORSocketProxy, ByVal theDistrict As String) As USERSEC_PP02DE
+        Public Shared Function GetForDistrict(ByRef SearchSocket As QSSSocketProxy, ByVal theDistrict As String) As USERSEC_PP02DE
             ' The busy flags are Shared, so only one request can be pending across the whole
             ' application. A second caller gets an empty structure, not the CA defaults.
             If _IsSearching = True OrElse _IsProcessing = True Then
@@ -979,8 +980,8 @@ Partial Friend NotInheritable Class UserSecurityManager
             _IsSearching = False
             _IsProcessing = False
         End Sub
-        Private Shared Sub ProcessGetForDistrict(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, _
-        ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
+        Private Shared Sub ProcessGetForDistrict(ByVal sender As Object, ByRef MH As QSSSocketProxy.MessageHeaderNET, _
+        ByVal strInfo As String, ByVal ServerReqStatus As QSSSocketProxy.ServerRequestStatus)
             ' Detaching first stops a late second notification from running this again.
             RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessGetForDistrict
             RemoveHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout

@@ -2,6 +2,9 @@ Imports TELTANORSystem.GUI.Controls
 Imports TELTANORSystem.Databases.PERPAY
 Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
+Imports QSSTextBox = TELTANORSystem.GUI.Controls.TELTANORTextBox
+Imports QSSComboBox = TELTANORSystem.GUI.Controls.TELTANORComboBox
+Imports QSSDateTimePicker = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker
 
 Partial Public Class frmEmployeeAdvancedSearch
     Inherits System.Windows.Forms.Form
@@ -143,19 +146,19 @@ Partial Public Class frmEmployeeAdvancedSearch
     Friend Sub ClearForm()
         Dim c As Control
         For Each c In getAllControlsOnForm(Me)
-            If c.GetType() Is GetType(TELTANORDateTimePicker) Then
+            If c.GetType() Is GetType(QSSDateTimePicker) Then
                 Try
-                    DirectCast(c, TELTANORDateTimePicker).ClearDate()
+                    DirectCast(c, QSSDateTimePicker).ClearDate()
                 Catch ex As Exception
                 End Try
-            ElseIf c.GetType() Is GetType(TELTANORTextBox) Then
+            ElseIf c.GetType() Is GetType(QSSTextBox) Then
                 Try
-                    DirectCast(c, TELTANORTextBox).Text = Nothing
+                    DirectCast(c, QSSTextBox).Text = Nothing
                 Catch ex As Exception
                 End Try
-            ElseIf c.GetType() Is GetType(TELTANORComboBox) Then
+            ElseIf c.GetType() Is GetType(QSSComboBox) Then
                 Try
-                    Dim cmb As TELTANORComboBox = DirectCast(c, TELTANORComboBox)
+                    Dim cmb As QSSComboBox = DirectCast(c, QSSComboBox)
                     ' The district combo is skipped because the loaded masterfiles are filtered
                     ' for the selected district.
                     If cmb.Name = Me.qcbDistricts.Name Then

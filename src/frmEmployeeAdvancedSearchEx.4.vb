@@ -7,6 +7,11 @@ Imports TELTANORSystem.GUI.Controls
 Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.TELTANORNetBase.TELTANORGlobal
 Imports TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy
+Imports QSSSystem = TELTANORSystem
+Imports QSSClass = TELTANORSystem.TELTANORNetBase.TELTANORClass
+Imports QSSSocketProxy = TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy
+Imports QSSComboBox = TELTANORSystem.GUI.Controls.TELTANORComboBox
+Imports QSSDateTimePicker = TELTANORSystem.GUI.Controls.TELTANORDateTimePicker
 
 
 Partial Public Class frmEmployeeAdvancedSearchEx
@@ -22,7 +27,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call.
-        LogonDist = TELTANORClass.UserDiNo
+        LogonDist = QSSClass.UserDiNo
         SelectedDist = LogonDist
 
         SortMode = MasterfileSortMode.ByCode
@@ -113,8 +118,8 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         For Each aControl As Control In ControlsRepresentingDistDepedentFiles
             ' This is an exact type test. A subclass of QSSComboBox or QSSDateTimePicker falls
             ' through to the Else branch.
-            If aControl.GetType Is GetType(TELTANORComboBox) Then
-                With CType(aControl, TELTANORComboBox)
+            If aControl.GetType Is GetType(QSSComboBox) Then
+                With CType(aControl, QSSComboBox)
                     If Not enable Then
                         ' When disabled, the combo resets to its first entry, so a criterion that
                         ' can no longer be edited does not keep a selected value.
@@ -123,8 +128,8 @@ Partial Public Class frmEmployeeAdvancedSearchEx
                     .Editable = enable
                     .BaseCombo.TabStop = enable
                 End With
-            ElseIf aControl.GetType Is GetType(TELTANORDateTimePicker) Then
-                With CType(aControl, TELTANORDateTimePicker)
+            ElseIf aControl.GetType Is GetType(QSSDateTimePicker) Then
+                With CType(aControl, QSSDateTimePicker)
                     ' The date is cleared on enable as well as on disable, unlike the combos,
                     ' which only reset when disabled.
                     .ClearDate()
@@ -376,8 +381,8 @@ Partial Public Class frmEmployeeAdvancedSearchEx
     Private _leavegroupcdt As New DataTable(GetType(M_ABT_LV_GROUP).Name & "_c")
     Private _emptypecdt As New DataTable(GetType(M_EMP_TYPE).Name & "_c")
     Private _jobcatcdt As New DataTable(GetType(M_JOB_CAT).Name & "_c")
-    Private _payloccdt As New DataTable(GetType(TELTANORSystem.Databases.PERPAY.LOCATION).Name & "_pc")
-    Private _workloccdt As New DataTable(GetType(TELTANORSystem.Databases.PERPAY.LOCATION).Name & "_wc")
+    Private _payloccdt As New DataTable(GetType(QSSSystem.Databases.PERPAY.LOCATION).Name & "_pc")
+    Private _workloccdt As New DataTable(GetType(QSSSystem.Databases.PERPAY.LOCATION).Name & "_wc")
     Private _controlgrpcdt As New DataTable(GetType(M_CONTROL_GROUP).Name & "_c")
     Private _reportcodecdt As New DataTable(GetType(M_REPORT_CODE).Name & "_c")
     Private _bargunitcdt As New DataTable(GetType(M_BARG_UNIT).Name & "_c")
@@ -400,7 +405,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
     ''' <summary>
     ''' The user's year is captured when the form instance is created.
     ''' </summary>
-    Private _currFY As String = TELTANORClass.UserYear
+    Private _currFY As String = QSSClass.UserYear
     ''' <summary>
     ''' The search flags are shared, so all instances of the form see the same request state.
     ''' </summary>
@@ -431,8 +436,8 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         _IsProcessing = False
     End Sub
 
-    Protected Friend Sub ProcessGetJobCodes(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, _
-                        ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
+    Protected Friend Sub ProcessGetJobCodes(ByVal sender As Object, ByRef MH As QSSSocketProxy.MessageHeaderNET, _
+                        ByVal strInfo As String, ByVal ServerReqStatus As QSSSocketProxy.ServerRequestStatus)
         ' The handler detaches itself first, so each request is processed once and a later receive
         ' does not re-run this parse.
         RemoveHandler _SCB.NotifyReceiveComplete, New MySocketCallBack.NotifyReceiveCompleteEventHandler(AddressOf ProcessGetJobCodes)
@@ -479,7 +484,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         _IsProcessing = False
     End Sub
 
-    Protected Friend Sub GetJobCodesEx(ByRef SearchSocket As TELTANORSocketProxy, _
+    Protected Friend Sub GetJobCodesEx(ByRef SearchSocket As QSSSocketProxy, _
                                         ByVal Key As String)
         Dim TmpUserId As String = Key
         _SCB.Caching = MySocketCallBack.CACHING_MODE.CACHE_RECORDS

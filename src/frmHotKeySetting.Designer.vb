@@ -1,3 +1,5 @@
+Imports QSSSystem = TELTANORSystem
+
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmHotKeySetting
     Inherits System.Windows.Forms.Form
@@ -25,8 +27,8 @@ Partial Class frmHotKeySetting
         Me.chkAlt = New System.Windows.Forms.CheckBox
         Me.chkShift = New System.Windows.Forms.CheckBox
         Me.chkCtrl = New System.Windows.Forms.CheckBox
-        Me.btnOK = New TELTANORSystem.GUI.Controls.QSSCommandButton
-        Me.btnCancel = New TELTANORSystem.GUI.Controls.QSSCommandButton
+        Me.btnOK = New QSSSystem.GUI.Controls.QSSCommandButton
+        Me.btnCancel = New QSSSystem.GUI.Controls.QSSCommandButton
         Me.GroupBox2.SuspendLayout()
         Me.GroupBox1.SuspendLayout()
         Me.SuspendLayout()
@@ -158,6 +160,6 @@ Partial Class frmHotKeySetting
     Friend WithEvents chkAlt As System.Windows.Forms.CheckBox
     Friend WithEvents chkShift As System.Windows.Forms.CheckBox
     Friend WithEvents chkCtrl As System.Windows.Forms.CheckBox
-    Friend WithEvents btnOK As TELTANORSystem.GUI.Controls.QSSCommandButton
-    Friend WithEvents btnCancel As TELTANORSystem.GUI.Controls.QSSCommandButton
+    Friend WithEvents btnOK As QSSSystem.GUI.Controls.QSSCommandButton
+    Friend WithEvents btnCancel As QSSSystem.GUI.Controls.QSSCommandButton
 End Class

@@ -2,6 +2,7 @@ Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORSystem.GUI.Controls
 Imports System.ComponentModel
 Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
+Imports QSSTextBox = TELTANORSystem.GUI.Controls.TELTANORTextBox
 
 ''' <summary>
 ''' Input strip of ten job category boxes. Box N is always found by the control name "qtbCode" &amp;
@@ -63,7 +64,7 @@ Public Class ucJobCategory
             For i As Integer = 1 To _Count
                 Dim aKey As String = "qtbCode" & i.ToString
                 If Me.Controls.ContainsKey(aKey) Then
-                    Dim aTextBox As TELTANORTextBox = Me.Controls.Item(aKey)
+                    Dim aTextBox As QSSTextBox = Me.Controls.Item(aKey)
                     aTextBox.Visible = True
                 End If
             Next
@@ -71,7 +72,7 @@ Public Class ucJobCategory
             For i As Integer = _Count + 1 To 10
                 Dim aKey As String = "qtbCode" & i.ToString
                 If Me.Controls.ContainsKey(aKey) Then
-                    Dim aTextBox As TELTANORTextBox = Me.Controls.Item(aKey)
+                    Dim aTextBox As QSSTextBox = Me.Controls.Item(aKey)
                     aTextBox.Visible = False
                 End If
             Next
@@ -87,7 +88,7 @@ Public Class ucJobCategory
         For j As Integer = 1 To 10
             Dim aKey As String = "qtbCode" & j.ToString
             If Me.Controls.ContainsKey(aKey) Then
-                Dim aTextBox As TELTANORTextBox = Me.Controls.Item(aKey)
+                Dim aTextBox As QSSTextBox = Me.Controls.Item(aKey)
                 aTextBox.Clear()
             End If
         Next
@@ -104,7 +105,7 @@ Public Class ucJobCategory
                 For i As Integer = 1 To values.Length
                     Dim aKey As String = "qtbCode" & i.ToString
                     If Me.Controls.ContainsKey(aKey) Then
-                        Dim aTextBox As TELTANORTextBox = Me.Controls.Item(aKey)
+                        Dim aTextBox As QSSTextBox = Me.Controls.Item(aKey)
                         Dim aValue As String = values(i - 1)
                         aTextBox.Text = aValue
                         If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
@@ -128,7 +129,7 @@ Public Class ucJobCategory
         For j As Integer = 1 To Me.Count
             Dim aKey As String = "qtbCode" & j.ToString
             If Me.Controls.ContainsKey(aKey) Then
-                Dim aTextBox As TELTANORTextBox = Me.Controls.Item(aKey)
+                Dim aTextBox As QSSTextBox = Me.Controls.Item(aKey)
                 If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     retval(j - 1) = FormatNumericTextBox(aTextBox)
                 Else
@@ -152,7 +153,7 @@ Public Class ucJobCategory
     ''' Selecting all on entry means typing replaces the old code.
     ''' </summary>
     Private Sub TextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles qtbCode10.Enter, qtbCode9.Enter, qtbCode8.Enter, qtbCode7.Enter, qtbCode6.Enter, qtbCode5.Enter, qtbCode4.Enter, qtbCode3.Enter, qtbCode2.Enter, qtbCode1.Enter
-        Dim aTextBox As TELTANORTextBox = TryCast(sender, TELTANORTextBox)
+        Dim aTextBox As QSSTextBox = TryCast(sender, QSSTextBox)
         If Not aTextBox Is Nothing Then aTextBox.SelectAll()
     End Sub
     Private WithEvents _SelectorForm As frmMasterFileSelect
@@ -167,7 +168,7 @@ Public Class ucJobCategory
         For i As Integer = 0 To s.Length - 1
             Dim aKey As String = "qtbCode" & (i + 1).ToString
             If Me.Controls.ContainsKey(aKey) Then
-                Dim aTextBox As TELTANORTextBox = Me.Controls.Item(aKey)
+                Dim aTextBox As QSSTextBox = Me.Controls.Item(aKey)
                 aTextBox.Text = s(i)
                 If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     FormatNumericTextBox(aTextBox)
@@ -186,7 +187,7 @@ Public Class ucJobCategory
         For i As Integer = 1 To Me.Count
             Dim aKey As String = "qtbCode" & i.ToString
             If Me.Controls.ContainsKey(aKey) Then
-                Dim aTextBox As TELTANORTextBox = Me.Controls.Item(aKey)
+                Dim aTextBox As QSSTextBox = Me.Controls.Item(aKey)
                 If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     s(i - 1) = FormatNumericTextBox(aTextBox)
                 Else
@@ -248,7 +249,7 @@ Public Class ucJobCategory
             For j As Integer = 1 To 10
                 Dim aKey As String = "qtbCode" & j.ToString
                 If Me.Controls.ContainsKey(aKey) Then
-                    Dim aTextBox As TELTANORTextBox = Me.Controls.Item(aKey)
+                    Dim aTextBox As QSSTextBox = Me.Controls.Item(aKey)
                     aTextBox.TextAlign = IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, HorizontalAlignment.Left, HorizontalAlignment.Right)
                     aTextBox.ContentSpec = TELTANORTextSpec.NoSpec
                     aTextBox.MaxLength = def.Length
@@ -263,7 +264,7 @@ Public Class ucJobCategory
         For i As Integer = 1 To Me.Count
             Dim aKey As String = "qtbCode" & i.ToString
             If Me.Controls.ContainsKey(aKey) Then
-                Dim aTextBox As TELTANORTextBox = Me.Controls.Item(aKey)
+                Dim aTextBox As QSSTextBox = Me.Controls.Item(aKey)
                 FormatNumericTextBox(aTextBox)
             End If
         Next
@@ -274,7 +275,7 @@ Public Class ucJobCategory
     Private Sub qtbCode1_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles qtbCode10.Validated, qtbCode9.Validated, qtbCode8.Validated, qtbCode7.Validated, qtbCode6.Validated, qtbCode5.Validated, qtbCode4.Validated, qtbCode3.Validated, qtbCode2.Validated, qtbCode1.Validated
         On Error Resume Next
         If Me.CurrCodeDef.Type <> frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then Exit Sub
-        Dim atb As TELTANORTextBox = sender
+        Dim atb As QSSTextBox = sender
         FormatNumericTextBox(atb)
     End Sub
     ''' <summary>
@@ -321,7 +322,7 @@ Public Class ucJobCategory
                 Me.Size = rangeSize
 
                 For j As Integer = 2 To Me.Count
-                    Dim atb As TELTANORTextBox = Me.Controls(aKey & j.ToString)
+                    Dim atb As QSSTextBox = Me.Controls(aKey & j.ToString)
                     If atb Is Nothing Then Exit For
 
                     If (j Mod 2 = 0) Then
@@ -361,7 +362,7 @@ Public Class ucJobCategory
                 Next
             Else
                 For j As Integer = 2 To Me.Count
-                    Dim atb As TELTANORTextBox = Me.Controls(aKey & j.ToString)
+                    Dim atb As QSSTextBox = Me.Controls(aKey & j.ToString)
                     If atb Is Nothing Then Exit For
                     ' In single mode boxes are 39 px apart. For example, box 2 is at 156 and box
                     ' 10 at 468.
