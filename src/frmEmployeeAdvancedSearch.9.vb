@@ -42,7 +42,7 @@ Partial Public Class frmEmployeeAdvancedSearch
             .SearchCategory = Employee.EMP_SEARCH_CATEGORY.SearchByLastName
             .Value = If(Trim(txtName.Text) = "", "*", Trim(txtName.Text))
             .FiscalYear = TELTANORSystem.TELTANORNetBase.TELTANORClass.UserYear
-            .District = CStr(Tag(qcbDistricts))
+            .District = CStr(SelectedTag(qcbDistricts))
             .DistrictFilter = If(.District <> " A", "Y", "N")
             .EmplStreetAddress = txtStreetAddress.Text
             .EmplCity = txtCity.Text
@@ -54,18 +54,18 @@ Partial Public Class frmEmployeeAdvancedSearch
             phone = PHONENUMBER.Parse(mskHomePhone.Text)
             .EmplHomeAreaCode = phone.AreaCode
             .EmplPhoneNumber = phone.Number
-            .EmpType = CStr(Tag(cmbEmpType))
-            .JobCode = CStr(Tag(cmbJobCode))
-            .ReportCode = CStr(Tag(cmbReportCode))
-            .LeaveGroup = CStr(Tag(cmbLeaveGroup))
-            .TermFlag = Employee.StringToTermFlag(CStr(Tag(cmbTerminated)))
-            .Gender = modGlobal.StringToGenderInfo(CStr(Tag(cmbGender)))
-            .EmplState = CStr(Tag(cmbState))
-            .EthnicCode = CStr(Tag(cmbEthnicCode))
-            .WorkLocation = CStr(Tag(cmbWorkLocation))
-            .JobCategory = CStr(Tag(cmbJobCategory))
-            .BargainingUnit = CStr(Tag(cmbBargainingUnit))
-            .TerminationReasonCode = CStr(Tag(cmbTerminationReason))
+            .EmpType = CStr(SelectedTag(cmbEmpType))
+            .JobCode = CStr(SelectedTag(cmbJobCode))
+            .ReportCode = CStr(SelectedTag(cmbReportCode))
+            .LeaveGroup = CStr(SelectedTag(cmbLeaveGroup))
+            .TermFlag = Employee.StringToTermFlag(CStr(SelectedTag(cmbTerminated)))
+            .Gender = modGlobal.StringToGenderInfo(CStr(SelectedTag(cmbGender)))
+            .EmplState = CStr(SelectedTag(cmbState))
+            .EthnicCode = CStr(SelectedTag(cmbEthnicCode))
+            .WorkLocation = CStr(SelectedTag(cmbWorkLocation))
+            .JobCategory = CStr(SelectedTag(cmbJobCategory))
+            .BargainingUnit = CStr(SelectedTag(cmbBargainingUnit))
+            .TerminationReasonCode = CStr(SelectedTag(cmbTerminationReason))
             .HireDateStart = DateText(dtpHireDateStart) : .HireDateEnd = DateText(dtpHireDateEnd)
             .OrigDateStart = DateText(dtpOriginalHireDateStart) : .OrigDateEnd = DateText(dtpOriginalHireDateEnd)
             .RehireDateStart = DateText(dtpRehireDateStart) : .RehireDateEnd = DateText(dtpRehireDateEnd)
@@ -83,32 +83,32 @@ Partial Public Class frmEmployeeAdvancedSearch
             .BirthDateMDStart = MDText(mskBirthDateMDStart) : .BirthDateMDEnd = MDText(mskBirthDateMDEnd)
             .LongBaseDateMDStart = MDText(mskLongBaseDateMDStart) : .LongBaseDateMDEnd = MDText(mskLongBaseDateMDEnd)
             .AnniversaryBaseDateMDStart = MDText(mskAnnBaseDateMDStart) : .AnniversaryBaseDateMDEnd = MDText(mskAnnBaseDateMDEnd)
-            .PayLocation = CStr(Tag(cmbPayLocation))
-            .PayCode = CStr(Tag(cmbPayCode))
-            .ControlGroup = CStr(Tag(cmbControlGroup))
-            .RetirementSystem = CStr(Tag(cmbRetirementSystem))
-            .BankTRType = CStr(Tag(cmbBankTransactionType))
+            .PayLocation = CStr(SelectedTag(cmbPayLocation))
+            .PayCode = CStr(SelectedTag(cmbPayCode))
+            .ControlGroup = CStr(SelectedTag(cmbControlGroup))
+            .RetirementSystem = CStr(SelectedTag(cmbRetirementSystem))
+            .BankTRType = CStr(SelectedTag(cmbBankTransactionType))
             .BankABANumber = txtBankABANumber.Text
             .TaxAuthorityStatusCode_1 = txtFederalStatus.Text
             .TaxAuthorityExemptionStartCode_1 = Trim(mskFederalExemptionRangeFrom.Text)
             .TaxAuthorityExemptionEndCode_1 = Trim(mskFederalExemptionRangeTo.Text)
-            .taxAuthorityExemptionExempCode_1 = CStr(Tag(cmbFederalExempt))
+            .taxAuthorityExemptionExempCode_1 = CStr(SelectedTag(cmbFederalExempt))
             .TaxAuthorityStatusCode_2 = txtStateStatus.Text
             .TaxAuthorityExemptionStartCode_2 = Trim(mskStateExemptionRangeFrom.Text)
             .TaxAuthorityExemptionEndCode_2 = Trim(mskStateExemptionRangeTo.Text)
-            .taxAuthorityExemptionExempCode_2 = CStr(Tag(cmbStateExempt))
+            .taxAuthorityExemptionExempCode_2 = CStr(SelectedTag(cmbStateExempt))
             .TaxAuthorityStatusCode_3 = txtCountyStatus.Text
             .TaxAuthorityExemptionStartCode_3 = Trim(mskCountyExemptionRangeFrom.Text)
             .TaxAuthorityExemptionEndCode_3 = Trim(mskCountyExemptionRangeTo.Text)
-            .taxAuthorityExemptionExempCode_3 = CStr(Tag(cmbCountyExempt))
+            .taxAuthorityExemptionExempCode_3 = CStr(SelectedTag(cmbCountyExempt))
             .TaxAuthorityStatusCode_4 = txtCityStatus.Text
             .TaxAuthorityExemptionStartCode_4 = Trim(mskCityExemptionRangeFrom.Text)
             .TaxAuthorityExemptionEndCode_4 = Trim(mskCityExemptionRangeTo.Text)
-            .taxAuthorityExemptionExempCode_4 = CStr(Tag(cmbCityExempt))
+            .taxAuthorityExemptionExempCode_4 = CStr(SelectedTag(cmbCityExempt))
             .TaxAuthorityStatusCode_5 = txtLocalStatus.Text
             .TaxAuthorityExemptionStartCode_5 = Trim(mskLocalExemptionRangeFrom.Text)
             .TaxAuthorityExemptionEndCode_5 = Trim(mskLocalExemptionRangeTo.Text)
-            .taxAuthorityExemptionExempCode_5 = CStr(Tag(cmbLocalExempt))
+            .taxAuthorityExemptionExempCode_5 = CStr(SelectedTag(cmbLocalExempt))
         End With
     End Sub
 
@@ -153,7 +153,7 @@ Partial Public Class frmEmployeeAdvancedSearch
         Return True
     End Function
 
-    Private Shared Function Tag(theCombo As TELTANORComboBox) As Object
+    Private Shared Function SelectedTag(theCombo As TELTANORComboBox) As Object
         If theCombo.SelectedIndex < 0 Then Return Space(1)
         Return If(theCombo.ListItemTag(theCombo.SelectedIndex), Space(1))
     End Function
