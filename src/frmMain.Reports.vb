@@ -7,6 +7,7 @@ Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 ''' </summary>
 Partial Public Class frmMain
 
+    Friend _EmployeeList() As Employee.EMPLOYEE_LIST
     Private _EmployeeListsReceived As Boolean
 
     ''' <summary>

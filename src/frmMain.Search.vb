@@ -28,9 +28,6 @@ Partial Class frmMain
     Friend WithEvents mnuEmployeeClear As New ToolStripMenuItem("&Clear List")
     Friend WithEvents mnuHelpSearch As New ToolStripMenuItem("Employee &Search Help")
 
-    ' Employee lists (list files) the report screens offer; none are kept by this client.
-    Friend _EmployeeList() As Employee.EMPLOYEE_LIST
-
     Private _AdvancedSearchForm As frmEmployeeAdvancedSearchEx
     Private _ClassicSearchForm As frmEmployeeAdvancedSearch
     Private _LastSearch As Object
@@ -75,12 +72,6 @@ Partial Class frmMain
             grdResults.Columns.Add(cols(i, 0), cols(i, 1))
             grdResults.Columns(i).Width = If(IsNumeric(cols(i, 2)), CInt(cols(i, 2)), 60)
         Next
-        If Not String.IsNullOrEmpty(SettingsSearchGridAlternatingColor) Then
-            Try
-                grdResults.AlternatingRowsDefaultCellStyle.BackColor = ColorTranslator.FromHtml(SettingsSearchGridAlternatingColor)
-            Catch ex As Exception
-            End Try
-        End If
         chkAddToGrid.Checked = SettingsAddToGrid
         If RecentlyViewedEmployeesListMgr.SubQueueSize <= 0 Then RecentlyViewedEmployeesListMgr.SubQueueSize = Math.Max(1, CInt(Val(SettingsNumberOfRecentlyViewedEmployees)))
         AcceptButton = btnSearch
