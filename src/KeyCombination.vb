@@ -7,13 +7,11 @@ Public Class KeyCombination
 
     Private _KeyValue As Keys
     Private _OtherKey As Keys
-    Private _ValidKeys() As Keys
     Private _Tag As Object
 
     Public Sub New(ByVal keyCode As Integer, ByVal validKeys() As Keys, ByVal tag As Object)
         _KeyValue = CType(keyCode, Keys)
         _OtherKey = _KeyValue And Keys.KeyCode
-        _ValidKeys = validKeys
         _Tag = tag
     End Sub
 
@@ -33,12 +31,6 @@ Public Class KeyCombination
         Set(ByVal value As Keys)
             _OtherKey = value
         End Set
-    End Property
-
-    Public ReadOnly Property ValidKeys() As Keys()
-        Get
-            Return _ValidKeys
-        End Get
     End Property
 
     Public Property Tag() As Object
