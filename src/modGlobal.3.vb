@@ -810,39 +810,6 @@ Partial Module modGlobal
         Return ""
     End Function
 
-    ' Binds a combo box to the states of the state table (Value = code, Description = "code - Name"),
-    ' a blank row first when AddBlank, as the screens' cboState.SelectedValue = code expects.
-    Public Sub LoadStatesInComboDatatable(ByVal cbo As ComboBox, ByVal AddBlank As Boolean)
-        If _CountryStateDictionary.Count = 0 Then FillCountryStatesDictionary()
-        Dim dt As New DataTable("States")
-        dt.Columns.Add("Value", GetType(String))
-        dt.Columns.Add("Description", GetType(String))
-        If AddBlank Then dt.Rows.Add("", "")
-        For Each cs In _CountryStateDictionary.Values.Cast(Of Databases.PERPAY.M_COUNTRY_STATE)().Where(Function(c) c.Kind = "ST").OrderBy(Function(c) c.Code)
-            dt.Rows.Add(cs.Code, cs.Code & " - " & NameCaps(cs.Name))
-        Next
-        cbo.DataSource = dt
-        cbo.DisplayMember = "Description"
-        cbo.ValueMember = "Value"
-    End Sub
-
-    ' Binds a combo box to the countries of the state table (Kind "CO") and "OC" (other country: the name is
-    ' typed in the country name box), a blank row first when AddBlank, as cboCountry.SelectedValue = FACountryCode expects.
-    Public Sub LoadCountriesInComboDatatable(ByVal cbo As ComboBox, ByVal AddBlank As Boolean)
-        If _CountryStateDictionary.Count = 0 Then FillCountryStatesDictionary()
-        Dim dt As New DataTable("Countries")
-        dt.Columns.Add("Value", GetType(String))
-        dt.Columns.Add("Description", GetType(String))
-        If AddBlank Then dt.Rows.Add("", "")
-        For Each cs In _CountryStateDictionary.Values.Cast(Of Databases.PERPAY.M_COUNTRY_STATE)().Where(Function(c) c.Kind = "CO").OrderBy(Function(c) c.Code)
-            dt.Rows.Add(cs.Code, cs.Code & " - " & NameCaps(cs.Name))
-        Next
-        dt.Rows.Add("OC", "OC - Other Country")
-        cbo.DataSource = dt
-        cbo.DisplayMember = "Description"
-        cbo.ValueMember = "Value"
-    End Sub
-
 
 #End Region
 

@@ -77,21 +77,6 @@ Partial Module modGlobal
     Friend _SalScheduleMode As PlacementMode
 
     ''' <summary>
-    ''' Salary placement: Standard ("1") or Enhanced ("2") in the salary schedule request.
-    ''' </summary>
-    Friend Enum PlacementMode
-        Standard
-        Enhanced
-    End Enum
-    ''' <summary>
-    ''' Employee hatch palette: Windows colours or the arbitrary 16-colour set.
-    ''' </summary>
-    Friend Enum ColorMode
-        WindowsColors
-        ArbitraryColors
-    End Enum
-
-    ''' <summary>
     ''' These start at the picker's ZERO_DATE rather than NULL_DATE. Test them against the same
     ''' constant they were initialised with.
     ''' </summary>
@@ -414,90 +399,6 @@ Partial Module modGlobal
         ' Both extra arguments are passed as False. Callers that need either one set to True
         ' must call the three-argument overload.
         Return IsDistrictAllowed(theDistNo, False, False)
-    End Function
-
-    ''' <summary>
-    ''' Search spec kinds: a primary search sends only the key fields, an advanced one the filters too.
-    ''' </summary>
-    Friend Enum enumSearchType
-        SEARCH_TYPE_PRIMARY
-        SEARCH_TYPE_ADVANCED
-    End Enum
-
-    ''' <summary>
-    ''' A two-digit year as four digits through the calendar's two-digit year window ("26" gives
-    ''' "2026"); a four-digit year is returned as given.
-    ''' </summary>
-    Friend Function getFullYear(ByVal year As String) As String
-        Dim y As String = Trim(year)
-        If y.Length <= 2 AndAlso IsNumeric(y) Then
-            Return System.Globalization.CultureInfo.CurrentCulture.Calendar.ToFourDigitYear(CInt(y)).ToString
-        End If
-        Return y
-    End Function
-
-    ''' <summary>
-    ''' Every control on the form, at any depth, parents before their children.
-    ''' </summary>
-    Friend Function getAllControlsOnForm(ByVal theForm As Control) As ArrayList
-        Dim theList As New ArrayList
-        If theForm Is Nothing Then Return theList
-        For Each c As Control In theForm.Controls
-            theList.Add(c)
-            theList.AddRange(getAllControlsOnForm(c))
-        Next
-        Return theList
-    End Function
-
-    ''' <summary>
-    ''' Cuts the blocks of a reply into records of reclen characters (the server sends them back to
-    ''' back). Empty blocks are skipped unless IncludeEmptyRecords is set; Nothing when none is left.
-    ''' </summary>
-    Friend Function SplitRecords(ByVal A() As String, ByVal reclen As Integer, Optional ByVal IncludeEmptyRecords As Boolean = False) As String()
-        If A Is Nothing OrElse reclen <= 0 Then Return Nothing
-        Dim theRecords As New List(Of String)
-        For Each block As String In A
-            If String.IsNullOrEmpty(block) Then
-                If IncludeEmptyRecords Then theRecords.Add(block)
-                Continue For
-            End If
-            For position As Integer = 1 To block.Length Step reclen
-                theRecords.Add(Mid(block, position, reclen))
-            Next
-        Next
-        If theRecords.Count = 0 Then Return Nothing
-        Return theRecords.ToArray
-    End Function
-
-    ''' <summary>
-    ''' An SSN as the nine digits the server keys on ("12345678" gives "012345678").
-    ''' </summary>
-    Friend Function PadSSN(ByVal ssn As String) As String
-        Return Trim(ssn).Replace("-", "").PadLeft(9, "0"c)
-    End Function
-
-    ''' <summary>
-    ''' The EID definitions (USERSEC EIDDEFnn), read through their shared members.
-    ''' </summary>
-    Friend ReadOnly Property EIDEFXX() As UserSecurityManager.USERSEC_EIDEFXX
-        Get
-            Return New UserSecurityManager.USERSEC_EIDEFXX
-        End Get
-    End Property
-
-    ''' <summary>
-    ''' The user's access spec for one EID (USERSEC EIDCTL); Nothing when the ID has none.
-    ''' </summary>
-    Friend Function EIDCTL(ByVal id As String) As UserSecurityManager.USERSEC_EIDACCESS_SPEC
-        Return UserSecurityManager.USERSEC_EIDCTL.Item(id)
-    End Function
-
-    ''' <summary>
-    ''' The district and reporting year shown in the middle of a screen's caption.
-    ''' </summary>
-    Friend Function GetDistrictString() As String
-        Dim theDistricts As New DistrictRecords
-        Return "District " & theDistricts(EntryPoint._mainForm.SelectedDistrict) & "  Year " & _GlobalYear
     End Function
 
 End Module
