@@ -1,5 +1,5 @@
-' Stand-in for the program's missing ReportLauncher (own code: it takes the program's IReportRequestParms, whose
-' ToString the request screens shadow): submits the request through HRJobLauncher and answers with the job.
+' The program's ReportLauncher, missing from the first commit and written from its callers (it takes the program's
+' IReportRequestParms, whose ToString the request screens shadow): submits the request through HRJobLauncher and answers with the job.
 Public Class ReportLauncher
 
     ''' <summary>

@@ -1,5 +1,5 @@
-' Stand-in for the program's missing frmJobScriptViewer (own code): shows a report job's script in the program's
-' job script window (EntryPoint.JobScriptForm, frmJobScript).
+' The program's frmJobScriptViewer, missing from the first commit and written from its callers: shows a report job's
+' script in the program's job script window (EntryPoint.JobScriptForm, frmJobScript).
 Public NotInheritable Class frmJobScriptViewer
 
     Public Shared Sub DisplayJobScript(ByVal owner As Form, ByVal jobNumber As String, ByVal jobScript As String())
