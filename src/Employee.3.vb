@@ -13,7 +13,7 @@ Partial Public Class Employee
     Partial Protected Friend Class EMPLOYEE_SEARCH_SPEC_EX
         Implements System.ICloneable
         ''' <summary>
-        ''' Shared and read-only, so every instance sees the same value of 1201 and it cannot be
+        ''' Shared and read-only, so every instance sees the same value of 1288 and it cannot be
         ''' changed after class initialization.
         ''' </summary>
         Public Shared ReadOnly BUFFERSIZE As Integer = 1288 ' the record ToString writes: 1244 read by fromString + 44 RFU (was 1201, which fromString never accepted)
