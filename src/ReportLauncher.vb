@@ -20,7 +20,7 @@ Public Class ReportLauncher
     ''' Sends the request's record (dist 3, year 4, site 4, stream 30, district 3, reporting year,
     ''' title 30, ...) as a job stream and records the job in the session's job history.
     ''' </summary>
-    Public Shared Function RequestReport(ByVal proxy As TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy, ByVal parms As IReportRequestParms) As ReportRequestResponse
+    Public Shared Function RequestReport(ByVal proxy As TELTANORSocketProxy, ByVal parms As IReportRequestParms) As ReportRequestResponse
         Dim record As String = parms.ToString()
         Dim stream As String = Trim(Mid(record, 12, 30))
         Dim title As String = Trim(Mid(record, 45 + Len(_GlobalYear), 30))

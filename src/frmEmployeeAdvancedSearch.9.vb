@@ -41,7 +41,7 @@ Partial Public Class frmEmployeeAdvancedSearch
             .SearchCoverage = Employee.EMP_SEARCH_COVERAGE.Employees
             .SearchCategory = Employee.EMP_SEARCH_CATEGORY.SearchByLastName
             .Value = If(Trim(txtName.Text) = "", "*", Trim(txtName.Text))
-            .FiscalYear = TELTANORSystem.TELTANORNetBase.TELTANORClass.UserYear
+            .FiscalYear = TELTANORClass.UserYear
             .District = CStr(SelectedTag(qcbDistricts))
             .DistrictFilter = If(.District <> " A", "Y", "N")
             .EmplStreetAddress = txtStreetAddress.Text

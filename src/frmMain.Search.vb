@@ -94,7 +94,7 @@ Partial Class frmMain
         If SettingsAdvancedSearch9XName = "" Then SettingsAdvancedSearch9XName = Nothing
         If SettingsAdvancedSearch10XName = "" Then SettingsAdvancedSearch10XName = Nothing
         For i As Integer = 1 To 10
-            SetClassicSearchName(i, TELTANORSystem.TELTANORNetBase.QSSXDSProxy.SettingValue("GENERAL", "ADVSEARCHNAM" & i.ToString, ""))
+            SetClassicSearchName(i, QSSXDSProxy.SettingValue("GENERAL", "ADVSEARCHNAM" & i.ToString, ""))
         Next
     End Sub
 
@@ -114,7 +114,7 @@ Partial Class frmMain
         spec.Value = value
         spec.TermFlag = If(chkTerminated.Checked, Employee.EMP_TERM_FLAG.Both, Employee.EMP_TERM_FLAG.ActiveOnly)
         spec.SearchCoverage = Employee.EMP_SEARCH_COVERAGE.Employees
-        spec.FiscalYear = CStr(TELTANORSystem.TELTANORNetBase.TELTANORClass.UserYear)
+        spec.FiscalYear = CStr(TELTANORClass.UserYear)
         InvokeSearch(Me, spec)
     End Sub
 
@@ -184,7 +184,7 @@ Partial Class frmMain
                 Case EmployeeSearchManager.RefreshSetting.NeverRefresh
                     refresh = False
                 Case EmployeeSearchManager.RefreshSetting.Ask
-                    refresh = MessageBox.Show("Search again with the changed constraints?", TELTANORSystem.TELTANORNetBase.TELTANORGlobal.ApplicationFriendlyName,
+                    refresh = MessageBox.Show("Search again with the changed constraints?", TELTANORGlobal.ApplicationFriendlyName,
                                               MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes
                 Case EmployeeSearchManager.RefreshSetting.RefreshWithConstraint
                     refresh = grdResults.Rows.Count <= settings.RefreshUpto
@@ -306,10 +306,10 @@ Partial Class frmMain
         For i As Integer = 0 To names.Count - 1
             names(i) = If(i < kept.Count, kept(i)(0), Nothing)
             values(i) = If(i < kept.Count, kept(i)(1), Nothing)
-            TELTANORSystem.TELTANORNetBase.QSSXDSProxy.AddSettingsUpdate("GENERAL", nameKey & (i + 1).ToString, If(names(i), ""), "Saved search name", False)
+            QSSXDSProxy.AddSettingsUpdate("GENERAL", nameKey & (i + 1).ToString, If(names(i), ""), "Saved search name", False)
             If names(i) IsNot Nothing Then _MyLargeStringSaver.SaveLargeStringSetting("GENERAL", valueKey & If(i = 2, slot3Suffix.ToString, (i + 1).ToString), values(i))
         Next
-        TELTANORSystem.TELTANORNetBase.QSSXDSProxy.UpdateSettings()
+        QSSXDSProxy.UpdateSettings()
     End Sub
 
     Private Sub SetClassicSearchName(i As Integer, name As String)
@@ -389,7 +389,7 @@ Partial Class frmMain
             End If
         Next
         If wanted.Count > 0 Then
-            Dim found() As Employee.EMP_DATA = Employee.getEmployeeArray(EntryPoint._MySocketProxy, modGlobal.getFullYear(TELTANORSystem.TELTANORNetBase.TELTANORClass.UserYear),
+            Dim found() As Employee.EMP_DATA = Employee.getEmployeeArray(EntryPoint._MySocketProxy, modGlobal.getFullYear(TELTANORClass.UserYear),
                                                                         wanted.Keys.ToArray, "01", True)
             Dim foundKeys As New HashSet(Of String)(If(found, {}).Select(Function(f) f.DI0SSNKey))
             For Each kv As KeyValuePair(Of String, String) In wanted
@@ -420,8 +420,8 @@ Partial Class frmMain
             dlg.Launch()
             If dlg.DialogResult = DialogResult.OK Then
                 EmployeeSearchManager.EmployeeSearchFieldsInfo.SaveEmployeeSearchFieldsInfo()
-                TELTANORSystem.TELTANORNetBase.QSSXDSProxy.AddSettingsUpdate("GENERAL", "SEARCHFLDLEN", SettingsEmployeeSearchFieldsInfoSavedBytesCount, "Search settings length", False)
-                TELTANORSystem.TELTANORNetBase.QSSXDSProxy.UpdateSettings()
+                QSSXDSProxy.AddSettingsUpdate("GENERAL", "SEARCHFLDLEN", SettingsEmployeeSearchFieldsInfoSavedBytesCount, "Search settings length", False)
+                QSSXDSProxy.UpdateSettings()
             End If
         End Using
     End Sub

@@ -86,7 +86,7 @@ Public Class ucRetSys
             If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                 values(idx - 1) = FormatNumericTextBox(CodeBox(idx))
             Else
-                values(idx - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(CodeBox(idx).Text, CurrCodeDef.Length, " "c, True)
+                values(idx - 1) = CoreRoutines.GetFixedLengthString(CodeBox(idx).Text, CurrCodeDef.Length, " "c, True)
             End If
         Next
         Return values
@@ -100,7 +100,7 @@ Public Class ucRetSys
 
     Private Sub ucRetSys_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
-            btnRetSysSelections.Image = TELTANORSystem.TELTANORNetBase.TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap
+            btnRetSysSelections.Image = TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap
         Catch ex As Exception
         End Try
     End Sub
