@@ -13,7 +13,7 @@ Namespace TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
     End Structure
 
     ' One request: command, option, status, encrypt flag and the message text. RecordSize and
-    ' NumberOfRecords are numeric text; left empty, the sender fills them in.
+    ' NumberOfRecords are numeric text; RecordSize left empty is filled in from the message.
     Public Structure ServerCommandInfo
         Public TaskInfo As ServerTaskInfo
         Public Command As String
