@@ -66,7 +66,16 @@ Namespace TELTANORSystem.TELTANORNetBase
             Dim size = If(fullWindow, f.Size, f.ClientSize)
             Dim path = IO.Path.Combine(IO.Path.GetTempPath(), f.Name & "-" & Now.ToString("yyyyMMdd-HHmmss-fff") & ".png")
             Using shot As New Bitmap(Math.Max(1, size.Width), Math.Max(1, size.Height)), page As New Bitmap(shot.Width, shot.Height + header)
-                f.DrawToBitmap(shot, New Rectangle(Point.Empty, size))
+                ' The screen's pixels where it can read them (Mono's DrawToBitmap draws nothing), else the form's own drawing.
+                Try
+                    Using g = Graphics.FromImage(shot)
+                        Dim origin = If(fullWindow, f.Location, f.PointToScreen(Point.Empty))
+                        Dim area = Rectangle.Intersect(New Rectangle(origin, size), Screen.FromControl(f).Bounds)
+                        g.CopyFromScreen(area.Location, New Point(area.X - origin.X, area.Y - origin.Y), area.Size)
+                    End Using
+                Catch ex As Exception
+                    f.DrawToBitmap(shot, New Rectangle(Point.Empty, size))
+                End Try
                 Using g = Graphics.FromImage(page)
                     g.Clear(Color.White)
                     g.DrawImage(shot, 0, header)
