@@ -63,6 +63,7 @@ Namespace TELTANORSystem.Databases.PERPAY
         Public Property Code As String : Public Property Name As String
     End Class
 
+    <Layout("Dist:2 Code:4 Name:30")> ' job categories are 4 wide (the search's code picker takes 4 characters)
     Public Class M_JOB_CAT : Inherits DistrictCode(Of M_JOB_CAT) : End Class
 
     <Layout("No:2 Name:30")>
