@@ -77,6 +77,25 @@ Public Class Op09Tests
              End Sub)
     End Sub
 
+    ' An employee without a 1095-C record opens in Add mode with an empty monthly grid; saving adds the record.
+    <Fact>
+    Public Sub AnEmployeeWithoutARecordIsAdded()
+        OnUi(Sub()
+                 Assert.Null(Stored1095C("900000004"))
+                 Dim f = OpenOP09("DIAZ")
+                 Try
+                     Assert.Equal({12, 0}, {f.grdMain.Rows.Count, If(f.tsbDelete.Enabled, 1, 0)})
+                     TypeCell(f, 0, 1, "1A")
+                     f.tsbSaveAndStay.PerformClick()
+                     Assert.Equal("1A", Stored1095C("900000004").RecordData.OfferOfCoverage(0))
+                     f.tsbDelete.PerformClick()
+                     Assert.Null(Stored1095C("900000004"))
+                 Finally
+                     f.Close()
+                 End Try
+             End Sub)
+    End Sub
+
     ' Offer of coverage and safe harbor take two letters or digits, the amount a number with two decimals, the ZIP five digits.
     <Fact>
     Public Sub MonthCellsRefuseWhatTheirChecksDoNotAllow()

@@ -32,6 +32,22 @@ Namespace TELTANORSystem.GUI.Controls
         Public Property AssociateLabelAutoSize As Boolean
         Public Property AssociateLabelHighlightOnFocus As Boolean
 
+        ' A value is found as a DataTable compares strings, trailing spaces ignored (so "" finds " "); Mono's binding
+        ' compares them exactly.
+        Public Shadows Property SelectedValue As Object
+            Get
+                Return MyBase.SelectedValue
+            End Get
+            Set(value As Object)
+                MyBase.SelectedValue = value
+                If SelectedIndex < 0 AndAlso TypeOf value Is String AndAlso ValueMember <> "" Then
+                    For i = 0 To Items.Count - 1
+                        If Convert.ToString(FilterItemOnProperty(Items(i), ValueMember)).TrimEnd() = CStr(value).TrimEnd() Then SelectedIndex = i : Exit For
+                    Next
+                End If
+            End Set
+        End Property
+
         Public Property Editable As Boolean
             Get
                 Return _editable
