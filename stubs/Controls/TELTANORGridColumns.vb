@@ -116,11 +116,11 @@ Namespace TELTANORSystem.GUI.Controls
         Inherits DataGridViewComboBoxCell
         Private Function Map(v As Object, toText As Boolean) As Object
             Dim list As Collections.IList = If(TypeOf DataSource Is ComponentModel.IListSource, CType(DataSource, ComponentModel.IListSource).GetList(), TryCast(DataSource, Collections.IList))
-            If list Is Nothing OrElse v Is Nothing OrElse ValueMember = "" OrElse DisplayMember = "" Then Return Nothing
+            If list Is Nothing OrElse v Is Nothing OrElse IsDBNull(v) OrElse ValueMember = "" OrElse DisplayMember = "" Then Return Nothing
             Dim fromM As String = If(toText, ValueMember, DisplayMember), toM As String = If(toText, DisplayMember, ValueMember)
             For Each it As Object In list
                 Dim props As ComponentModel.PropertyDescriptorCollection = ComponentModel.TypeDescriptor.GetProperties(it)
-                If CStr(props(fromM).GetValue(it)) = CStr(v) Then Return props(toM).GetValue(it)
+                If Convert.ToString(props(fromM).GetValue(it)) = CStr(v) Then Return props(toM).GetValue(it)
             Next
             Return Nothing
         End Function
