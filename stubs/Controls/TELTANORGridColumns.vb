@@ -120,7 +120,7 @@ Namespace TELTANORSystem.GUI.Controls
             Dim fromM As String = If(toText, ValueMember, DisplayMember), toM As String = If(toText, DisplayMember, ValueMember)
             For Each it As Object In list
                 Dim props As ComponentModel.PropertyDescriptorCollection = ComponentModel.TypeDescriptor.GetProperties(it)
-                If CStr(props(fromM).GetValue(it)) = CStr(v) Then Return props(toM).GetValue(it)
+                If Convert.ToString(props(fromM).GetValue(it)) = CStr(v) Then Return props(toM).GetValue(it)
             Next
             Return Nothing
         End Function
