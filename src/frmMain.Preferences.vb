@@ -60,7 +60,7 @@ Partial Class frmMain
     Private Sub mnuPrefRecentlyViewed_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPrefRecentlyViewed.Click
         Dim frm As New frmRecentlyUsedSetting
         AddHandler frm.FormClosed, AddressOf SavePreferences
-        frm.Show()
+        frm.ShowDialog(Me)
     End Sub
 
     Private Sub mnuToolsXMLParser_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuToolsXMLParser.Click

@@ -92,12 +92,13 @@ Public Class PreferencesTests
 
     <Fact>
     Public Sub RecentlyViewedEmployeesKeepTheSetNumberAcrossARestartWhenAsked()
-        Dim setUp = Sub(count As String, keep As Boolean)
+        Dim setUp = Sub(count As String, keep As Boolean?)
+                        WhenShown(Of frmRecentlyUsedSetting)(Sub(r)
+                                                                 r.txtNoOfEntries.Text = count
+                                                                 r.chkSaveHistoryList.Checked = keep.GetValueOrDefault()
+                                                                 If keep.HasValue Then r.btnOK.PerformClick() Else r.btnCancel.PerformClick()
+                                                             End Sub)
                         MainForm.mnuPrefRecentlyViewed.PerformClick()
-                        Dim r = OpenForms(Of frmRecentlyUsedSetting)().Last()
-                        r.txtNoOfEntries.Text = count
-                        r.chkSaveHistoryList.Checked = keep
-                        r.btnOK.PerformClick()
                     End Sub
         Dim restart = Function()
                           MainForm.SaveRecentlyViewedEmployees()
@@ -117,6 +118,9 @@ Public Class PreferencesTests
                Assert.Equal(viewed, restart())
                setUp("2", False)
                Assert.Empty(restart())
+               Assert.Equal({"2", "False"}, {Setting("NoOfRecentlyViewedEmployees"), Setting("SaveEmployeeHistoryList")})
+               setUp("7", Nothing)
+               Assert.Empty(OpenForms(Of frmRecentlyUsedSetting)())
                Assert.Equal({"2", "False"}, {Setting("NoOfRecentlyViewedEmployees"), Setting("SaveEmployeeHistoryList")})
                setUp(count, CBool(keep))
            End Sub)

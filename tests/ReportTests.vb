@@ -32,7 +32,9 @@ Public Class ReportTests
                  Assert.Equal("Job launched: " & r.JobNumber, StatusText(f))
                  Assert.Contains(TELTANORSystem.StandIn.Store.Rows("JOBS"), Function(j) j.StartsWith(r.JobNumber & "|") AndAlso j.Contains("T95070ST"))
                  f.tsmViewJobScript.PerformClick()
-                 Dim shown = Squeeze(EntryPoint.JobScriptForm.RichText)
+                 Dim viewer = Application.OpenForms.OfType(Of frmJobScript)().Single(Function(j) j.Visible)
+                 Assert.Equal("Job Script - Job " & r.JobNumber, viewer.Text)
+                 Dim shown = Squeeze(viewer.RichText)
                  For Each line In {"!JOB T95070ST,TESTUSER.ACA", "JOB " & r.JobNumber, "TITLE ""Register May""", "FORMAT ""S""", "EXTRACT ""7""", "DIST ""001"""}
                      Assert.Contains(line, shown)
                  Next
@@ -44,7 +46,13 @@ Public Class ReportTests
                  Assert.False(refused.IsOK)
                  Assert.Equal("Error launching Job! Report format is required for T95070ST.", refused.ToString())
                  Assert.Equal(jobs, TELTANORSystem.StandIn.Store.Rows("JOBS").Count)
+                 viewer.Hide()
+                 ' frmReport's script window does not take the caption of the job shown before.
+                 Dim rep = Open(Of frmReport)("PCL100")
+                 rep.ViewJobScriptToolStripMenuItem.PerformClick()
+                 Assert.DoesNotContain("Job " & r.JobNumber, EntryPoint.JobScriptForm.Text)
                  EntryPoint.JobScriptForm.Hide()
+                 rep.Close()
                  f.Close()
              End Sub)
     End Sub
