@@ -22,7 +22,7 @@ Namespace TELTANORSystem.StandIn
             Message("02", info, recSize, numRecs)
         End Sub
         Public Sub Records(recs As IEnumerable(Of String), recSize As Integer)
-            Dim l = recs.Select(Function(r) If(r, "").PadRight(recSize).Substring(0, recSize)).ToList()
+            Dim l = recs.Select(Function(r) Fld(r, 1, recSize)).ToList()
             If l.Count > 0 Then Data(String.Concat(l), recSize, l.Count)
         End Sub
         ' The final header carries the record size of the data sent before it (callers split the records by it).
