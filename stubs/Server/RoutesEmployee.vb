@@ -187,7 +187,7 @@ Namespace TELTANORSystem.StandIn
         ' 02/03: DI0SSN 12, last 30, first 30, middle initial 1, birth date 8; 04 when the SSN is taken in that district
         Private Shared Sub DuplicateCheckRoute(req As ServerRequest, reply As ServerReply)
             Dim key = Fld(req.Message, 1, 12)
-            If Not Fld(key, 4, 9).All(AddressOf Char.IsDigit) Then reply.Fail("Error:  SSN entered is not valid.") : Return
+            If Not IsDigits(Fld(key, 4, 9)) Then reply.Fail("Error:  SSN entered is not valid.") : Return
             If Employee(Fld(key, 1, 2), Fld(key, 4, 9)) IsNot Nothing Then
                 reply.Fail("Error:  SSN entered already exists.")
             Else
