@@ -3,9 +3,9 @@
 Namespace TELTANORSystem.GUI.Controls
 
     ' The import: the caller describes ImportColumns columns (header, data name, type, lengths,
-    ' required), ImportUserData asks the user for a delimited (or, if allowed, fixed-length)
-    ' file, checks every row against those rules and keeps the good rows; the caller then reads
-    ' them with ImportRows / ImportGetCellData(row, dataName) and fills the grid.
+    ' required), ImportUserData asks the user for a delimited file, checks every row against
+    ' those rules and keeps the good rows; the caller then reads them with ImportRows /
+    ' ImportGetCellData(row, dataName) and fills the grid.
     Partial Public Class TELTANORGridNET
 
         ' The files name the one column type (any text) three ways.
@@ -18,6 +18,7 @@ Namespace TELTANORSystem.GUI.Controls
         Private _impMax(-1) As Integer, _impMin(-1) As Integer, _impRequired(-1) As Boolean
         Private ReadOnly _impRows As New List(Of String())
 
+        ' The fixed-length, filter, duplicate and account-line settings are kept only: the program turns them all off.
         Public Property ImportAppendData As Boolean = True
         Public Property ImportRemoveHeader As Boolean = True
         Public Property ImportAllowFixedLengthFile As Boolean
@@ -126,18 +127,15 @@ Namespace TELTANORSystem.GUI.Controls
             Dim firstLine As Integer = If(ImportRemoveHeader, 2, 1)
 
             Dim sep As Char = DetectDelimiter(lines)
-            If sep = ChrW(0) AndAlso _impCount > 1 AndAlso Not ImportAllowFixedLengthFile Then
+            If sep = ChrW(0) AndAlso _impCount > 1 Then
                 MessageBox.Show("The file is not delimited (tab, comma, pipe or semicolon); " & _impCount & " columns are expected:" & vbCrLf & ColumnList(), "Import", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return False
             End If
 
-            Dim errors As New List(Of String), seen As New HashSet(Of String), bad As Integer, dup As Integer
+            Dim errors As New List(Of String), bad As Integer
             For n As Integer = 0 To lines.Count - 1
                 If lines(n).Trim() = "" Then Continue For
-                Dim f As String() = If(sep = ChrW(0), SplitFixed(lines(n)), SplitDelimited(lines(n), sep))
-                If ImportFixedLengthFileFilterCol >= 0 AndAlso Not String.IsNullOrEmpty(ImportFixedLengthFileFilter) Then
-                    If ImportFixedLengthFileFilterCol >= f.Length OrElse f(ImportFixedLengthFileFilterCol).Trim() <> ImportFixedLengthFileFilter.Trim() Then Continue For
-                End If
+                Dim f As String() = If(sep = ChrW(0), {lines(n)}, SplitDelimited(lines(n), sep))
                 Dim rowErrors As List(Of String) = CheckRow(f)
                 If rowErrors.Count > 0 Then
                     bad += 1
@@ -145,7 +143,6 @@ Namespace TELTANORSystem.GUI.Controls
                     errors.AddRange(rowErrors.Select(Function(m) "Line " & lineNo & ": " & m))
                     Continue For
                 End If
-                If ImportBypassRowsWithDuplicateData AndAlso Not seen.Add(String.Join(ChrW(1), f.Select(Function(x) x.Trim()))) Then dup += 1 : Continue For
                 _impRows.Add(f)
             Next
 
@@ -166,7 +163,7 @@ Namespace TELTANORSystem.GUI.Controls
                     Return False
                 End If
             ElseIf _impRows.Count = 0 Then
-                MessageBox.Show(If(dup > 0, "Every row repeats an earlier one.", "The file holds no rows."), "Import", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("The file holds no rows.", "Import", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Return False
             End If
             If Not ImportAppendData Then ClearGrid()
@@ -229,18 +226,6 @@ Namespace TELTANORSystem.GUI.Controls
             Return fields.ToArray()
         End Function
 
-        ' Cuts a fixed-length line by the columns' maximum lengths (a single column takes the line).
-        Private Function SplitFixed(line As String) As String()
-            If _impCount = 1 Then Return {line}
-            Dim f(_impCount - 1) As String, pos As Integer
-            For i As Integer = 0 To _impCount - 1
-                Dim w As Integer = If(i = _impCount - 1 AndAlso _impMax(i) <= 0, Math.Max(0, line.Length - pos), _impMax(i))
-                f(i) = If(pos >= line.Length, "", line.Substring(pos, Math.Min(w, line.Length - pos)))
-                pos += w
-            Next
-            Return f
-        End Function
-
         ' The import dialog: file, header and append options. Nothing when cancelled.
         Private Function AskImportFile() As String
             Using frm As New Form(), txtFile As New TextBox(), btnBrowse As New Button(), lbl As New Label(),
@@ -249,8 +234,7 @@ Namespace TELTANORSystem.GUI.Controls
                 frm.StartPosition = FormStartPosition.CenterParent : frm.MinimizeBox = False : frm.MaximizeBox = False
                 frm.ClientSize = New Size(520, 200) : frm.ShowInTaskbar = False
                 lbl.SetBounds(12, 10, 496, 48)
-                lbl.Text = "A tab, comma, pipe or semicolon delimited file" & If(ImportAllowFixedLengthFile, " (or fixed-length)", "") &
-                           " with these columns in this order:" & vbCrLf & ColumnList()
+                lbl.Text = "A tab, comma, pipe or semicolon delimited file with these columns in this order:" & vbCrLf & ColumnList()
                 txtFile.SetBounds(12, 64, 410, 22)
                 Dim dir As String = LocalPath(If(ImportFileLocation, FileSaveLocation))
                 btnBrowse.SetBounds(430, 63, 78, 24) : btnBrowse.Text = "Browse..."
