@@ -97,13 +97,9 @@ Namespace TELTANORSystem.GUI.Controls
             End Get
         End Property
 
-        ' The value (trimmed) of the column named dataName (or its header) in kept row row.
+        ' The value (trimmed) of the column named dataName in kept row row.
         Public Function ImportGetCellData(row As Integer, dataName As String) As String
-            Dim c As Integer = -1
-            For i As Integer = 0 To _impCount - 1
-                If String.Equals(_impName(i), dataName, StringComparison.OrdinalIgnoreCase) Then c = i : Exit For
-            Next
-            If c < 0 Then c = Array.FindIndex(_impHeader, Function(h) String.Equals(h, dataName, StringComparison.OrdinalIgnoreCase))
+            Dim c As Integer = Array.FindIndex(_impName, Function(n) String.Equals(n, dataName, StringComparison.OrdinalIgnoreCase))
             If c < 0 Then Throw New ArgumentException("No import column named " & dataName)
             Dim fields As String() = _impRows(row)
             Return If(c < fields.Length, fields(c).Trim(), "")
