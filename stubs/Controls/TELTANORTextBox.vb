@@ -90,7 +90,6 @@ Namespace TELTANORSystem.GUI.Controls
         End Sub
         Protected Overrides Sub OnEnter(e As EventArgs)
             _focus = True : _typed = False : _entered = True : ShowBackColor()
-            If AssociateLabel IsNot Nothing AndAlso AssociateLabelHighlightOnFocus Then AssociateLabel.Font = New Font(AssociateLabel.Font, FontStyle.Bold)
             MyBase.OnEnter(e)
         End Sub
         ' A box validates when the user leaves it (as on Windows); the runtime here also validates every
@@ -106,7 +105,6 @@ Namespace TELTANORSystem.GUI.Controls
         End Sub
         Protected Overrides Sub OnLeave(e As EventArgs)
             _focus = False : ShowBackColor()
-            If AssociateLabel IsNot Nothing AndAlso AssociateLabelHighlightOnFocus Then AssociateLabel.Font = New Font(AssociateLabel.Font, FontStyle.Regular)
             MyBase.OnLeave(e)
         End Sub
 
