@@ -76,16 +76,13 @@ Partial Module modGlobal
 
     ''' <summary>
     ''' Cuts the blocks of a reply into records of reclen characters (the server sends them back to
-    ''' back). Empty blocks are skipped unless IncludeEmptyRecords is set; Nothing when none is left.
+    ''' back). Empty blocks are skipped; Nothing when none is left.
     ''' </summary>
-    Friend Function SplitRecords(ByVal A() As String, ByVal reclen As Integer, Optional ByVal IncludeEmptyRecords As Boolean = False) As String()
+    Friend Function SplitRecords(ByVal A() As String, ByVal reclen As Integer) As String()
         If A Is Nothing OrElse reclen <= 0 Then Return Nothing
         Dim theRecords As New List(Of String)
         For Each block As String In A
-            If String.IsNullOrEmpty(block) Then
-                If IncludeEmptyRecords Then theRecords.Add(block)
-                Continue For
-            End If
+            If String.IsNullOrEmpty(block) Then Continue For
             For position As Integer = 1 To block.Length Step reclen
                 theRecords.Add(Mid(block, position, reclen))
             Next
