@@ -13,7 +13,8 @@ Public Class ucRetSys
     Friend WithEvents lblEmployer As New Label With {.Name = "lblEmployer", .Location = New Point(22, 6), .Size = New Size(91, 13),
         .Text = "Retirement :", .TextAlign = ContentAlignment.TopRight}
     Private WithEvents _SelectorForm As frmMasterFileSelect
-    Private _Count As Integer = 10
+    ' All ten code boxes are in use (the siblings' default Count; the search never sets another).
+    Private Const Count As Integer = 10
 
     Public Sub New()
         Me.Size = New Size(409, 26)
@@ -35,20 +36,6 @@ Public Class ucRetSys
     Private Function CodeBox(idx As Integer) As TELTANORTextBox
         Return TryCast(Me.Controls("qtbCode" & idx.ToString), TELTANORTextBox)
     End Function
-
-    <System.ComponentModel.Category("Custom"), System.ComponentModel.Browsable(True), System.ComponentModel.DefaultValue(10)>
-    Public Property Count() As Integer
-        Get
-            Return _Count
-        End Get
-        Set(value As Integer)
-            _Count = If(value <= 0 OrElse value > 10, 10, value)
-            For idx As Integer = 1 To 10
-                CodeBox(idx).Visible = idx <= _Count
-            Next
-            Me.Width = CodeBox(_Count).Right + 1
-        End Set
-    End Property
 
     Public Property CurrCodeDef As frmEmployeeAdvancedSearchEx.MasterfileCodeDef
     Public Property CurrDataTable As DataTable
