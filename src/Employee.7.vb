@@ -348,16 +348,8 @@ Partial Public Class Employee
         Try
             If MH.strStatus = "03" Then
                 _SearchOK = True
-                Dim Records() As String = _SCB.Records
-                If Records(LBound(Records)) IsNot Nothing Then
-                    Dim found As New List(Of EMP_DATA)
-                    For Each block As String In Records
-                        For pos As Integer = 0 To Len(block) - EMP_DATA_SIZE Step EMP_DATA_SIZE
-                            found.Add(EMP_DATA.FromString(block.Substring(pos, EMP_DATA_SIZE)))
-                        Next
-                    Next
-                    If found.Count > 0 Then _SearchResult = found.ToArray
-                End If
+                Dim found() As String = SplitRecords(_SCB.Records, EMP_DATA_SIZE)
+                If found IsNot Nothing Then _SearchResult = Array.ConvertAll(found, AddressOf EMP_DATA.FromString)
             Else
                 _SearchMessage = Trim(strInfo)
                 If Not SuppressProgressForEmpData Then _mainForm.DisplayStatus(_SearchMessage)
