@@ -323,7 +323,7 @@ Module EntryPoint
         QSSGlobal.RegisterClientServerStatusCallBack(_SSCB)
 
         QSSGlobal.ApplicationFriendlyName = "ACA Management"
-        TELTANORGlobal.UpdateProgressIcon(TELTANORGlobal.GetTELTANORIcon("icoCONTACT24"))
+        QSSGlobal.UpdateProgressIcon(QSSGlobal.GetTELTANORIcon("icoCONTACT24"))
 
         'Here we call the QSSGlobal.QSSStartup routine to connect now to the server
         QSSStartup.QSSStartUp(False, 9, -1)

@@ -505,7 +505,7 @@ Public Class frmOP06AllDist
     Public Sub SetupStatusStrip()
         Me._SSManager = New TELTANORStatusStripManager(Me)
         ' The current Mode value is passed to the status strip manager when the strips are built.
-        Me._SSManager.SetUpStatusStrips(True, True, True, True, True, False, True, True, True, TELTANORStatusStripMode.TELTANOR_ONEBAR, Mode)
+        Me._SSManager.SetUpStatusStrips(True, True, True, True, True, False, True, True, True, TELTANORSTATUSSTRIPMODE.TELTANOR_ONEBAR, Mode)
         Me.ssStatus.BringToFront()
         Try
             Dim msg As ToolStripItem = Me._SSManager.MessagePanel
