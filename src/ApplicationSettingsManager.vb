@@ -1,6 +1,6 @@
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.IO
-Imports TELTANORSystem.TELTANORNetBase
+Imports QSSSystem.QSSNetBase
 
 <Serializable()> _
 Friend NotInheritable Class ApplicationSettingsManager

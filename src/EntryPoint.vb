@@ -9,7 +9,7 @@ Imports QSSDataStructures = TELTANORSystem.ConstantsAndStructures.TELTANORDataSt
 Imports TELTANORSystem.Databases
 Imports System.Windows.Forms
 
-Imports TELTANORSystem.TELTANORNetBase.TELTANORGlobal
+Imports QSSSystem.QSSNetBase.QSSGlobal
 Imports QSSGlobal = TELTANORSystem.TELTANORNetBase.TELTANORGlobal
 Imports QSSClass = TELTANORSystem.TELTANORNetBase.TELTANORClass
 Imports QSSSocketProxy = TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy

@@ -1,4 +1,4 @@
-Imports TELTANORSystem.TELTANORNetBase
+Imports QSSSystem.QSSNetBase
 
 Partial Friend Class UserSecurityManager
 

@@ -1,7 +1,7 @@
-Imports TELTANORSystem.TELTANORNetBase
+Imports QSSSystem.QSSNetBase
 Imports System.Text
-Imports TELTANORSystem.TELTANORNetBase.CoreRoutines
-Imports TELTANORSystem.ConstantsAndStructures.GlobalConstants
+Imports QSSSystem.QSSNetBase.CoreRoutines
+Imports QSSSystem.ConstantsAndStructures.GlobalConstants
 Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 Imports QSSSocketProxy = TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy
 

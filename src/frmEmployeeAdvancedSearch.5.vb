@@ -1,6 +1,6 @@
-Imports TELTANORSystem.GUI.Controls
+Imports QSSSystem.GUI.Controls
 Imports TELTANORSystem.Databases.PERPAY
-Imports TELTANORSystem.TELTANORNetBase
+Imports QSSSystem.QSSNetBase
 Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 Imports QSSTextBox = TELTANORSystem.GUI.Controls.TELTANORTextBox
 Imports QSSComboBox = TELTANORSystem.GUI.Controls.TELTANORComboBox

@@ -1,12 +1,12 @@
 Imports FenvaZo.Employee
 Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
-Imports TELTANORSystem.Databases
+Imports QSSSystem.Databases
 Imports TELTANORSystem.Databases.PERPAY
-Imports TELTANORSystem.GUI
-Imports TELTANORSystem.GUI.Controls
-Imports TELTANORSystem.TELTANORNetBase
-Imports TELTANORSystem.TELTANORNetBase.TELTANORGlobal
-Imports TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy
+Imports QSSSystem.GUI
+Imports QSSSystem.GUI.Controls
+Imports QSSSystem.QSSNetBase
+Imports QSSSystem.QSSNetBase.QSSGlobal
+Imports QSSSystem.QSSNetBase.QSSSocketProxy
 Imports QSSSystem = TELTANORSystem
 Imports QSSClass = TELTANORSystem.TELTANORNetBase.TELTANORClass
 Imports QSSSocketProxy = TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy

@@ -1,5 +1,5 @@
-Imports TELTANORSystem.TELTANORNetBase
-Imports TELTANORSystem.GUI.Controls
+Imports QSSSystem.QSSNetBase
+Imports QSSSystem.GUI.Controls
 Imports System.ComponentModel
 Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 Imports QSSTextBox = TELTANORSystem.GUI.Controls.TELTANORTextBox

@@ -1,6 +1,6 @@
-Imports TELTANORSystem.TELTANORNetBase
-Imports TELTANORNetDatabases
-Imports TELTANORNetDatabases.ucMasterFileSelector
+Imports QSSSystem.QSSNetBase
+Imports QSSNetDatabases
+Imports QSSNetDatabases.ucMasterFileSelector
 
 Public Class ucPayName
 
