@@ -9,7 +9,7 @@ Imports QSSDataStructures = TELTANORSystem.ConstantsAndStructures.TELTANORDataSt
 Imports TELTANORSystem.Databases
 Imports System.Windows.Forms
 
-Imports TELTANORSystem.TELTANORNetBase.TELTANORGlobal
+Imports QSSSystem.QSSNetBase.QSSGlobal
 Imports QSSGlobal = TELTANORSystem.TELTANORNetBase.TELTANORGlobal
 Imports QSSClass = TELTANORSystem.TELTANORNetBase.TELTANORClass
 Imports QSSSocketProxy = TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy
@@ -323,7 +323,7 @@ Module EntryPoint
         QSSGlobal.RegisterClientServerStatusCallBack(_SSCB)
 
         QSSGlobal.ApplicationFriendlyName = "ACA Management"
-        TELTANORGlobal.UpdateProgressIcon(TELTANORGlobal.GetTELTANORIcon("icoCONTACT24"))
+        QSSGlobal.UpdateProgressIcon(QSSGlobal.GetTELTANORIcon("icoCONTACT24"))
 
         'Here we call the QSSGlobal.QSSStartup routine to connect now to the server
         QSSStartup.QSSStartUp(False, 9, -1)
