@@ -24,8 +24,8 @@ Partial Class frmOP12
 
 			Dim intColCount As Integer
 
-			' Only Draft gets the box layout. Every other _ImportMode value, not just Final, falls
-			' to the Else branch and gets the identity-and-month layout.
+			' Only Normal gets the box layout. Covered falls to the Else branch and gets the
+			' identity-and-month layout.
 			If _ImportMode = ImportMode.Normal Then
 
 				' Rebuilding the columns clears _booDataVerified, so verification has to be done
