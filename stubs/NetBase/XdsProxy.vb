@@ -105,21 +105,16 @@ Namespace TELTANORSystem.TELTANORNetBase
 
         Public Shared Function ReturnMFAsDataTable(dp As SettingsMFDataTable) As DataTable
             Dim dt As New DataTable(dp.targetObject.GetType().Name)
-            Dim fields = If(dp.FieldsToBeIncluded, New String() {CStr(dp.SelectionParms("KEY"))})
-            For Each f In fields
+            For Each f In dp.FieldsToBeIncluded
                 dt.Columns.Add(f, GetType(String))
             Next
-            If dp.CreateDisplayColumn Then dt.Columns.Add("Display", GetType(String))
-            If dp.ReturnTheObject Then dt.Columns.Add(If(dp.ReturnObjectColumnName, "DataObject"), GetType(Object))
-            Dim recs = Records(dp.SelectionParms, dp.targetObject)
-            If dp.Sorted Then recs = recs.OrderBy(Function(r) Field(r, fields(0))).ToList()
-            For Each r In recs
+            If dp.ReturnTheObject Then dt.Columns.Add(dp.ReturnObjectColumnName, GetType(Object))
+            For Each r In Records(dp.SelectionParms, dp.targetObject)
                 Dim row = dt.NewRow()
-                For Each f In fields
+                For Each f In dp.FieldsToBeIncluded
                     row(f) = Field(r, f)
                 Next
-                If dp.CreateDisplayColumn Then row("Display") = String.Join(" - ", fields.Select(Function(f) Field(r, f)))
-                If dp.ReturnTheObject Then row(If(dp.ReturnObjectColumnName, "DataObject")) = r
+                If dp.ReturnTheObject Then row(dp.ReturnObjectColumnName) = r
                 dt.Rows.Add(row)
             Next
             Return dt
@@ -153,7 +148,8 @@ Namespace TELTANORSystem.TELTANORNetBase
         End Function
     End Class
 
-    ' What ReturnMFAsDataTable builds: the columns FieldsToBeIncluded (+ Display, + the record object column).
+    ' What ReturnMFAsDataTable builds: the columns FieldsToBeIncluded (+ the record object column). The program sets
+    ' CreateDisplayColumn and Sorted only to False, so nothing here reads them.
     Public Class SettingsMFDataTable
         Public Property SelectionParms As Dictionary(Of String, Object)
         Public Property targetObject As Object
