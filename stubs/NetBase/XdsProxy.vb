@@ -6,7 +6,7 @@ Namespace TELTANORSystem.TELTANORNetBase
     Public Class QSSXDSProxy
 
         Public Class SettingsEntryNET
-            Public Section As String, Key As String, Value As String, Description As String
+            Public Section As String, Key As String, Value As String
         End Class
 
         ' data/SETTINGS.txt: SECTION|KEY|VALUE
@@ -21,9 +21,10 @@ Namespace TELTANORSystem.TELTANORNetBase
 
         Private Shared ReadOnly _updates As New List(Of SettingsEntryNET)
 
+        ' The description is not stored: data/SETTINGS.txt keeps section, key and value only.
         Public Shared Function AddSettingsUpdate(section As String, key As String, value As String,
                                                  Optional description As String = "", Optional flag As Boolean = False) As Integer
-            _updates.Add(New SettingsEntryNET With {.Section = section, .Key = key, .Value = Replace(Replace(If(value, ""), vbCr, " "), vbLf, " "), .Description = description})
+            _updates.Add(New SettingsEntryNET With {.Section = section, .Key = key, .Value = Replace(Replace(If(value, ""), vbCr, " "), vbLf, " ")})
             Return _updates.Count
         End Function
 
