@@ -39,24 +39,18 @@ Namespace TELTANORSystem.TELTANORNetBase
             Store.Save("SETTINGS")
         End Sub
 
-        ' Masterfiles: the tables live in the store (PERPAY.X -> data/X.txt, in the record type's layout).
-        Private Shared ReadOnly _requested As New List(Of String)
-
+        ' Masterfiles: the tables live in the store (PERPAY.X -> data/X.txt, in the record type's layout) and are read
+        ' when a reader below asks for them, so there is nothing to request beforehand.
         Private Shared Function TableOf(mf As String) As String
             mf = Trim(mf)
             Return If(mf.StartsWith("PERPAY.", StringComparison.OrdinalIgnoreCase), mf.Substring(7), mf)
         End Function
 
         Public Shared Sub ADDMF(f As String, r As String)
-            If Not _requested.Contains(f) Then _requested.Add(f)
         End Sub
 
-        ' Loads the queued tables and raises DoneGettingMF on the XDS callback registered now (also when nothing was queued).
+        ' Raises DoneGettingMF on the XDS callback registered now.
         Public Shared Sub GetRequestedMF(Optional wait As Boolean = False)
-            For Each f In _requested
-                Store.Rows(TableOf(f))
-            Next
-            _requested.Clear()
             If TELTANORGlobal.XDSCallBack IsNot Nothing Then TELTANORGlobal.XDSCallBack.OnDoneGettingMF(Nothing)
         End Sub
 
@@ -131,8 +125,8 @@ Namespace TELTANORSystem.TELTANORNetBase
             Return Nothing
         End Function
 
+        ' Read when a flag is asked for: nothing to request or retrieve beforehand.
         Public Shared Sub SecurityRequestForModule(app As String, [module] As String)
-            Store.Rows("MODSEC")
         End Sub
 
         Public Shared Sub SecurityRetrieveForModule(app As String, [module] As String, b1 As Boolean, b2 As Boolean)
