@@ -43,12 +43,11 @@ Namespace TELTANORSystem.TELTANORNetBase
         End Sub
 
         Public Sub SendCommand(cmd As ServerCommandInfo)
-            SendCommand(If(String.IsNullOrEmpty(cmd.TaskInfo.Task_App), TaskInfo, cmd.TaskInfo), cmd)
+            SendCommand(cmd.TaskInfo, cmd)
         End Sub
 
         ' Hands the request to the stand-in server and delivers every reply message, in order, to MyCallBack.
         Public Sub SendCommand(task As ServerTaskInfo, cmd As ServerCommandInfo)
-            CommandInfo = cmd
             Dim req As New StandIn.ServerRequest With {
                 .App = Trim(task.Task_App), .Module = Trim(task.Task_Module), .Task = Trim(task.Task_Task),
                 .Cmd = Trim(cmd.Command), .Option = Trim(cmd.Option), .Status = If(cmd.Status, "00"), .Message = If(cmd.Message, ""),
