@@ -20,7 +20,7 @@ Namespace TELTANORSystem.TELTANORNetBase
         End Sub
 
         Public Sub SetupComms(ByRef task As ServerTaskInfo, appName As String, moduleName As String)
-            If _clientSocket Is Nothing Then _clientSocket = New TELTANORSocketProxy(TELTANORGlobal.SocketCallBack) With {.TaskInfo = task}
+            ClientSocket.TaskInfo = task
         End Sub
 
         ' The main socket, bound to the socket callback registered when it was made.
