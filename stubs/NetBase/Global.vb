@@ -29,7 +29,7 @@ Namespace TELTANORSystem.TELTANORNetBase
         Public Function GetQSSStringRes(name As String) As String
             Select Case UCase(Trim(name))
                 Case "PORT" : Return "7001"
-                Case "SID", "SERVER" : Return "127.0.0.1"
+                Case "SID" : Return "127.0.0.1"
                 Case Else : Return ""
             End Select
         End Function
@@ -165,12 +165,13 @@ Namespace TELTANORSystem.TELTANORNetBase
             Return ""
         End Function
 
+        ' No module list here: the stand-in server runs in this process, and the caller's port is kept.
         Public Function GetServerIPFromModuleName(app As String, [module] As String, defaultServer As String) As String
             Return "127.0.0.1"
         End Function
 
         Public Function GetServerPortFromModuleName(app As String, [module] As String, defaultPort As String) As String
-            Return If(IsNumeric(defaultPort), defaultPort, QSSXDSProxy.SettingValue("GENERAL", "ServerPort", TELTANORGlobal.GetQSSStringRes("PORT")))
+            Return defaultPort
         End Function
     End Module
 
