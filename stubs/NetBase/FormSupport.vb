@@ -114,7 +114,8 @@ Namespace TELTANORSystem.TELTANORNetBase
     End Interface
 
     ' Base of the report request screens (frmOP08/10/11); reportRequest is the program's ReportRequest. Of what the
-    ' constructors get, the screens read back only the reference node (for their captions).
+    ' constructors get, the screens read back only the reference node (for their captions). Each screen overrides
+    ' every member below without calling the base, so the bodies here do nothing.
     Public Class VirtualReportForm
         Inherits Form
 
@@ -130,10 +131,8 @@ Namespace TELTANORSystem.TELTANORNetBase
         Public Overridable Sub ClearForm()
         End Sub
         Public Overridable Sub CloseForm()
-            Close()
         End Sub
         Public Overridable Sub CloseForm(caller As Object)
-            Close()
         End Sub
         Public Overridable Function DeleteData() As Boolean
             Return False
@@ -148,7 +147,6 @@ Namespace TELTANORSystem.TELTANORNetBase
         Public Overridable Sub DisplayData(data As Object, mode As DATA_FORM_MODE)
         End Sub
         Public Overridable Sub DisplayStatus(msg As String)
-            TELTANORStatusStripManager.setStatusMessage(Me, msg)
         End Sub
         Public Overridable Sub GetData()
         End Sub
