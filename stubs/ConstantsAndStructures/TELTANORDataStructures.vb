@@ -12,21 +12,20 @@ Namespace TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
         End Sub
     End Structure
 
-    ' One request: command, option, status, encrypt flag and the message text. RecordSize and
-    ' NumberOfRecords are numeric text; RecordSize left empty is filled in from the message.
+    ' One request: command, option, status and the message text (the encrypt flag is not kept: the stand-in server
+    ' reads plain text). RecordSize and NumberOfRecords are numeric text; RecordSize left empty is filled in from the message.
     Public Structure ServerCommandInfo
         Public TaskInfo As ServerTaskInfo
         Public Command As String
         Public [Option] As String
         Public Status As String
-        Public EncryptFlag As String
         Public Message As String
         Public RecordSize As String
         Public NumberOfRecords As String
 
         Public Sub New(taskInfo As ServerTaskInfo, cmd As String, opt As String, status As String, encryptFlag As String, message As String)
             Me.TaskInfo = taskInfo : Command = cmd : [Option] = opt
-            Me.Status = status : Me.EncryptFlag = encryptFlag : Me.Message = message
+            Me.Status = status : Me.Message = message
         End Sub
     End Structure
 
