@@ -160,13 +160,13 @@ Namespace TELTANORSystem.Databases.PERPAY
         Public Property ImmunizeCodes As String() : Public Property ImmuDates As Date()
     End Class
 
-    <Layout("PpmDiNo:2 PpmSsn:9 PpmRetSystem:2 PpmPendRet:2")>
+    <Layout(":2 PpmSsn:9 PpmRetSystem:2 PpmPendRet:2")> ' district as filler (the program reads SSN and the two codes)
     Public Class M_PAYROLL_MASTER : Inherits FixedRecord(Of M_PAYROLL_MASTER)
         Public Sub New() : End Sub
         Public Sub New(data As String)
             Parse(data)
         End Sub
-        Public Property PpmDiNo As String : Public Property PpmSsn As Integer : Public Property PpmRetSystem As String : Public Property PpmPendRet As String
+        Public Property PpmSsn As Integer : Public Property PpmRetSystem As String : Public Property PpmPendRet As String
     End Class
 
     ' 847 wide, as W4Manager's PAY_SCHEDULE_RECORD expects
