@@ -132,10 +132,8 @@ Namespace TELTANORSystem.TELTANORNetBase
         Public Property UserSite As String = ""
         Public Property UserYear As String = ""
         Public Property Server As String = "127.0.0.1"
-        Friend Property MainForm As Form
 
         Public Sub RegisterMainForm(f As Form)
-            MainForm = f
             AddHandler f.Shown, Sub() TELTANORGlobal.CloseProgress()
         End Sub
 
