@@ -6,7 +6,7 @@ Namespace TELTANORSystem.TELTANORNetBase
     Public Class QSSXDSProxy
 
         Public Class SettingsEntryNET
-            Public Section As String, Key As String, Value As String, Description As String
+            Public Section As String, Key As String, Value As String
         End Class
 
         ' data/SETTINGS.txt: SECTION|KEY|VALUE
@@ -21,9 +21,10 @@ Namespace TELTANORSystem.TELTANORNetBase
 
         Private Shared ReadOnly _updates As New List(Of SettingsEntryNET)
 
+        ' The description is not stored: data/SETTINGS.txt keeps section, key and value only.
         Public Shared Function AddSettingsUpdate(section As String, key As String, value As String,
                                                  Optional description As String = "", Optional flag As Boolean = False) As Integer
-            _updates.Add(New SettingsEntryNET With {.Section = section, .Key = key, .Value = Replace(Replace(If(value, ""), vbCr, " "), vbLf, " "), .Description = description})
+            _updates.Add(New SettingsEntryNET With {.Section = section, .Key = key, .Value = Replace(Replace(If(value, ""), vbCr, " "), vbLf, " ")})
             Return _updates.Count
         End Function
 
@@ -38,24 +39,18 @@ Namespace TELTANORSystem.TELTANORNetBase
             Store.Save("SETTINGS")
         End Sub
 
-        ' Masterfiles: the tables live in the store (PERPAY.X -> data/X.txt, in the record type's layout).
-        Private Shared ReadOnly _requested As New List(Of String)
-
+        ' Masterfiles: the tables live in the store (PERPAY.X -> data/X.txt, in the record type's layout) and are read
+        ' when a reader below asks for them, so there is nothing to request beforehand.
         Private Shared Function TableOf(mf As String) As String
             mf = Trim(mf)
             Return If(mf.StartsWith("PERPAY.", StringComparison.OrdinalIgnoreCase), mf.Substring(7), mf)
         End Function
 
         Public Shared Sub ADDMF(f As String, r As String)
-            If Not _requested.Contains(f) Then _requested.Add(f)
         End Sub
 
-        ' Loads the queued tables and raises DoneGettingMF on the XDS callback registered now (also when nothing was queued).
+        ' Raises DoneGettingMF on the XDS callback registered now.
         Public Shared Sub GetRequestedMF(Optional wait As Boolean = False)
-            For Each f In _requested
-                Store.Rows(TableOf(f))
-            Next
-            _requested.Clear()
             If TELTANORGlobal.XDSCallBack IsNot Nothing Then TELTANORGlobal.XDSCallBack.OnDoneGettingMF(Nothing)
         End Sub
 
@@ -105,21 +100,16 @@ Namespace TELTANORSystem.TELTANORNetBase
 
         Public Shared Function ReturnMFAsDataTable(dp As SettingsMFDataTable) As DataTable
             Dim dt As New DataTable(dp.targetObject.GetType().Name)
-            Dim fields = If(dp.FieldsToBeIncluded, New String() {CStr(dp.SelectionParms("KEY"))})
-            For Each f In fields
+            For Each f In dp.FieldsToBeIncluded
                 dt.Columns.Add(f, GetType(String))
             Next
-            If dp.CreateDisplayColumn Then dt.Columns.Add("Display", GetType(String))
-            If dp.ReturnTheObject Then dt.Columns.Add(If(dp.ReturnObjectColumnName, "DataObject"), GetType(Object))
-            Dim recs = Records(dp.SelectionParms, dp.targetObject)
-            If dp.Sorted Then recs = recs.OrderBy(Function(r) Field(r, fields(0))).ToList()
-            For Each r In recs
+            If dp.ReturnTheObject Then dt.Columns.Add(dp.ReturnObjectColumnName, GetType(Object))
+            For Each r In Records(dp.SelectionParms, dp.targetObject)
                 Dim row = dt.NewRow()
-                For Each f In fields
+                For Each f In dp.FieldsToBeIncluded
                     row(f) = Field(r, f)
                 Next
-                If dp.CreateDisplayColumn Then row("Display") = String.Join(" - ", fields.Select(Function(f) Field(r, f)))
-                If dp.ReturnTheObject Then row(If(dp.ReturnObjectColumnName, "DataObject")) = r
+                If dp.ReturnTheObject Then row(dp.ReturnObjectColumnName) = r
                 dt.Rows.Add(row)
             Next
             Return dt
@@ -135,8 +125,8 @@ Namespace TELTANORSystem.TELTANORNetBase
             Return Nothing
         End Function
 
+        ' Read when a flag is asked for: nothing to request or retrieve beforehand.
         Public Shared Sub SecurityRequestForModule(app As String, [module] As String)
-            Store.Rows("MODSEC")
         End Sub
 
         Public Shared Sub SecurityRetrieveForModule(app As String, [module] As String, b1 As Boolean, b2 As Boolean)
@@ -153,7 +143,8 @@ Namespace TELTANORSystem.TELTANORNetBase
         End Function
     End Class
 
-    ' What ReturnMFAsDataTable builds: the columns FieldsToBeIncluded (+ Display, + the record object column).
+    ' What ReturnMFAsDataTable builds: the columns FieldsToBeIncluded (+ the record object column). The program sets
+    ' CreateDisplayColumn and Sorted only to False, so nothing here reads them.
     Public Class SettingsMFDataTable
         Public Property SelectionParms As Dictionary(Of String, Object)
         Public Property targetObject As Object
