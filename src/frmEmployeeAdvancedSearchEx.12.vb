@@ -10,6 +10,10 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         _CloseFormCompletely = False
     End Sub
 
+    Private Sub tabSearch_SelectedIndexChanged(sender As Object, e As EventArgs) Handles tabSearch.SelectedIndexChanged
+        If tabSearch.SelectedTab IsNot Nothing Then tabSearch.SelectedTab.SelectNextControl(tabSearch.SelectedTab, True, True, True, True)
+    End Sub
+
     Private Sub tsbClearFields_Click(sender As Object, e As EventArgs) Handles tsbClearFields.Click, tsmClearFields.Click
         ClearForm()
     End Sub
