@@ -105,10 +105,13 @@ Public Class SearchTests
     End Sub
 
     <Fact>
-    Public Sub Job4_SortByNameAndCodeAndPickCodesIntoTheSearch()
+    Public Sub Job4_TabChangeFocusSortByNameAndCodeAndPickCodesIntoTheSearch()
         OnUi(Sub()
                  ResetMain()
                  Dim f = Advanced()
+                 f.tabSearch.SelectedTab = f.tpDates
+                 Assert.True(f.tpDates.Contains(f.ActiveControl))
+                 f.tabSearch.SelectedTab = f.tpGeneralInfo
                  f.tsbSortByName.PerformClick()
                  Assert.Equal("Alder Unified (01)", f.cmbDistrict.Text)
                  Assert.Equal("Classified (02)", PickSecond(f.ucEmpType.btnPayCodeSelections))
