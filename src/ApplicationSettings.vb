@@ -159,9 +159,11 @@ Friend NotInheritable Class ApplicationSettings
             Return False
         End If
         Dim _FileStream As System.IO.FileStream = Nothing
+        Dim _FullName As String = _SerializationFolder & oneAppSetting.ID & ".aps"
+        Dim _TempName As String = _FullName & ".tmp"
 
         Try
-            _FileStream = System.IO.File.Create(_SerializationFolder & oneAppSetting.ID & ".aps")
+            _FileStream = System.IO.File.Create(_TempName)
         Catch ex As Exception
             Return False
         End Try
@@ -172,6 +174,15 @@ Friend NotInheritable Class ApplicationSettings
             Return False
         Finally
             _FileStream.Close()
+        End Try
+        Try
+            If File.Exists(_FullName) Then
+                File.Replace(_TempName, _FullName, Nothing)
+            Else
+                File.Move(_TempName, _FullName)
+            End If
+        Catch ex As Exception
+            Return False
         End Try
         Return True
     End Function
@@ -184,7 +195,7 @@ Friend NotInheritable Class ApplicationSettings
 
         If File.Exists(FullName) Then
             Try
-                _fileStream = New FileStream(FullName, FileMode.Open)
+                _fileStream = New FileStream(FullName, FileMode.Open, FileAccess.Read, FileShare.Read)
             Catch ex As Exception
                 Return Nothing
             End Try
