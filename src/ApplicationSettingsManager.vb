@@ -71,8 +71,10 @@ Friend NotInheritable Class ApplicationSettingsManager
         Me.DistrictSettings = districtSet
         Me.UserSettings = userSet
         Me._innerDic = JoinSettings(globalSet, districtSet, userSet)
-        Me._currSettings = userSet.CurrSettings
-        Me._lastSettings = userSet.LastSettings
+        If userSet IsNot Nothing Then
+            Me._currSettings = userSet.CurrSettings
+            Me._lastSettings = userSet.LastSettings
+        End If
     End Sub
 
     Private Shared Sub SplitSettings(ByVal appSettingsMgr As ApplicationSettingsManager, ByRef opGlobal As GlobalSettingsDic, ByRef opDistrict As DistrictSettingsDic, ByRef opUser As UserSettingsDic)
@@ -159,13 +161,14 @@ Friend NotInheritable Class ApplicationSettingsManager
         Try
             If theAS Is Nothing Then Exit Sub
 
-            CurrTemplate = theAS
-            CurrSettings = TryCast(theAS.Clone(), ApplicationSettings)
-            If CurrSettings IsNot Nothing Then
-                CurrSettings.Load()
+            Dim newSettings = TryCast(theAS.Clone(), ApplicationSettings)
+            If newSettings IsNot Nothing Then
+                newSettings.Load()
             End If
+            CurrTemplate = theAS
+            CurrSettings = newSettings
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
@@ -176,7 +179,7 @@ Friend NotInheritable Class ApplicationSettingsManager
 
         Dim fs As FileStream = Nothing
         Try
-            fs = System.IO.File.Create(_SerializationFolder & _SaveNameG & ".asm")
+            fs = System.IO.File.Create(_SerializationFolder & _SaveNameG & ".asm.tmp")
         Catch ex As Exception
             Return False
         End Try
@@ -194,7 +197,7 @@ Friend NotInheritable Class ApplicationSettingsManager
         End Try
 
         Try
-            fs = System.IO.File.Create(_SerializationFolder & _SaveNameD & ".asm")
+            fs = System.IO.File.Create(_SerializationFolder & _SaveNameD & ".asm.tmp")
         Catch ex As Exception
             Return False
         End Try
@@ -212,7 +215,7 @@ Friend NotInheritable Class ApplicationSettingsManager
         End Try
 
         Try
-            fs = System.IO.File.Create(_SerializationFolder & _SaveNameU & ".asm")
+            fs = System.IO.File.Create(_SerializationFolder & _SaveNameU & ".asm.tmp")
         Catch ex As Exception
             Return False
         End Try
@@ -229,6 +232,16 @@ Friend NotInheritable Class ApplicationSettingsManager
             End Try
         End Try
 
+        ' The files are replaced only once all three are written, so a failed write keeps the old ones.
+        For Each theName As String In {_SaveNameG, _SaveNameD, _SaveNameU}
+            Try
+                Dim theFile As String = _SerializationFolder & theName & ".asm"
+                If File.Exists(theFile) Then File.Replace(theFile & ".tmp", theFile, Nothing) Else File.Move(theFile & ".tmp", theFile)
+            Catch ex As Exception
+                Return False
+            End Try
+        Next
+
         Return True
     End Function
 
@@ -241,7 +254,7 @@ Friend NotInheritable Class ApplicationSettingsManager
 
         If System.IO.File.Exists(strFile) Then
             Try
-                fs = New FileStream(strFile, FileMode.Open)
+                fs = New FileStream(strFile, FileMode.Open, FileAccess.Read, FileShare.Read)
             Catch ex As Exception
                 Return Nothing
             End Try
@@ -261,7 +274,7 @@ Friend NotInheritable Class ApplicationSettingsManager
         fs = Nothing
         If System.IO.File.Exists(strFile) Then
             Try
-                fs = New FileStream(strFile, FileMode.Open)
+                fs = New FileStream(strFile, FileMode.Open, FileAccess.Read, FileShare.Read)
             Catch ex As Exception
                 Return Nothing
             End Try
@@ -281,7 +294,7 @@ Friend NotInheritable Class ApplicationSettingsManager
         fs = Nothing
         If System.IO.File.Exists(strFile) Then
             Try
-                fs = New FileStream(strFile, FileMode.Open)
+                fs = New FileStream(strFile, FileMode.Open, FileAccess.Read, FileShare.Read)
             Catch ex As Exception
                 Return Nothing
             End Try
