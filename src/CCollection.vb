@@ -122,8 +122,8 @@ Public Class CCollection
   End Property
 
   Public Sub CopyTo(array As Array, index As Integer) Implements ICollection.CopyTo
-    For index = index To (mcolCollection.Count - 1)
-      array.SetValue(BaseItem(index), index)
+    For i As Integer = 0 To (mcolCollection.Count - 1)
+      array.SetValue(BaseItem(i), index + i)
     Next
   End Sub
 
