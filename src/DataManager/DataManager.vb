@@ -264,7 +264,7 @@ Public Class DataManager
             End If
 
             ' If splitting produced Nothing, the unsplit cached records are returned instead.
-            If ((_DataRecords Is Nothing) And (records IsNot Nothing)) Then
+            If ((_DataRecords Is Nothing) And (records IsNot Nothing)) AndAlso records(LBound(records)) IsNot Nothing Then
               _DataRecords = records
             End If
             _Error = False
