@@ -120,9 +120,12 @@ Public Class DataprocessorX
 
         ' The error path passes Nothing as the records and False as the flag. The "03" and "04"
         ' paths pass True.
-        _InsertRecordDelegate.Invoke(sa, False)
+        If _InsertRecordDelegate IsNot Nothing Then
+            _InsertRecordDelegate.Invoke(sa, False)
+        End If
         _SendDelegateDone = True
         remAccumEventHandels()
+        _IsProcessing = False
     End Sub
     Private Sub ProcessData(ByVal sender As Object, ByRef MH As TELTANORNetBase.TELTANORSocketProxy.MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As TELTANORNetBase.TELTANORSocketProxy.ServerRequestStatus)
 
@@ -248,7 +251,7 @@ Public Class DataprocessorX
                                 End If
                                 senRec(senRec.Length - 1) = SentenceRec
                             Else
-                                Exit For
+                                Exit Do
                             End If
 
                         Loop
