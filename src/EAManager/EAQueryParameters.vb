@@ -146,7 +146,7 @@ Public Class DTR
 
     Public Shared Property Jobcodecdt() As DataTable
         Get
-            Return _jobcodecdt
+            Return _jobcodecdt.Copy
         End Get
         Set(ByVal value As DataTable)
             ' The setter copies the supplied table, as the other setters do.
