@@ -274,7 +274,7 @@ Public Class EMPLOYEE_POSITION_RECORD
                 _LongBase = theString.Substring(1946, 6).Trim 'I-00020686
                 _AnnBase = theString.Substring(1952, 6).Trim 'I-00020686
                 _ContractNumber = theString.Substring(1958, 2).Trim 'I-00020686
-                _RFU = theString.Substring(1958, 48).Trim 'I-00020686 new record
+                _RFU = theString.Substring(1960, 48).Trim 'I-00020686 new record
                 ' A freshly parsed record starts clean, so only later property sets can mark it
                 ' dirty.
                 _IsDirty = False
