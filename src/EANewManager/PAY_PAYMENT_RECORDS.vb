@@ -1,5 +1,6 @@
 Imports System.Reflection
 Imports System.Text
+Imports System.Text.RegularExpressions
 Imports FenvaZo.DataManager
 
 Namespace EANewManager
@@ -149,6 +150,8 @@ Namespace EANewManager
                 Dim countGlobal As Integer = 0
                 Dim countDistrict As Integer = 0
                 Dim _county As String = ""
+                _PP02PXDATA_GLOBAL = Nothing
+                _PP02PXDATA_DISTRICT = Nothing
 
                 For ctr As Integer = 0 To _PP02PXDATA.Length - 1
                     ' Chars 5-6 of each entry are a district code, and "00" marks a global
@@ -259,27 +262,27 @@ Namespace EANewManager
 
                             sortExp.Append("PaySchedule Asc")
                         End If
+                    End If
 
-                        'Then: Rate by order specified (H/L)
-                        If rule_rate <> String.Empty Then
-                            If sortExp.Length > 0 Then sortExp.Append(", ")
+                    'Then: Rate by order specified (H/L)
+                    If rule_rate <> String.Empty Then
+                        If sortExp.Length > 0 Then sortExp.Append(", ")
 
-                            If rule_rate = "H" Then
-                                sortExp.Append("Rate Desc")
-                            Else
-                                sortExp.Append("Rate Asc")
-                            End If
+                        If rule_rate = "H" Then
+                            sortExp.Append("Rate Desc")
+                        Else
+                            sortExp.Append("Rate Asc")
                         End If
+                    End If
 
-                        'Then: PayrollBegin by order (Earliest first) Or (Latest First)
-                        If rule_speptype <> String.Empty Then
-                            If sortExp.Length > 0 Then sortExp.Append(", ")
+                    'Then: PayrollBegin by order (Earliest first) Or (Latest First)
+                    If rule_speptype <> String.Empty Then
+                        If sortExp.Length > 0 Then sortExp.Append(", ")
 
-                            If rule_speptype = "F" Then
-                                sortExp.Append("PayrollBeg Desc, PayrollEnd Desc")
-                            Else
-                                sortExp.Append("PayrollBeg Asc, PayrollEnd Asc")
-                            End If
+                        If rule_speptype = "F" Then
+                            sortExp.Append("PayrollBeg Desc, PayrollEnd Desc")
+                        Else
+                            sortExp.Append("PayrollBeg Asc, PayrollEnd Asc")
                         End If
                     End If
             End Select
@@ -352,7 +355,7 @@ Namespace EANewManager
                                 ' priority list. For example, "ABCD" at index 1 becomes "
                                 ' ~1~ABCD". The unprefixed original is kept after the token so it
                                 ' can be stripped again later.
-                                _pToken = " ~" & _pIndex.ToString & "~"
+                                _pToken = " ~" & _pIndex.ToString.PadLeft(_payType.Length.ToString.Length, "0"c) & "~"
                                 _field = _pToken & _field
                                 _bModify = True
                             End If
@@ -387,17 +390,14 @@ Namespace EANewManager
                                 Dim field As String = PayType.ToString
                                 Dim _pToken As String = String.Empty
 
-                                ' Only the tokens " ~0~" to " ~9~" are looked for and removed.
+                                ' A token of the form " ~digits~" is looked for and removed.
                                 ' Only the new record objects get the stripped value; the
                                 ' DataTable keeps the prefixed value.
-                                For i As Integer = 0 To 9
-                                    _pToken = " ~" & i.ToString & "~"
-
-                                    If field.IndexOf(_pToken) <> -1 Then
-                                        PayType = field.Replace(_pToken, String.Empty)
-                                        Exit For
-                                    End If
-                                Next
+                                Dim m As Match = Regex.Match(field, " ~\d+~")
+                                If m.Success Then
+                                    _pToken = m.Value
+                                    PayType = field.Replace(_pToken, String.Empty)
+                                End If
                             End If
 
                             PayPayment_Type.InvokeMember(_propInfo(ctr).Name, BindingFlags.SetProperty, Nothing, tmpPayment, New Object() {PayType})
@@ -462,7 +462,7 @@ Namespace EANewManager
             If Me.Count <= 0 Then Return True
 
             _IsBusy = True
-            Dim strSaveString As String = GetSaveString(theDI0SSN, theFY, " ", "    ")
+            Dim strSaveString As String = GetSaveString(theDI0SSN, theFY, writeAudit, formID)
 
             _SCB.Caching = MySocketCallBack.CACHING_MODE.NO_CACHING
             _SCB.ResetRecords()
