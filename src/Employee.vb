@@ -149,6 +149,7 @@ Partial Public Class Employee
                                     _mainForm.DisplayStatus("No perpay records found")
                                     If Not SuppressProgressForEmpData Then
                                     End If
+                                    _PerPay = New PER_PAY()
                                     ' The next wait flag is set before the current one is cleared,
                                     ' so the caller's loops never see a moment when both are False
                                     ' and skip ahead. Every branch below keeps this order.
@@ -173,6 +174,7 @@ Partial Public Class Employee
                                 _mainForm.DisplayStatus("No perpay records found")
                                 If Not SuppressProgressForEmpData Then
                                 End If
+                                _PerPay = New PER_PAY()
                                 _WaitingForPPEX = True
                                 _WaitingForPerPay = False
                                 _SearchSocket.SendCommand(New ServerCommandInfo(_SearchSocket.TaskInfo, "04", "03", "00", "N", _SearchSocket.CommandInfo.Message))
@@ -352,7 +354,7 @@ Partial Public Class Employee
             RemoveHandler _SCB.NotifyServerTimeout, AddressOf Employee.HandleTimeout
         Catch ex As Exception
         End Try
-        IsCurrent = True
+        IsCurrent = False
         Application.DoEvents()
 
         _mainForm.DisplayStatus("Records received. Starting processing..")
@@ -427,10 +429,10 @@ Partial Public Class Employee
             .DOB = _PerPay.BirthDate
             .LongBaseDate = _PerPay.LongBaseDate
             .AnnBaseDate = _PerPay.AnnBaseDate
-            Dim iTb As Integer = 0
+            Dim iTb As Integer = -1
             Dim i As Integer
             ' This finds the first immunization code containing "TB", in any case. If none
-            ' matches, iTb stays 0 and the first immunization date is used at TBExDate.
+            ' matches, iTb stays -1 and TBExDate is not set.
             For i = LBound(_PEmerData.ImmunizeCodes) To UBound(_PEmerData.ImmunizeCodes)
                 If (_PEmerData.ImmunizeCodes(i) IsNot Nothing) AndAlso UCase(_PEmerData.ImmunizeCodes(i)).Contains("TB") Then
                     iTb = i
@@ -446,7 +448,9 @@ Partial Public Class Employee
             .SEID = _PerPay.Seid
             ' ImmuDates is read with the same index as ImmunizeCodes, so the two arrays must line
             ' up.
-            .TBExDate = _PEmerData.ImmuDates(iTb)
+            If iTb >= 0 Then
+                .TBExDate = _PEmerData.ImmuDates(iTb)
+            End If
             .EVDueDate = _PerPay.EvalDueDate
             .FingerPrintDate = _PerPay.FingerprintDate
             .FingerPrintFlag = _PerPay.FingerprintFlag
@@ -505,8 +509,9 @@ Partial Public Class Employee
     End Sub
 
     Public Overrides Function Equals(ByVal obj As Object) As Boolean
-        ' Employees match by SSN alone. obj is cast to Employee, so passing another type throws.
-        If CType(obj, Employee).SSN = Me.SSN Then
+        ' Employees match by SSN alone. Nothing or another type gives False.
+        Dim other As Employee = TryCast(obj, Employee)
+        If other IsNot Nothing AndAlso other.SSN = Me.SSN Then
             Return True
         End If
     End Function
