@@ -186,7 +186,7 @@ Friend NotInheritable Class EmployeeLoader
         dispName.Append(",")
         dispName.Append(Space(1))
         dispName.Append(Trim(emp.FirstName))
-        If Trim(emp.MiddleInitial) IsNot Nothing Then
+        If Trim(emp.MiddleInitial) <> "" Then
             dispName.Append(Space(1))
             dispName.Append(Trim(emp.MiddleInitial))
         End If
@@ -295,7 +295,7 @@ Friend NotInheritable Class EmployeeLoader
 
         ' A requester that is not an IDataForm only gets the first employee back; no window
         ' changes.
-        If currentForm Is Nothing Then
+        If currentForm Is Nothing OrElse destinationEmployee Is Nothing Then
             Return destinationEmployee
         Else
             ' The destination already has a window with this header and mode, so the two windows
@@ -422,8 +422,8 @@ Friend NotInheritable Class EmployeeLoader
     End Function
 
     ''' <summary>
-    ''' Every other registered form gets emp as its object, whatever employee it showed. Keys are
-    ''' not rebuilt, so they keep the SSN they were registered with.
+    ''' Every other registered form showing an employee with emp's SSN gets emp as its object. Keys
+    ''' are not rebuilt, so they keep the SSN they were registered with.
     ''' </summary>
     Friend Shared Sub BroadcastNameChangeToOtherDataForms(ByVal callingForm As TELTANORNetBase.IDataForm, ByVal emp As Employee)
         If _DisplayedDataForms Is Nothing OrElse _DisplayedDataForms.Count <= 0 Then
@@ -431,7 +431,8 @@ Friend NotInheritable Class EmployeeLoader
         Else
             For Each kvp As KeyValuePair(Of String, TELTANORNetBase.IDataForm) In _DisplayedDataForms
                 Dim currDF As TELTANORNetBase.IDataForm = kvp.Value
-                If currDF IsNot callingForm Then
+                Dim currEmp As Employee = TryCast(currDF.CurrentDataObject, Employee)
+                If currDF IsNot callingForm AndAlso currEmp IsNot Nothing AndAlso currEmp.SSN = emp.SSN Then
                     currDF.CurrentDataObject = emp
                 End If
             Next kvp
@@ -839,6 +840,7 @@ Friend NotInheritable Class EmployeeLoader
 
     Friend Shared Sub ClearEmployeePool()
         _EmployeePool.Clear()
+        GenerateEmployeePoolArray(_EmployeePool)
     End Sub
 
     ''' <summary>
