@@ -511,20 +511,23 @@ Public Class EmployeeSearchManager
             Try
                 SerializationFolder = TELTANORPathDataQCCUser & "\Data\"
                 saveFolder = SerializationFolder & SaveName & ".sfi"
-                fs = System.IO.File.Create(saveFolder)
+                System.IO.Directory.CreateDirectory(SerializationFolder)
+                fs = System.IO.File.Create(saveFolder & ".tmp")
             Catch ex As Exception
+                Return
             End Try
 
             Try
                 BFormatter.Serialize(fs, GlobalEmployeeSearchFieldsInfo)
             Catch ex As Exception
+                Return
             Finally
-                Try
-                    System.IO.File.Encrypt(saveFolder)
-                Catch ex As Exception
-                Finally
-                    fs.Close()
-                End Try
+                fs.Close()
+            End Try
+            Try
+                If System.IO.File.Exists(saveFolder) Then System.IO.File.Replace(saveFolder & ".tmp", saveFolder, Nothing) Else System.IO.File.Move(saveFolder & ".tmp", saveFolder)
+                System.IO.File.Encrypt(saveFolder)
+            Catch ex As Exception
             End Try
         End Sub
 
@@ -536,12 +539,13 @@ Public Class EmployeeSearchManager
             Dim rVal As EmployeeSearchFieldsInfo = Nothing
             If (System.IO.File.Exists(boName)) Then
                 Try
-                    loadFilestream = New System.IO.FileStream(boName, System.IO.FileMode.Open)
+                    loadFilestream = New System.IO.FileStream(boName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
                 Catch ex As Exception
                     Return New EmployeeSearchFieldsInfo
                 End Try
 
                 Try
+                    BFormatter.Binder = New SearchSettingsBinder()
                     rVal = CType(BFormatter.Deserialize(loadFilestream), EmployeeSearchFieldsInfo)
                 Catch ex As Exception
                     rVal = Nothing
@@ -555,6 +559,22 @@ Public Class EmployeeSearchManager
             Return rVal
 
         End Function
+
+        Private NotInheritable Class SearchSettingsBinder
+            Inherits System.Runtime.Serialization.SerializationBinder
+
+            Public Overrides Function BindToType(assemblyName As String, typeName As String) As Type
+                Dim t As Type = Type.GetType(typeName & ", " & assemblyName, False)
+                Dim baseType As Type = t
+                While baseType IsNot Nothing AndAlso baseType.IsArray
+                    baseType = baseType.GetElementType()
+                End While
+                If baseType Is Nothing OrElse Not (baseType.IsPrimitive OrElse baseType Is GetType(String) OrElse baseType.DeclaringType Is GetType(EmployeeSearchManager)) Then
+                    Throw New System.Runtime.Serialization.SerializationException(typeName)
+                End If
+                Return t
+            End Function
+        End Class
 
 #End Region
 
@@ -574,8 +594,10 @@ Public Class EmployeeSearchManager
                 Dim additionalFieldsInfo As EmployeeSearchFieldsInfo = EmployeeSearchFieldsInfo.GetEmployeeSearchAdditionalFieldsInfo
 
                 With EmployeeSearchFieldsInfo.GlobalEmployeeSearchFieldsInfo
-                    .ErrorDesc = additionalFieldsInfo.ErrorDesc
-                    .ErrorOccurred = additionalFieldsInfo.ErrorOccurred
+                    If additionalFieldsInfo IsNot Nothing Then
+                        .ErrorDesc = additionalFieldsInfo.ErrorDesc
+                        .ErrorOccurred = additionalFieldsInfo.ErrorOccurred
+                    End If
                     .PermanentFieldDefs = permanentFields
                     .AdditionalFieldDefs = EmployeeSearchFieldsInfo.GlobalEmployeeSearchFieldsInfo.AdditionalFieldDefs
                 End With
@@ -592,10 +614,12 @@ Public Class EmployeeSearchManager
                         permanentFieldDef.DisplayIdx = n
                         n += 1
                     Next
-                    For Each additionalFieldDef In EmployeeSearchFieldsInfo.GlobalEmployeeSearchFieldsInfo.AdditionalFieldDefs
-                        additionalFieldDef.DisplayIdx = n
-                        n += 1
-                    Next
+                    If EmployeeSearchFieldsInfo.GlobalEmployeeSearchFieldsInfo.AdditionalFieldDefs IsNot Nothing Then
+                        For Each additionalFieldDef In EmployeeSearchFieldsInfo.GlobalEmployeeSearchFieldsInfo.AdditionalFieldDefs
+                            additionalFieldDef.DisplayIdx = n
+                            n += 1
+                        Next
+                    End If
                 End If
 
                 If Not reset Then EmployeeSearchFieldsInfo.GlobalEmployeeSearchFieldsInfo.IsDirty = False 'Mark the settings as is (sync them with what's been saved with the server).
@@ -772,6 +796,7 @@ Public Class EmployeeSearchManager
                                     ' 02 Success, do not process more
                                     '***  From the server here comes a run of packed strings each same length.
                                     '*** Parse them into a EmployeeSearchFieldsInfo object
+                                    If MH.strStatus = "01" Then Return
                                 Case "03"
 
                                     resultStr = _SCB.Records
@@ -1225,6 +1250,11 @@ InvalidResponse:
                     Next
                     clonedInfo.SavedFieldDefs = savedFieldsClone
                 End If
+
+                If EmployeeSearchRefreshSettings IsNot Nothing Then
+                    clonedInfo.EmployeeSearchRefreshSettings = New SearchRefreshSettings With {.RefreshBehavior = EmployeeSearchRefreshSettings.RefreshBehavior, .RefreshUpto = EmployeeSearchRefreshSettings.RefreshUpto}
+                End If
+                clonedInfo.RanBefore = RanBefore
 
 
             Catch ex As Exception
