@@ -513,7 +513,7 @@ Module EntryPoint
                     ' update-label checks, which apply only to a year that passed IsValidYear.
                     _GlobalYear = UserSecurityManager.USERSEC_ACAYEAR.FirstValidYear
 
-                    _GlobalYearAccess += "/View)"
+                    _GlobalYearAccess = " (" & _GlobalYear & "/View)"
 
                     _GlobalAccess = UserSecurityManager.USERSEC_ACAYEAR.UpdateAccess.View
 
@@ -1848,8 +1848,10 @@ Exiting:
         QSSGlobal.ShowProgress(ApplicationFriendlyName, "Connecting JobMenu socket 2...", 30, True, False, 0)
 
         'Here we're getting the Port and Server of QCC from ModuleList
-        Dim theQCCPort As String = QSSClass.GetServerPortFromModuleName("QSYSTEM", "JOBMENU", CmdLineDictionary("PORT"))
-        ' CmdLineDictionary must already hold PORT at this point. The command-line port and
+        Dim theCmdLinePort As String = QSSGlobal.GetQSSStringRes("PORT")
+        If CmdLineDictionary.ContainsKey("PORT") Then theCmdLinePort = CmdLineDictionary("PORT")
+        Dim theQCCPort As String = QSSClass.GetServerPortFromModuleName("QSYSTEM", "JOBMENU", theCmdLinePort)
+        ' Without a PORT in CmdLineDictionary the default port resource is used. The port and
         ' QSSClass.Server are passed as the third arguments to these lookups.
         Dim theQCCServer As String = QSSClass.GetServerIPFromModuleName("QSYSTEM", "JOBMENU", QSSClass.Server)
         'Here we setup the TaskInfo for QCC which can be a combination of App, Module and Task
