@@ -224,6 +224,7 @@ Partial Public NotInheritable Class GlobalServerCalls
             ' set before any batch is sent.
             _holdCoveredUploadData = holdData
             Dim thereWasAnErr As Boolean = False
+            Dim anyBatchFailed As Boolean = False
             ' First Clear out all the error messages.
             For Each row As DataRow In holdData.RetDetailTable.Rows
                 Try
@@ -284,6 +285,7 @@ Partial Public NotInheritable Class GlobalServerCalls
                 If recCounter = 40 Then
                     Mid(theData, 1, 2) = "40"
                     thereWasAnErr = UpdateCoveredUpdateData(theData)
+                    If Not thereWasAnErr Then anyBatchFailed = True
                     recCounter = 0
                     theData = Space(23)
                     If holdData.UpdateMode = CoveredUploadData.UploadMode.Change Then
@@ -299,15 +301,19 @@ Partial Public NotInheritable Class GlobalServerCalls
             If recCounter <> 0 Then
                 Mid(theData, 1, 2) = recCounter.ToString.PadLeft(2, "0"c)
                 thereWasAnErr = UpdateCoveredUpdateData(theData)
+                If Not thereWasAnErr Then anyBatchFailed = True
             End If
 
             holdData = _holdCoveredUploadData
-            ' This returns the value from the last batch sent. The per-employee messages from
+            ' This returns False if any batch sent failed. The per-employee messages from
             ' every batch are already in RetDetailTable.
-            Return thereWasAnErr
+            Return thereWasAnErr And Not anyBatchFailed
 
         Catch ex As Exception
-
+            If holdData IsNot Nothing Then
+                holdData.DBError = ex.Message
+            End If
+            Return False
         End Try
 
     End Function
@@ -514,6 +520,7 @@ Partial Public NotInheritable Class GlobalServerCalls
                                 _holdThe1095CData.RecordData.FromString(Mid(strInfo, CurPos, RecSize))
                             Catch ex As Exception
                             End Try
+                            CurPos = CurPos + RecSize
                         Next i
                     End If
                 Case "03"
@@ -576,7 +583,7 @@ Partial Public NotInheritable Class GlobalServerCalls
         End Try
 
         If _hadDBError Then
-            _holdThe1095CData.DBError = _holdDBError
+            holdData.DBError = _holdDBError
         End If
 
         Return Not _hadDBError
