@@ -371,7 +371,7 @@ Partial Public NotInheritable Class GlobalServerCalls
         End Try
 
         If _hadDBError Then
-            _holdThe1095ALEData.DBError = _holdDBError
+            holdData.DBError = _holdDBError
             Return False
 
         Else
