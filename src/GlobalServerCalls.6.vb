@@ -640,14 +640,13 @@ Partial Public NotInheritable Class GlobalServerCalls
                         ' Each array must have twelve entries. A shorter one throws here, and the
                         ' catch then leaves the new employee without a row.
                         For m = 0 To 11
-                            ' Unlike the narrow form, this test depends on m, and it exits the
-                            ' loop instead of skipping the month. In Ignore mode the first
-                            ' all-blank month ends the loop, so filled months after it on the same
-                            ' line are not applied.
+                            ' Unlike the narrow form, this test depends on m, and it skips only
+                            ' that month. In Ignore mode an all-blank month is left untouched,
+                            ' and filled months after it on the same line are still applied.
                             If holdLine.Data14(m).Trim = "" AndAlso holdLine.Data15(m).Trim = "" AndAlso holdLine.BenFTE(m).Trim = "" _
                                AndAlso holdLine.Data16(m).Trim = "" AndAlso holdLine.Data17(m).Trim = "" _
                                AndAlso BlankLines = BlankMeaning.Ignore Then
-                                Exit For
+                                Continue For
                             End If
                             ' Index 0 is January, so GetMonthName gets 1 to 12, the same numbering
                             ' the narrow form passes.
@@ -684,7 +683,7 @@ Partial Public NotInheritable Class GlobalServerCalls
                         If holdLine.Data14(m).Trim = "" AndAlso holdLine.Data15(m).Trim = "" AndAlso holdLine.BenFTE(m).Trim = "" _
                                       AndAlso holdLine.Data16(m).Trim = "" AndAlso holdLine.Data17(m).Trim = "" _
                                       AndAlso BlankLines = BlankMeaning.Ignore Then
-                            Exit For
+                            Continue For
                         End If
                         Dim sMonthName As String = GetMonthName(m + 1)
                         dr(0)(sMonthName & "UpdateFlag") = " "
