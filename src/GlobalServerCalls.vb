@@ -112,7 +112,7 @@ Partial Public NotInheritable Class GlobalServerCalls
     End Try
 
     ' The cache key is stored before the request is sent. A later call with the same key returns
-    ' whatever this request leaves in _SalSchedule, including Nothing.
+    ' whatever this request leaves in _SalSchedule, unless that is Nothing.
     _SalScheduleDist = District
     _SalScheduleYear = Year
     _SalScheduleMode = Mode
@@ -129,6 +129,10 @@ Partial Public NotInheritable Class GlobalServerCalls
     Do While _IsProcessing = True
       System.Windows.Forms.Application.DoEvents()
     Loop
+
+    If _SalSchedule Is Nothing Then
+      _SalScheduleDist = Nothing
+    End If
 
     GetAllSalarySchedules = _SalSchedule
   End Function ' GetAllSalarySchedules
@@ -285,7 +289,7 @@ Partial Public NotInheritable Class GlobalServerCalls
           _GetM_RCA_PSEUDOCODEResultErrorMsg = strInfo
       End Select
     Catch ee As Exception
-
+      _GetM_RCA_PSEUDOCODEResultErrorMsg = ee.Message
     Finally
       _IsProcessing = False
     End Try
@@ -386,7 +390,7 @@ Partial Public NotInheritable Class GlobalServerCalls
   '' Function: HandleTimeout()
   ''
   '' Summary: This function is a general purpose function with the sole purpose of resetting _IsProcessing
-  ''          to False following a server timeout.
+  ''          and _IsSearching to False following a server timeout.
   ''
   ''----------------------------------------------------------------------------------------------------------------
   Private Shared Sub HandleTimeout(sender As Object)
@@ -448,12 +452,18 @@ Partial Public NotInheritable Class GlobalServerCalls
 
     End Try
     Try
+      RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessGetEIDCodeTable
+    Catch ex As Exception
+
+    End Try
+    Try
       RemoveHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
     Catch ex As Exception
 
     End Try
-    ' Clearing this ends whichever wait loop is running.
+    ' Clearing these ends whichever wait loop is running.
     _IsProcessing = False
+    _IsSearching = False
 
   End Sub
 
@@ -502,6 +512,7 @@ Partial Public NotInheritable Class GlobalServerCalls
     Dim bResult As Boolean
     Dim strUpdate As String
     Dim recCount As Integer
+    Dim bBatchFailed As Boolean = False
 
     ' Any exception makes this return False, the default value.
     Try
@@ -549,9 +560,10 @@ Partial Public NotInheritable Class GlobalServerCalls
         ' Records are sent in batches of fifteen, and the header is rebuilt for each batch.
         If recCount = 15 Then
           Mid(strUpdate, 1, 2) = "15"
-          ' Only the result of the last batch sent is returned. With no rows nothing is sent, and
+          ' A failure in any batch sent makes the result False. With no rows nothing is sent, and
           ' the result is False.
           bResult = UpdateRetUpdateData(strUpdate)
+          If Not bResult Then bBatchFailed = True
           recCount = 0
           strUpdate = Space(23)
           If holdData.UpdateMode = RetUploadData.UploadMode.Change Then
@@ -567,13 +579,16 @@ Partial Public NotInheritable Class GlobalServerCalls
       If recCount <> 0 Then
         Mid(strUpdate, 1, 2) = recCount.ToString.PadLeft(2, "0"c)
         bResult = UpdateRetUpdateData(strUpdate)
+        If Not bResult Then bBatchFailed = True
       End If
 
       ' The caller receives whatever _holdRetUploadData holds after the sends.
       holdData = _holdRetUploadData
-      UpdateUploadData = bResult
+      UpdateUploadData = bResult And Not bBatchFailed
     Catch ex As Exception
-
+      If holdData IsNot Nothing Then
+        holdData.DBError = ex.Message
+      End If
     End Try
   End Function ' UpdateUploadData
 
