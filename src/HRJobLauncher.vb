@@ -179,6 +179,7 @@ Public Class HRJobLauncher
          RemoveHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
       Catch ex As Exception
       End Try
+      _ErrorDescription = "Request timed out.  No reply from server."
       _IsSubmitting = False
       _IsProcessing = False
    End Sub
