@@ -93,7 +93,7 @@ Public Class HotkeyManager
          End If
 
          Try
-            File = IO.File.Create(_SerializationFolder & theHKM._ParentForm.Name & ".hkm")
+            File = IO.File.Create(_SerializationFolder & theHKM._ParentForm.Name & ".hkm.tmp")
 
          Catch ex As Exception
             Return False
@@ -105,6 +105,13 @@ Public Class HotkeyManager
             Return False
          Finally
             File.Close()
+         End Try
+
+         Try
+            Dim theFileName As String = _SerializationFolder & theHKM._ParentForm.Name & ".hkm"
+            If IO.File.Exists(theFileName) Then IO.File.Replace(theFileName & ".tmp", theFileName, Nothing) Else IO.File.Move(theFileName & ".tmp", theFileName)
+         Catch ex As Exception
+            Return False
          End Try
 
          Return True
@@ -119,7 +126,7 @@ Public Class HotkeyManager
 
       If System.IO.File.Exists(theFileName) Then
          Try
-            theFILE = New FileStream(theFileName, FileMode.Open)
+            theFILE = New FileStream(theFileName, FileMode.Open, FileAccess.Read, FileShare.Read)
          Catch ex As Exception
             Return Nothing
          End Try
@@ -175,6 +182,9 @@ Public Class HotkeyManager
       Next
 
       If _HotKeyToolStripItem Is Nothing Then
+         If _theMenuStrip Is Nothing Then
+            Return False
+         End If
          With _theMenuStrip
             _HotKeyToolStripItem = .Items.Add("Hot Keys")
          End With
@@ -211,6 +221,8 @@ Public Class HotkeyManager
       If theForm IsNot Nothing Then
          theForm.Activate()
       End If
+
+      Return True
    End Function
 
    Public Sub ResetHotKeys()
