@@ -206,7 +206,9 @@ Friend Class MessageBoxCustom
         End If
         ' The label's right margin is 30 px from the form's outer width, matching the button row.
         Label1.Width = Me.Width - Label1.Left - 30
-        sz = Label1.CreateGraphics.MeasureString(Label1.Text, Label1.Font).ToSize
+        Using g As Graphics = Label1.CreateGraphics
+            sz = g.MeasureString(Label1.Text, Label1.Font).ToSize
+        End Using
         Dim h As Integer = sz.Height
         tmp = sz.Width + Label1.Padding.Horizontal
         If tmp > Label1.Width Then
