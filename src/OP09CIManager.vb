@@ -881,5 +881,6 @@ Public Class OP09CIManager
         RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessGetACA1095C_CI_TABLEInfo
         RemoveHandler EntryPoint._SCB.NotifyReceiveComplete, AddressOf ProcessAddChangeDeleteACA1095C_CI_TABLE
         RemoveHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
+        GlobalServerCalls._IsProcessing = False
     End Sub
 End Class
