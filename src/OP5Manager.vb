@@ -986,6 +986,7 @@ Public Class OP5Manager
         RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessGetACABenTableDetail
         RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessAddChangeDeleteACABenTable
         RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
+        GlobalServerCalls._IsProcessing = False
     End Sub
 
 #End Region
