@@ -104,7 +104,7 @@ Public Class RecentlyViewedEmployeesManager
         Dim eArray() As Employee = Me._RecentlyViewedEmployees.ToArray
         If eArray Is Nothing Then Return
         For i As Integer = 0 To eArray.Length - 1
-            If eArray(i) Is theEmp Then
+            If eArray(i).DI0SSNKey = theEmp.DI0SSNKey Then
                 With eArray(i)
                     .FirstName = theEmp.FirstName
                     .MiddleName = theEmp.MiddleName
@@ -285,7 +285,7 @@ Public Class RecentlyViewedEmployeesManager
         Dim fs As FileStream = Nothing
         Try
             fullPath = SerializationFolder + _SaveName + ".rve"
-            fs = File.Create(fullPath)
+            fs = File.Create(fullPath + ".tmp")
         Catch ex As Exception
             Return False
         End Try
@@ -294,12 +294,16 @@ Public Class RecentlyViewedEmployeesManager
         Catch ex As Exception
             Return (False)
         Finally
-            Try
-                File.Encrypt(fullPath)
-            Catch ex As Exception
-            Finally
-                fs.Close()
-            End Try
+            fs.Close()
+        End Try
+        Try
+            If File.Exists(fullPath) Then File.Replace(fullPath + ".tmp", fullPath, Nothing) Else File.Move(fullPath + ".tmp", fullPath)
+        Catch ex As Exception
+            Return (False)
+        End Try
+        Try
+            File.Encrypt(fullPath)
+        Catch ex As Exception
         End Try
         Return (True)
     End Function
@@ -310,7 +314,7 @@ Public Class RecentlyViewedEmployeesManager
         Dim retValue As RecentlyViewedEmployeesManager = Nothing
         If File.Exists(fullPath) Then
             Try
-                fs = New FileStream(fullPath, FileMode.Open)
+                fs = New FileStream(fullPath, FileMode.Open, FileAccess.Read, FileShare.Read)
             Catch ex As Exception
                 Return New RecentlyViewedEmployeesManager
             End Try
