@@ -58,7 +58,9 @@ Public Class ReportRequest
         ' at 1+4+1=6, giving "Sales". If ModID is Nothing or too short the exception is swallowed
         ' and RepName stays Nothing.
         Try
-            req.RepName = Trim(req.ModID.Substring(req.ModID.IndexOf("QACA") + "QACA".Length + 1))
+            If req.ModID.IndexOf("QACA") >= 0 Then
+                req.RepName = Trim(req.ModID.Substring(req.ModID.IndexOf("QACA") + "QACA".Length + 1))
+            End If
         Catch ex As Exception
         End Try
         Return req
@@ -206,11 +208,15 @@ Public Class ReportRequest
     ''' Requests are equal when RepName matches; no other field takes part.
     ''' </summary>
     Public Overloads Function Equals(ByVal other As ReportRequest) As Boolean Implements IEquatable(Of ReportRequest).Equals
-        Return RepName = other.RepName
+        Return other IsNot Nothing AndAlso RepName = other.RepName
+    End Function
+
+    Public Overrides Function GetHashCode() As Integer
+        Return If(RepName, String.Empty).GetHashCode()
     End Function
 
     Public Shared Operator =(ByVal a As ReportRequest, ByVal b As ReportRequest) As Boolean
-        Return a.Equals(b)
+        Return If(a Is Nothing, b Is Nothing, a.Equals(b))
     End Operator
 
     Public Shared Operator <>(ByVal a As ReportRequest, ByVal b As ReportRequest) As Boolean
