@@ -145,10 +145,10 @@ Public Class SerializedObjectSaver
             Case "02"         'progress
                 ' The block length is record count times record size from the header: strNum_Recs
                 ' "0002" and strRec_Size "0100" take the first 200 characters of strInfo. A block
-                ' whose text is shorter than that is skipped by the empty Catch.
+                ' whose text is shorter than that is taken whole.
                 Dim strFileSize As Integer = CType(MH.strNum_Recs, Integer) * CType(MH.strRec_Size, Integer)
                 Try
-                    _returnString += strInfo.Substring(0, strFileSize)
+                    _returnString += strInfo.Substring(0, Math.Min(strFileSize, strInfo.Length))
                 Catch ex As Exception
                 End Try
             Case "03"         'complete
@@ -287,15 +287,26 @@ Public Class SerializedObjectSaver
 
             _IsSearching = True
             theValue = ""
+            RemoveHandler EntryPoint._SCB.NotifyProcessCommand, AddressOf ProcessCommand
+            AddHandler EntryPoint._SCB.NotifyProcessCommand, AddressOf ProcessCommand
+            RemoveHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
+            AddHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
             _searchSocketProxy.SendCommand(New TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures.ServerCommandInfo(_searchSocketProxy.TaskInfo, "08", "02", "03", "Y", theValue) With {.RecordSize = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(theValue.Length.ToString, 4, "0"c, False)})
 
             'up till processing command is received
-
+            Dim StartDT As DateTime = Now
+            Dim TS As TimeSpan = Now - StartDT
             Do While _IsSearching
                 System.Windows.Forms.Application.DoEvents()
-
+                TS = Now - StartDT
+                If TS.TotalSeconds >= 5 Then
+                    _IsSearching = False
+                    _IsProcessing = False
+                End If
             Loop
+            RemoveHandler EntryPoint._SCB.NotifyProcessCommand, AddressOf ProcessCommand
+            RemoveHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
         End If
     End Sub
 
