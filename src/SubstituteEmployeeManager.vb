@@ -755,7 +755,7 @@ Public Class SubstituteEmployeeManager
 
         Public ReadOnly Property Isvalid() As Boolean
             Get
-                Return (Not String.IsNullOrEmpty(DistNo))
+                Return (Not String.IsNullOrEmpty(Trim(DistNo)))
             End Get
         End Property
 
@@ -1145,6 +1145,7 @@ Public Class SubstituteEmployeeManager
         End Try
 
         _mainForm.DisplayStatus("Server timed out")
+        IsProcessing = False
     End Sub
 
     ''' <summary>
