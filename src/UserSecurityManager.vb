@@ -191,7 +191,7 @@ Partial Friend NotInheritable Class UserSecurityManager
             ' The record is trimmed first, so the 50-character padding from Initialize does not by
             ' itself reach this branch. Shorter content is used in full, one code per character.
             If theString.Length >= BUFFERSIZE Then
-                _validCodes = modGlobal.SplitStringIntoFixedSizeStringArray(theString.Substring(0, 10), 1)
+                _validCodes = modGlobal.SplitStringIntoFixedSizeStringArray(theString.Substring(0, BUFFERSIZE), 1)
             Else
                 _validCodes = modGlobal.SplitStringIntoFixedSizeStringArray(theString, 1)
             End If
@@ -230,7 +230,7 @@ Partial Friend NotInheritable Class UserSecurityManager
             theString = Trim(theString)
             If theString.Length = 0 Then Exit Sub
             If theString.Length >= BUFFERSIZE Then
-                _validCodes = modGlobal.SplitStringIntoFixedSizeStringArray(theString.Substring(0, 10), 1)
+                _validCodes = modGlobal.SplitStringIntoFixedSizeStringArray(theString.Substring(0, BUFFERSIZE), 1)
             Else
                 _validCodes = modGlobal.SplitStringIntoFixedSizeStringArray(theString, 1)
             End If
@@ -264,7 +264,7 @@ Partial Friend NotInheritable Class UserSecurityManager
             theString = Trim(theString)
             If theString.Length = 0 Then Exit Sub
             If theString.Length >= BUFFERSIZE Then
-                _validCodes = modGlobal.SplitStringIntoFixedSizeStringArray(theString.Substring(0, 10), 1)
+                _validCodes = modGlobal.SplitStringIntoFixedSizeStringArray(theString.Substring(0, BUFFERSIZE), 1)
             Else
                 _validCodes = modGlobal.SplitStringIntoFixedSizeStringArray(theString, 1)
             End If
@@ -450,7 +450,7 @@ Partial Friend NotInheritable Class UserSecurityManager
                 ' Any exception from a short slot is swallowed, leaving the fields not yet read as
                 ' Nothing.
                 PhoneTypeCode = theString.Substring(0, 1)
-                PhoneTypeDescription = theString.Substring(2, 9)
+                PhoneTypeDescription = theString.Substring(2)
             Catch ex As Exception
             End Try
         End Sub
@@ -550,7 +550,7 @@ Partial Friend NotInheritable Class UserSecurityManager
 
             Try
                 PhoneTypeCode = theString.Substring(0, 1)
-                PhoneTypeDescription = theString.Substring(2, 9)
+                PhoneTypeDescription = theString.Substring(2)
             Catch ex As Exception
             End Try
         End Sub
@@ -721,7 +721,7 @@ Partial Friend NotInheritable Class UserSecurityManager
                 recIdx += 1
             Next
 
-            ' Every applicable field gets an entry. A field with no district rule gets a default
+            ' Every applicable field gets an entry. A field with no matching rule gets a default
             ' record whose AllowAll is True.
             For Each strg As String In ApplicableFields
                 Dim resultRec As New USERSEC_MAFO_DI_NO_REC
@@ -738,14 +738,14 @@ Partial Friend NotInheritable Class UserSecurityManager
                             End If
                         End If
                     Next
-                ElseIf DINNArray IsNot Nothing And DINOArray IsNot Nothing Then
-                    For Idx As Integer = 0 To UBound(DINOArray)
+                ElseIf DINNArray IsNot Nothing Then
+                    For Idx As Integer = 0 To UBound(DINNArray)
                         If Not String.IsNullOrEmpty(resultRec.FieldName) Then
                             Exit For
                         End If
-                        If Not String.IsNullOrEmpty(DINOArray(Idx).FieldName) Then
-                            If DINOArray(Idx).FieldName.Contains(strg) Then
-                                resultRec = DINOArray(Idx)
+                        If Not String.IsNullOrEmpty(DINNArray(Idx).FieldName) Then
+                            If DINNArray(Idx).FieldName.Contains(strg) Then
+                                resultRec = DINNArray(Idx)
                                 Exit For
                             End If
                         End If
