@@ -1351,7 +1351,7 @@ continuechecking:
                                     r_val.TaxCCMSTable = tcmsEntries
                                     _GetTaxCCMaritalStatusTableResult = r_val
                                 Case ("04")
-                                    RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessGetDefPayBalance
+                                    RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessGetTaxCCMaritalStatusTable
                                     RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
                             End Select
                             ' As in the other handlers, any status for command 11/11 ends the
@@ -1404,7 +1404,7 @@ continuechecking:
         Else
             '/// For W4s, the validcodes always come back based on Pay schedule -- PSO or PSOP.
             Dim errString As String = Join(validCodes, ", ")
-            errString = errString.Substring(0, errString.Length - 2)
+            errString = errString.TrimEnd(","c, " "c)
             opErrStr = "The valid DPOP codes are " & errString
             Return False
         End If
@@ -2105,7 +2105,7 @@ continuechecking:
                     theFY = (CInt(theFY) - 1).ToString.Substring(2)
                     dpbParms = New DEF_PAY_BAL_REQUEST_BUFFER(theDI0SSN, theFY, theDefPayBalFlag)
                     retVal.DefPayBal = GetDefPayBalance(SearchSocket, dpbParms, Nothing)
-                    retVal.DefPayBal = "0.00"
+                    If retVal.DefPayBal Is Nothing Then retVal.DefPayBal = "0.00"
                 End If
             End If
             ' Both codes are fitted to the 2-character fields of the SMF request.
@@ -2188,13 +2188,14 @@ continuechecking:
     Private Shared _GetW4RecordErrInfo As String
 
     ''' <summary>
-    ''' This clears only _IsSearching, so it ends the waiting loops of the search requests. Each
-    ''' result keeps the value it was given before the send.
+    ''' This clears _IsSearching and _IsProcessing, so it ends the waiting loops of the search and
+    ''' save requests. Each result keeps the value it was given before the send.
     ''' </summary>
     Private Shared Sub HandleTimeout(ByVal sender As Object)
         Try : RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout : Catch ex As Exception : End Try
         _GetW4RecordErrInfo = "Server timed out"
         _IsSearching = False
+        _IsProcessing = False
     End Sub
 #End Region
 
