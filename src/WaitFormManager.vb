@@ -4,13 +4,15 @@ Public Class WaitFormManager
     Private Shared WithEvents BW As New BackgroundWorker
     Private Shared T As Thread
     Private Shared _waitForm As New frmWait
+    Private Shared _showPending As Boolean
     Friend Shared Sub ShowWaitForm(theMessage As String)
 
         frmWait.WaitMessage = theMessage
 
         ' No DoWork handler is attached, so the worker finishes at once and RunWorkerCompleted
-        ' shows the form. A second call before that completes throws InvalidOperationException.
-        BW.RunWorkerAsync()
+        ' shows the form. A second call before that completes only updates the message.
+        _showPending = True
+        If Not BW.IsBusy Then BW.RunWorkerAsync()
 
 
     End Sub
@@ -18,6 +20,7 @@ Public Class WaitFormManager
     Friend Shared Sub CloseWaitForm()
 
         ' Hides rather than closes, so the one shared form instance can be shown again.
+        _showPending = False
         _waitForm.Hide()
 
     End Sub
@@ -27,7 +30,7 @@ Public Class WaitFormManager
     End Sub
 
     Private Shared Sub BW_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BW.RunWorkerCompleted
-        ShowtheForm()
+        If _showPending Then ShowtheForm()
 
 
     End Sub
