@@ -150,7 +150,7 @@ Partial Public Class frmEmployeeAdvancedSearch
         ElseIf tscmbSavedSearches.Items.Count = 11 Then
             _SavedSearchesNamesArray(0) = newSearchName
             _SavedSearchesValuesArray(0) = _SearchSpec
-            tscmbSavedSearches.Items(0) = newSearchName
+            tscmbSavedSearches.Items(1) = newSearchName
         Else
             ' With 4 items the new search goes to slot 3 and becomes item 4, keeping the offset of
             ' one.
