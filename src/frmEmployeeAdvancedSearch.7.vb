@@ -28,8 +28,8 @@ Partial Public Class frmEmployeeAdvancedSearch
     ''' </summary>
     Private Function ValidateData() As Boolean
 
-        If dtpHireDateStart.DateOnScreen = ZERO_DATE AndAlso dtpHireDateEnd.DateOnScreen = ZERO_DATE Then
-            If dtpHireDateStart.DateOnScreen < dtpHireDateEnd.DateOnScreen Then
+        If dtpHireDateStart.DateOnScreen <> ZERO_DATE AndAlso dtpHireDateEnd.DateOnScreen <> ZERO_DATE Then
+            If dtpHireDateStart.DateOnScreen > dtpHireDateEnd.DateOnScreen Then
                 MsgBox("HireDateStart should be greater than HireDateEnd", MsgBoxStyle.Critical)
                 ' Focus is wrapped in Try with an empty Catch, so a control that cannot take
                 ' focus still lets the method return False instead of raising.
@@ -43,8 +43,8 @@ Partial Public Class frmEmployeeAdvancedSearch
 
         End If
 
-        If dtpOriginalHireDateStart.DateOnScreen = ZERO_DATE AndAlso dtpOriginalHireDateEnd.DateOnScreen = ZERO_DATE Then
-            If dtpOriginalHireDateStart.DateOnScreen < dtpOriginalHireDateEnd.DateOnScreen Then
+        If dtpOriginalHireDateStart.DateOnScreen <> ZERO_DATE AndAlso dtpOriginalHireDateEnd.DateOnScreen <> ZERO_DATE Then
+            If dtpOriginalHireDateStart.DateOnScreen > dtpOriginalHireDateEnd.DateOnScreen Then
                 MsgBox("Original HireDateStart should be greater than Original HireDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpOriginalHireDateStart.Focus()
@@ -56,8 +56,8 @@ Partial Public Class frmEmployeeAdvancedSearch
 
         End If
 
-        If dtpRehireDateStart.DateOnScreen = ZERO_DATE AndAlso dtpRehireDateEnd.DateOnScreen = ZERO_DATE Then
-            If dtpRehireDateStart.DateOnScreen < dtpRehireDateEnd.DateOnScreen Then
+        If dtpRehireDateStart.DateOnScreen <> ZERO_DATE AndAlso dtpRehireDateEnd.DateOnScreen <> ZERO_DATE Then
+            If dtpRehireDateStart.DateOnScreen > dtpRehireDateEnd.DateOnScreen Then
                 MsgBox("RehireDateStart should be greater than RehireDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpRehireDateStart.Focus()
@@ -69,8 +69,8 @@ Partial Public Class frmEmployeeAdvancedSearch
 
         End If
 
-        If dtpTerminationDateStart.DateOnScreen = ZERO_DATE AndAlso dtpTerminationDateEnd.DateOnScreen = ZERO_DATE Then
-            If dtpTerminationDateStart.DateOnScreen < dtpTerminationDateEnd.DateOnScreen Then
+        If dtpTerminationDateStart.DateOnScreen <> ZERO_DATE AndAlso dtpTerminationDateEnd.DateOnScreen <> ZERO_DATE Then
+            If dtpTerminationDateStart.DateOnScreen > dtpTerminationDateEnd.DateOnScreen Then
                 MsgBox("TerminationDateStart should be greater than TerminationDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpTerminationDateStart.Focus()
@@ -82,8 +82,8 @@ Partial Public Class frmEmployeeAdvancedSearch
 
         End If
 
-        If dtpTBExpirationDateStart.DateOnScreen = ZERO_DATE AndAlso dtpTBExpirationDateEnd.DateOnScreen = ZERO_DATE Then
-            If dtpTBExpirationDateStart.DateOnScreen < dtpTBExpirationDateEnd.DateOnScreen Then
+        If dtpTBExpirationDateStart.DateOnScreen <> ZERO_DATE AndAlso dtpTBExpirationDateEnd.DateOnScreen <> ZERO_DATE Then
+            If dtpTBExpirationDateStart.DateOnScreen > dtpTBExpirationDateEnd.DateOnScreen Then
                 MsgBox("TBExpirationDateStart should be greater than TBExpirationDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpTBExpirationDateStart.Focus()
@@ -95,8 +95,8 @@ Partial Public Class frmEmployeeAdvancedSearch
 
         End If
 
-        If dtpFingerprintDateStart.DateOnScreen = ZERO_DATE AndAlso dtpFingerprintDateEnd.DateOnScreen = ZERO_DATE Then
-            If dtpFingerprintDateStart.DateOnScreen < dtpFingerprintDateEnd.DateOnScreen Then
+        If dtpFingerprintDateStart.DateOnScreen <> ZERO_DATE AndAlso dtpFingerprintDateEnd.DateOnScreen <> ZERO_DATE Then
+            If dtpFingerprintDateStart.DateOnScreen > dtpFingerprintDateEnd.DateOnScreen Then
                 MsgBox("FingerprintDateStart should be greater than FingerprintDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpFingerprintDateStart.Focus()
@@ -108,8 +108,8 @@ Partial Public Class frmEmployeeAdvancedSearch
 
         End If
 
-        If dtpEvaluationDueDateStart.DateOnScreen = ZERO_DATE AndAlso dtpEvaluationDueDateEnd.DateOnScreen = ZERO_DATE Then
-            If dtpEvaluationDueDateStart.DateOnScreen < dtpEvaluationDueDateEnd.DateOnScreen Then
+        If dtpEvaluationDueDateStart.DateOnScreen <> ZERO_DATE AndAlso dtpEvaluationDueDateEnd.DateOnScreen <> ZERO_DATE Then
+            If dtpEvaluationDueDateStart.DateOnScreen > dtpEvaluationDueDateEnd.DateOnScreen Then
                 MsgBox("EvaluationDueDateStart should be greater than EvaluationDueDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpEvaluationDueDateStart.Focus()
@@ -121,8 +121,8 @@ Partial Public Class frmEmployeeAdvancedSearch
 
         End If
 
-        If dtpLastCheckDateStart.DateOnScreen = ZERO_DATE AndAlso dtpLastCheckDateEnd.DateOnScreen = ZERO_DATE Then
-            If dtpLastCheckDateStart.DateOnScreen < dtpLastCheckDateEnd.DateOnScreen Then
+        If dtpLastCheckDateStart.DateOnScreen <> ZERO_DATE AndAlso dtpLastCheckDateEnd.DateOnScreen <> ZERO_DATE Then
+            If dtpLastCheckDateStart.DateOnScreen > dtpLastCheckDateEnd.DateOnScreen Then
                 MsgBox("LastCheckDateStart should be greater than LastCheckDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpLastCheckDateStart.Focus()
@@ -134,8 +134,8 @@ Partial Public Class frmEmployeeAdvancedSearch
 
         End If
 
-        If dtpSeniorityDateStart.DateOnScreen = ZERO_DATE AndAlso dtpSeniorityDateEnd.DateOnScreen = ZERO_DATE Then
-            If dtpSeniorityDateStart.DateOnScreen < dtpSeniorityDateEnd.DateOnScreen Then
+        If dtpSeniorityDateStart.DateOnScreen <> ZERO_DATE AndAlso dtpSeniorityDateEnd.DateOnScreen <> ZERO_DATE Then
+            If dtpSeniorityDateStart.DateOnScreen > dtpSeniorityDateEnd.DateOnScreen Then
                 MsgBox("SeniorityDateStart should be greater than SeniorityDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpSeniorityDateStart.Focus()
@@ -147,8 +147,8 @@ Partial Public Class frmEmployeeAdvancedSearch
 
         End If
 
-        If dtpPSeniorityDateStart.DateOnScreen = ZERO_DATE AndAlso dtpPSeniorityDateEnd.DateOnScreen = ZERO_DATE Then
-            If dtpPSeniorityDateStart.DateOnScreen < dtpPSeniorityDateEnd.DateOnScreen Then
+        If dtpPSeniorityDateStart.DateOnScreen <> ZERO_DATE AndAlso dtpPSeniorityDateEnd.DateOnScreen <> ZERO_DATE Then
+            If dtpPSeniorityDateStart.DateOnScreen > dtpPSeniorityDateEnd.DateOnScreen Then
                 MsgBox("PSeniorityDateStart should be greater than PSeniorityDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpPSeniorityDateStart.Focus()
@@ -160,8 +160,8 @@ Partial Public Class frmEmployeeAdvancedSearch
 
         End If
 
-        If dtpMiscDateStart.DateOnScreen = ZERO_DATE AndAlso dtpMiscDateEnd.DateOnScreen = ZERO_DATE Then
-            If dtpMiscDateStart.DateOnScreen < dtpMiscDateEnd.DateOnScreen Then
+        If dtpMiscDateStart.DateOnScreen <> ZERO_DATE AndAlso dtpMiscDateEnd.DateOnScreen <> ZERO_DATE Then
+            If dtpMiscDateStart.DateOnScreen > dtpMiscDateEnd.DateOnScreen Then
                 MsgBox("MiscDateStart should be greater than MiscDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpMiscDateStart.Focus()
@@ -173,8 +173,8 @@ Partial Public Class frmEmployeeAdvancedSearch
 
         End If
 
-        If dtpBirthDateStart.DateOnScreen = ZERO_DATE AndAlso dtpBirthDateEnd.DateOnScreen = ZERO_DATE Then
-            If dtpBirthDateStart.DateOnScreen < dtpBirthDateEnd.DateOnScreen Then
+        If dtpBirthDateStart.DateOnScreen <> ZERO_DATE AndAlso dtpBirthDateEnd.DateOnScreen <> ZERO_DATE Then
+            If dtpBirthDateStart.DateOnScreen > dtpBirthDateEnd.DateOnScreen Then
                 MsgBox("BirthDateStart should be greater than BirthDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpBirthDateStart.Focus()
@@ -186,8 +186,8 @@ Partial Public Class frmEmployeeAdvancedSearch
 
         End If
 
-        If dtpLongBaseDateStart.DateOnScreen = ZERO_DATE AndAlso dtpLongBaseDateEnd.DateOnScreen = ZERO_DATE Then
-            If dtpLongBaseDateStart.DateOnScreen < dtpLongBaseDateEnd.DateOnScreen Then
+        If dtpLongBaseDateStart.DateOnScreen <> ZERO_DATE AndAlso dtpLongBaseDateEnd.DateOnScreen <> ZERO_DATE Then
+            If dtpLongBaseDateStart.DateOnScreen > dtpLongBaseDateEnd.DateOnScreen Then
                 MsgBox("LongBaseDateStart should be greater than LongBaseDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpLongBaseDateStart.Focus()
@@ -199,8 +199,8 @@ Partial Public Class frmEmployeeAdvancedSearch
 
         End If
 
-        If dtpAnnBaseDateStart.DateOnScreen = ZERO_DATE AndAlso dtpAnnBaseDateEnd.DateOnScreen = ZERO_DATE Then
-            If dtpAnnBaseDateStart.DateOnScreen < dtpAnnBaseDateEnd.DateOnScreen Then
+        If dtpAnnBaseDateStart.DateOnScreen <> ZERO_DATE AndAlso dtpAnnBaseDateEnd.DateOnScreen <> ZERO_DATE Then
+            If dtpAnnBaseDateStart.DateOnScreen > dtpAnnBaseDateEnd.DateOnScreen Then
                 MsgBox("AnnBaseDateStart should be greater than AnnBaseDateEnd", MsgBoxStyle.Critical)
                 Try
                     dtpAnnBaseDateStart.Focus()
