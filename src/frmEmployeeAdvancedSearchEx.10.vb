@@ -65,9 +65,9 @@ Partial Public Class frmEmployeeAdvancedSearchEx
             End Try
             Return True
         Else
-            ' February is checked apart from the constructor: only days below 29 pass, so 2/29 is
+            ' February is checked apart from the constructor: only days 1 to 28 pass, so 2/29 is
             ' refused. The year is fixed because no other month's length depends on it.
-            Return (DD < 29)
+            Return (DD > 0 AndAlso DD < 29)
 
         End If
 
@@ -126,7 +126,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
                 If tscmbSavedSearches.Items.Count = 11 Then
                     _SavedSearchesNamesArray(0) = saveAsName
                     _SavedSearchesValuesArray(0) = CType(SearchSpec.Clone, Employee.EMPLOYEE_SEARCH_SPEC_EX)
-                    tscmbSavedSearches.Items(0) = saveAsName
+                    tscmbSavedSearches.Items(1) = saveAsName
                 Else
                     ' Writing slot Count - 1 and then adding keeps the one-off pairing. With three
                     ' items (item 0 plus two saved), the new search goes to slot 2 and becomes
