@@ -653,7 +653,9 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         Me.Enabled = False
         ' CurrFY is updated before the loads run, so any load below that reads it sees the new
         ' year. LoadFYDependentMasterfiles is also passed it explicitly.
+        Dim prevFY As String = CurrFY
         CurrFY = strFY
+        Err.Clear()
         DisplayMessage("Filtering masterfiles, please wait...")
         ' Pay names are loaded first, then the year-dependent masterfiles, then the general
         ' masterfile data, each against the new CurrFY.
@@ -661,6 +663,9 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         LoadFYDependentMasterfiles(SelectedDist, CurrFY)
         DisplayMessage("Loading masterfiles, please wait...")
         LoadMasterFileDataEx(False, True, False) 'load masterfile data but do not notify user
+        If Err.Number <> 0 Then
+            CurrFY = prevFY
+        End If
         ClearMessage()
         Me.Enabled = True
     End Sub
