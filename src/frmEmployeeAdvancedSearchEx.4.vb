@@ -98,7 +98,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
                                             cmbLeaveGrpOP, ucLeaveGrp,
                                             cmbTerminationReasonOP, ucTerminationReason,
                                             cmbWorkCalendarOP, ucWorkCalendar,
-                                            cmbSalaryScheduleOP, cmbSalaryScheduleOP,
+                                            cmbPayScheduleOP, ucPaySchedule,
                                             ucPayName, qdtDatePaid}
     End Sub
 #Enable Warning BC42105 ' Function doesn't return a value on all code paths
