@@ -203,9 +203,9 @@ Partial Public Class frmEmployeeAdvancedSearchEx
 
             End If
 
-            ' Race rows are added outside the empty-table check, on every call.
+            ' Race rows are added only while the table holds no rows.
             Dim rces() As String = _RACE.ValidRaceCodes()
-            If (Not rces Is Nothing) Then
+            If (Not rces Is Nothing) AndAlso (.Rows.Count <= 0) Then
                 For i As Integer = 0 To UBound(rces)
                     Dim v As String = rces(i)
                     ' The default description is eight spaces. It is replaced only when the RACENM
