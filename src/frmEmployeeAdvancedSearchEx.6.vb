@@ -81,6 +81,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
             If .CurrDataTable Is Nothing OrElse districtChanged Then
                 ' Copies keep the control's table separate from Payloccdt and Workloccdt,
                 ' which are replaced on each call.
+                If districtChanged Then .ClearField() 'BZ1906
                 .CurrDataTable = Workloccdt.Copy
             End If
         End With
@@ -394,7 +395,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
             LoadFYDependentMasterfiles(dist, CurrFY)
 
         Catch ex As Exception
-
+            DisplayMessage(ex.Message)
         End Try
     End Sub
 
