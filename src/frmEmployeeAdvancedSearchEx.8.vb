@@ -475,17 +475,23 @@ Partial Public Class frmEmployeeAdvancedSearchEx
     End Sub
     ''' <summary>
     ''' Combo index 0 is the blank placeholder, so only a real selection deletes. The array slot
-    ''' cleared is the combo index minus one.
+    ''' cleared is the named slot at that position, counting named slots only.
     ''' </summary>
     Public Sub DeleteData(ByVal data As Object)
         'determine the currently selected saved search, if any, and delete it
         Dim theSavedSearchIndex As Integer = Me.tscmbSavedSearches.SelectedIndex
         If theSavedSearchIndex > 0 Then
+            Dim theSlot As Integer = -1
+            Dim theCount As Integer = 0
+            Do While theCount < theSavedSearchIndex
+                theSlot += 1
+                If _SavedSearchesNamesArray(theSlot) IsNot Nothing Then theCount += 1
+            Loop
             Me.tscmbSavedSearches.Items.RemoveAt(theSavedSearchIndex)
-            _SavedSearchesNamesArray(theSavedSearchIndex - 1) = Nothing
-            _SavedSearchesValuesArray(theSavedSearchIndex - 1) = Nothing
+            _SavedSearchesNamesArray(theSlot) = Nothing
+            _SavedSearchesValuesArray(theSlot) = Nothing
             ' Later searches move up one slot, so combo item n stays slot n - 1 (SaveData and the saved-search list rely on it).
-            For slot As Integer = theSavedSearchIndex - 1 To _SavedSearchesNamesArray.Length - 2
+            For slot As Integer = theSlot To _SavedSearchesNamesArray.Length - 2
                 _SavedSearchesNamesArray(slot) = _SavedSearchesNamesArray(slot + 1)
                 _SavedSearchesValuesArray(slot) = _SavedSearchesValuesArray(slot + 1)
             Next
