@@ -117,136 +117,136 @@ Partial Public Class frmEmployeeAdvancedSearchEx
             .HireDateStart = modGlobal.getMMDDYYYYDateFromDate(dtpHireDateStart.DateOnScreen)
             .HireDateEnd = modGlobal.getMMDDYYYYDateFromDate(dtpHireDateEnd.DateOnScreen)
 
-            If String.IsNullOrEmpty(Trim(.HireDateStart)) AndAlso
-               Not String.IsNullOrEmpty(Trim(.HireDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.HireDateStart)) AndAlso
+               String.IsNullOrEmpty(Trim(.HireDateEnd)) Then
                 .HireDateEnd = modGlobal.getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .OrigDateStart = modGlobal.getMMDDYYYYDateFromDate(dtpOriginalHireDateStart.DateOnScreen)
             .OrigDateEnd = modGlobal.getMMDDYYYYDateFromDate(dtpOriginalHireDateEnd.DateOnScreen)
 
-            If String.IsNullOrEmpty(Trim(.OrigDateStart)) AndAlso
-               Not String.IsNullOrEmpty(Trim(.OrigDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.OrigDateStart)) AndAlso
+               String.IsNullOrEmpty(Trim(.OrigDateEnd)) Then
                 .OrigDateEnd = modGlobal.getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .RehireDateStart = modGlobal.getMMDDYYYYDateFromDate(dtpRehireDateStart.DateOnScreen)
             .RehireDateEnd = modGlobal.getMMDDYYYYDateFromDate(dtpRehireDateEnd.DateOnScreen)
 
-            If String.IsNullOrEmpty(Trim(.RehireDateStart)) AndAlso
-               Not String.IsNullOrEmpty(Trim(.RehireDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.RehireDateStart)) AndAlso
+               String.IsNullOrEmpty(Trim(.RehireDateEnd)) Then
                 .RehireDateEnd = modGlobal.getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .TerminationDateStart = modGlobal.getMMDDYYYYDateFromDate(dtpTerminationDateStart.DateOnScreen)
             .TerminationDateEnd = modGlobal.getMMDDYYYYDateFromDate(dtpTerminationDateEnd.DateOnScreen)
 
-            If String.IsNullOrEmpty(Trim(.TerminationDateStart)) AndAlso
-               Not String.IsNullOrEmpty(Trim(.TerminationDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.TerminationDateStart)) AndAlso
+               String.IsNullOrEmpty(Trim(.TerminationDateEnd)) Then
                 .TerminationDateEnd = modGlobal.getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .TBExpirationDateStart = modGlobal.getMMDDYYYYDateFromDate(dtpTBExpirationDateStart.DateOnScreen)
             .TBExpirationDateEnd = modGlobal.getMMDDYYYYDateFromDate(dtpTBExpirationDateEnd.DateOnScreen)
 
-            If String.IsNullOrEmpty(Trim(.TBExpirationDateStart)) AndAlso
-               Not String.IsNullOrEmpty(Trim(.TBExpirationDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.TBExpirationDateStart)) AndAlso
+               String.IsNullOrEmpty(Trim(.TBExpirationDateEnd)) Then
                 .TBExpirationDateEnd = modGlobal.getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .FingerPrintDateStart = modGlobal.getMMDDYYYYDateFromDate(dtpFingerprintDateStart.DateOnScreen)
             .FingerPrintDateEnd = modGlobal.getMMDDYYYYDateFromDate(dtpFingerprintDateEnd.DateOnScreen)
 
-            If String.IsNullOrEmpty(Trim(.FingerPrintDateStart)) AndAlso
-               Not String.IsNullOrEmpty(Trim(.FingerPrintDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.FingerPrintDateStart)) AndAlso
+               String.IsNullOrEmpty(Trim(.FingerPrintDateEnd)) Then
                 .FingerPrintDateEnd = modGlobal.getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .EvalDueDateStart = modGlobal.getMMDDYYYYDateFromDate(dtpEvaluationDueDateStart.DateOnScreen)
             .EvalDueDateEnd = modGlobal.getMMDDYYYYDateFromDate(dtpEvaluationDueDateEnd.DateOnScreen)
 
-            If String.IsNullOrEmpty(Trim(.EvalDueDateStart)) AndAlso
-               Not String.IsNullOrEmpty(Trim(.EvalDueDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.EvalDueDateStart)) AndAlso
+               String.IsNullOrEmpty(Trim(.EvalDueDateEnd)) Then
                 .EvalDueDateEnd = modGlobal.getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .LastCheckDateStart = modGlobal.getMMDDYYYYDateFromDate(dtpLastCheckDateStart.DateOnScreen)
             .LastCheckDateEnd = modGlobal.getMMDDYYYYDateFromDate(dtpLastCheckDateEnd.DateOnScreen)
 
-            If String.IsNullOrEmpty(Trim(.LastCheckDateStart)) AndAlso
-               Not String.IsNullOrEmpty(Trim(.LastCheckDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.LastCheckDateStart)) AndAlso
+               String.IsNullOrEmpty(Trim(.LastCheckDateEnd)) Then
                 .LastCheckDateEnd = modGlobal.getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .SeniorityDateStart = modGlobal.getMMDDYYYYDateFromDate(dtpSeniorityDateStart.DateOnScreen)
             .SeniorityDateEnd = modGlobal.getMMDDYYYYDateFromDate(dtpSeniorityDateEnd.DateOnScreen)
 
-            If String.IsNullOrEmpty(Trim(.SeniorityDateStart)) AndAlso
-               Not String.IsNullOrEmpty(Trim(.SeniorityDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.SeniorityDateStart)) AndAlso
+               String.IsNullOrEmpty(Trim(.SeniorityDateEnd)) Then
                 .SeniorityDateEnd = modGlobal.getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .PSenirotyDateStart = modGlobal.getMMDDYYYYDateFromDate(dtpPSeniorityDateStart.DateOnScreen)
             .PSeniorityDateEnd = modGlobal.getMMDDYYYYDateFromDate(dtpPSeniorityDateEnd.DateOnScreen)
 
-            If String.IsNullOrEmpty(Trim(.PSenirotyDateStart)) AndAlso
-               Not String.IsNullOrEmpty(Trim(.PSeniorityDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.PSenirotyDateStart)) AndAlso
+               String.IsNullOrEmpty(Trim(.PSeniorityDateEnd)) Then
                 .PSeniorityDateEnd = modGlobal.getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .MiscDateStart = modGlobal.getMMDDYYYYDateFromDate(dtpMiscDateStart.DateOnScreen)
             .MiscDateEnd = modGlobal.getMMDDYYYYDateFromDate(dtpMiscDateEnd.DateOnScreen)
 
-            If String.IsNullOrEmpty(Trim(.MiscDateStart)) AndAlso
-               Not String.IsNullOrEmpty(Trim(.MiscDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.MiscDateStart)) AndAlso
+               String.IsNullOrEmpty(Trim(.MiscDateEnd)) Then
                 .MiscDateEnd = modGlobal.getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .BirthDateStart = modGlobal.getMMDDYYYYDateFromDate(dtpBirthDateStart.DateOnScreen)
             .BirthDateEnd = modGlobal.getMMDDYYYYDateFromDate(dtpBirthDateEnd.DateOnScreen)
 
-            If String.IsNullOrEmpty(Trim(.BirthDateStart)) AndAlso
-               Not String.IsNullOrEmpty(Trim(.BirthDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.BirthDateStart)) AndAlso
+               String.IsNullOrEmpty(Trim(.BirthDateEnd)) Then
                 .BirthDateEnd = modGlobal.getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .BirthDateMDStart = ExtractMMDDValueFromMask(mskBirthDateMDStart.Text)
             .BirthDateMDEnd = ExtractMMDDValueFromMask(mskBirthDateMDEnd.Text)
 
-            If String.IsNullOrEmpty(Trim(.BirthDateMDStart)) AndAlso
-               Not String.IsNullOrEmpty(Trim(.BirthDateMDEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.BirthDateMDStart)) AndAlso
+               String.IsNullOrEmpty(Trim(.BirthDateMDEnd)) Then
                 .BirthDateMDEnd = "12/31"
             End If
 
             .LongBaseDateStart = modGlobal.getMMDDYYYYDateFromDate(dtpLongBaseDateStart.DateOnScreen)
             .LongBaseDateEnd = modGlobal.getMMDDYYYYDateFromDate(dtpLongBaseDateEnd.DateOnScreen)
 
-            If String.IsNullOrEmpty(Trim(.LongBaseDateStart)) AndAlso
-               Not String.IsNullOrEmpty(Trim(.LongBaseDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.LongBaseDateStart)) AndAlso
+               String.IsNullOrEmpty(Trim(.LongBaseDateEnd)) Then
                 .LongBaseDateEnd = modGlobal.getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .LongBaseDateMDStart = ExtractMMDDValueFromMask(mskLongBaseDateMDStart.Text)
             .LongBaseDateMDEnd = ExtractMMDDValueFromMask(mskLongBaseDateMDEnd.Text)
 
-            If String.IsNullOrEmpty(Trim(.LongBaseDateMDStart)) AndAlso
-               Not String.IsNullOrEmpty(Trim(.LongBaseDateMDEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.LongBaseDateMDStart)) AndAlso
+               String.IsNullOrEmpty(Trim(.LongBaseDateMDEnd)) Then
                 .LongBaseDateMDEnd = "12/31"
             End If
 
             .AnniversaryBaseDateStart = modGlobal.getMMDDYYYYDateFromDate(dtpAnnBaseDateStart.DateOnScreen)
             .AnniversaryBaseDateEnd = modGlobal.getMMDDYYYYDateFromDate(dtpAnnBaseDateEnd.DateOnScreen)
 
-            If String.IsNullOrEmpty(Trim(.AnniversaryBaseDateStart)) AndAlso
-               Not String.IsNullOrEmpty(Trim(.AnniversaryBaseDateEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.AnniversaryBaseDateStart)) AndAlso
+               String.IsNullOrEmpty(Trim(.AnniversaryBaseDateEnd)) Then
                 .AnniversaryBaseDateEnd = modGlobal.getMMDDYYYYDateFromDate(CDate("12/31/2999"))
             End If
 
             .AnniversaryBaseDateMDStart = ExtractMMDDValueFromMask(mskAnnBaseDateMDStart.Text)
             .AnniversaryBaseDateMDEnd = ExtractMMDDValueFromMask(mskAnnBaseDateMDEnd.Text)
 
-            If String.IsNullOrEmpty(Trim(.AnniversaryBaseDateMDStart)) AndAlso
-               Not String.IsNullOrEmpty(Trim(.AnniversaryBaseDateMDEnd)) Then
+            If Not String.IsNullOrEmpty(Trim(.AnniversaryBaseDateMDStart)) AndAlso
+               String.IsNullOrEmpty(Trim(.AnniversaryBaseDateMDEnd)) Then
                 .AnniversaryBaseDateMDEnd = "12/31"
             End If
 
