@@ -84,7 +84,7 @@ Public Class frmErrReport
             For I = 0 To UBound(_ISpec)
                 ' Colons are stripped from labels, so "Name:" becomes "Name".
                 grdMain.Columns(I + 1).HeaderText = Replace(_ISpec(I).Trim, ":", "")
-                grdMain.Columns(I + 2).Width = 100
+                grdMain.Columns(I + 1).Width = 100
             Next I
 
             grdMain.Columns(grdMain.ColumnCount - 1).Width = 300
