@@ -31,8 +31,9 @@ Public Class frmErrStatus
     'Display the error list through the report
     Private Sub btnDetails_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDetails.Click
         Try
-            Dim frmErrorReport As New FenvaZo.frmErrReport
-            Call frmErrorReport.ShowDialog()
+            Using frmErrorReport As New FenvaZo.frmErrReport
+                Call frmErrorReport.ShowDialog()
+            End Using
             ' The report is modal, so this closes only after it returns, sending the user straight
             ' back to the caller.
             Me.Close()
