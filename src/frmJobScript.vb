@@ -95,6 +95,10 @@ Public Class frmJobScript
   Handles tsbClose.Click
     Me.Hide()
   End Sub
+  Private Sub tsbPrintForm_Click(sender As System.Object, e As System.EventArgs) _
+  Handles tsbPrintForm.Click
+    Call PrintForm()
+  End Sub
   Private Function Description() As String
     Description = Me.Text
   End Function
