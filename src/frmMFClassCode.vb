@@ -132,12 +132,18 @@ Public Class frmMFClassCode
                 Dim result As DialogResult
                 result = MessageBox.Show("You have unsaved changes on this item. Do you want to save them before changing districts?", "Save Dialog", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, "OK", "Yes", "No", "Cancel", "Abort", "Retry", "Ignore", 0, Nothing, ContentAlignment.TopLeft, ImageLayout.Center)
                 If result = Windows.Forms.DialogResult.Cancel Then
+                    Cursor = Cursors.WaitCursor
+                    cboDistricts.SelectedValue = _holdClassCodeData.District
                     Exit Sub
                 End If
                 If result = Windows.Forms.DialogResult.Yes Then
                     ' SaveData writes to the district held in _holdClassCodeData, which is the one
                     ' loaded before this change. If the save fails, the switch is abandoned.
-                    If SaveData() = False Then Exit Sub
+                    If SaveData() = False Then
+                        Cursor = Cursors.WaitCursor
+                        cboDistricts.SelectedValue = _holdClassCodeData.District
+                        Exit Sub
+                    End If
                 End If
             End If
             Cursor = Cursors.WaitCursor
@@ -583,8 +589,9 @@ Public Class frmMFClassCode
                     Try
                         ' Totals: every line read, the lines added, and the number of error
                         ' messages. A line can produce more than one message.
-                        Dim ShowImportResults As New frmErrStatus(totalrows, validrows, errcode + 1)
-                        ShowImportResults.ShowDialog()
+                        Using ShowImportResults As New frmErrStatus(totalrows, validrows, errcode + 1)
+                            ShowImportResults.ShowDialog()
+                        End Using
                     Catch ex As Exception
                     End Try
                 End If
@@ -811,7 +818,9 @@ Public Class frmMFClassCode
                 Next
 
 
-            Catch
+            Catch ex As Exception
+                MsgBox(ex.Message)
+                Return False
             End Try
             ' Only refresh if not save and closing
             If _SaveClose = False Then DisplayData()
