@@ -108,9 +108,10 @@ Public Class frmMFOfferOfCoverage
         If Me.Cursor = Cursors.WaitCursor Then Exit Sub
         Try
             Me.Cursor = Cursors.WaitCursor
-            Dim F As New frmMFOfferOfCoverageCopy
-            ' The copy runs in its own modal dialog, and this grid is not reloaded afterwards.
-            F.ShowDialog()
+            Using F As New frmMFOfferOfCoverageCopy
+                ' The copy runs in its own modal dialog, and this grid is not reloaded afterwards.
+                F.ShowDialog()
+            End Using
         Catch ex As Exception
         Finally
             Me.Cursor = Cursors.Default
@@ -506,6 +507,8 @@ Public Class frmMFOfferOfCoverage
                     End Select
                 Next
             Catch ex As Exception
+                MsgBox(ex.Message)
+                Return False
             End Try
             ' Save and Close skips the reload because the form is about to close. Plain Save
             ' reloads, which resets every row state to Unchanged and clears IsDirty.
