@@ -489,10 +489,10 @@ Public Class frmMFOfferOfCoverageCopy
                         tmpOfferOfCov.RecordToUpdate.AcaOcTaxYear = (CInt(_GlobalYear) + 1).ToString()
 
                         ' On the first failure the loop stops. Rows saved before it stay saved,
-                        ' and the grid is not refreshed, so their marks are stale until the form
-                        ' reloads.
+                        ' and the grid is reloaded so they are marked as existing.
                         If Not UpdateOfferOfCovMasterfile(tmpOfferOfCov) Then
                             MsgBox(tmpOfferOfCov.DBError)
+                            DisplayData()
                             Return False
                         End If
                     End If
@@ -504,6 +504,9 @@ Public Class frmMFOfferOfCoverageCopy
                 ' refused by VerifyData.
                 DisplayData()
             Catch ex As Exception
+                MsgBox(ex.Message)
+                DisplayData()
+                Return False
             End Try
 
             Return True
