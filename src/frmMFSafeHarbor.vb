@@ -127,8 +127,9 @@ Public Class frmMFSafeHarbor
         If Me.Cursor <> Cursors.WaitCursor Then
             Try
                 Me.Cursor = Cursors.WaitCursor
-                Dim copyForm As New frmMFSafeHarborCopy
-                copyForm.ShowDialog()
+                Using copyForm As New frmMFSafeHarborCopy
+                    copyForm.ShowDialog()
+                End Using
             Catch ex As Exception
             Finally
                 Me.Cursor = Cursors.Default
@@ -592,7 +593,8 @@ Public Class frmMFSafeHarbor
                 End Select
             Next
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Return False
         End Try
 
         ' Save and Close skips the reload because the form is about to close. A plain Save reloads
