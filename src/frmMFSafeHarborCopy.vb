@@ -440,8 +440,8 @@ Public Class frmMFSafeHarborCopy
     End Sub
 
     ''' <summary>
-    ''' Copies every checked row into the next year. It returns False if validation fails or a
-    ''' server update fails, and True otherwise.
+    ''' Copies every checked row into the next year. It returns False if validation fails, a
+    ''' server update fails or the copy throws, and True otherwise.
     ''' </summary>
     Private Function SaveData() As Boolean
         Dim blnReturn As Boolean
@@ -485,9 +485,10 @@ Public Class frmMFSafeHarborCopy
 
                             ' On the first failed add the server error is shown and the method
                             ' stops. Rows copied earlier in the loop stay copied, and the grid is
-                            ' not reloaded.
+                            ' reloaded so they are marked as existing.
                             If GlobalServerCalls.UpdateSafeHarborMasterfile(recCopyFrom) = False Then
                                 MsgBox(recCopyFrom.DBError)
+                                DisplayData()
                                 blnReturn = False
                                 Exit Function
                             End If
@@ -500,7 +501,9 @@ Public Class frmMFSafeHarborCopy
                 DisplayData()
 
             Catch ex As Exception
-
+                MsgBox(ex.Message)
+                DisplayData()
+                Return False
             End Try
             blnReturn = True
         End If
