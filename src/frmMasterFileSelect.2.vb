@@ -26,10 +26,9 @@ Partial Public Class frmMasterFileSelect
     Private arrayEntryFound() As Boolean = New Boolean(20) {}
     Private arrayEntryValue() As String = New String(20) {}
     ''' <summary>
-    ''' Shared, so every open instance sees one value and each new window overwrites it for the
-    ''' others.
+    ''' Held per instance, so each open window keeps its own value.
     ''' </summary>
-    Private Shared strMFType As String
+    Private strMFType As String
     Private WithEvents _XDSCB As New MyXDSCallBack
     Private booSortByCode As Boolean = False
     Private booSortByDesc As Boolean = False
