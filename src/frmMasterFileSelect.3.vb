@@ -94,7 +94,7 @@ Partial Public Class frmMasterFileSelect
             Case "pay schedule", "pay schedule2"
                 Text = "Pay Schedule Selection"
 
-            Case "Sta Ded", "Sta Ded2"
+            Case "Sta Ded", "Sta Ded2", "sta ded", "sta ded2"
                 Text = "Sta Ded Selection"
 
             Case "field"
@@ -103,7 +103,7 @@ Partial Public Class frmMasterFileSelect
             Case "bargaining unit"
                 Text = "Bargaining Unit Selection"
 
-            Case "Emp Type"
+            Case "Emp Type", "emp type"
                 Text = "Employee Type Selection"
 
             Case "control group"
@@ -213,7 +213,7 @@ Partial Public Class frmMasterFileSelect
             Case "pay schedule", "pay schedule2"
                 PopulatePaySched()
 
-            Case "Sta Ded", "Sta Ded2"
+            Case "Sta Ded", "Sta Ded2", "sta ded", "sta ded2"
                 PopulateStaDed()
 
             Case "field", "sort"
@@ -222,7 +222,7 @@ Partial Public Class frmMasterFileSelect
             Case "bargaining unit"
                 PopulateBargainingUnit()
 
-            Case "Emp Type"
+            Case "Emp Type", "emp type"
                 PopulateGenericDataTable()
 
             Case "control group"
