@@ -165,7 +165,7 @@ Partial Public Class frmMasterFileSelect
                 If _itemCount = 5 Then
                     HideListBoxes5()
                 ElseIf _itemCount = 10 Then
-                    HideListBoxes5()
+                    HideListBoxes10()
                 End If
 
             Case "rca610", "rca620", "rca630", "rca640"
@@ -346,13 +346,15 @@ Partial Public Class frmMasterFileSelect
             DisplayStatus("Please select items")
             Exit Sub
         End If
-        ' Only DataRowView items are moved, using their Description column. The plain strings that
-        ' PopulatePayCode and PopulateRetSystem add to qlstBxFrom are skipped here.
+        ' DataRowView items are moved using their Description column. The plain strings that
+        ' PopulatePayCode and PopulateRetSystem add to qlstBxFrom are moved as they are.
         For Each selItem As Object In qlstBxFrom.SelectedItems
             Dim drv As DataRowView = TryCast(selItem, DataRowView)
             If drv IsNot Nothing Then
                 strEntry = drv("Description")
                 AddTo(strEntry)
+            Else
+                AddTo(selItem)
             End If
         Next
     End Sub
