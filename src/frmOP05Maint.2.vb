@@ -134,6 +134,7 @@ Partial Public Class frmOP05Maint
         ' against tables already in the DTR cache, which is why each column add is guarded.
         Dim __params As New Dictionary(Of String, Object)
         Dim dr As DataRow
+        Try
         'Employee Type masterfile
         If _empTypeRequested Then
             __params.Clear()
@@ -256,10 +257,12 @@ Partial Public Class frmOP05Maint
         End With
         DTR.Reportcodedt = Reportcodecdt
 
+        Finally
         'release synchronization lock so that other forms can access the XDS object
         __XDSBusy = False
         'signal that the masterfiles have been received
         _MasterfilesReceived = True
+        End Try
 
         Application.DoEvents()
     End Sub
@@ -287,12 +290,13 @@ Partial Public Class frmOP05Maint
             ' startup.
             LoadMasterFileDataEx(True, False, False)
             ClearStatus()
+        Catch ex As Exception
+            DisplayStatus("Masterfile synchronization failed: " & ex.Message)
+        Finally
             ' Detaches this form's handler and hands the callback back to EntryPoint, so later
             ' retrievals are not routed into this form.
             RemoveHandler _XDSCB.DoneGettingMF, AddressOf _XDSCB_DoneGettingMFEx
             TELTANORGlobal.RegisterXDSCallBack(EntryPoint._XDSCB)
-        Catch ex As Exception
-
         End Try
     End Sub
 
