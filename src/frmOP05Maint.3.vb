@@ -552,7 +552,8 @@ Partial Public Class frmOP05Maint
                             e.Cancel = True
                         End If
                     Catch ex As Exception
-
+                        e.Cancel = True
+                        Me.DisplayStatus("Unable to save: " & ex.Message)
                     End Try
                 End If
             End If
@@ -620,7 +621,7 @@ Partial Public Class frmOP05Maint
                 Me.Close()
             End If
         Catch ex As Exception
-
+            Me.DisplayStatus("Unable to save: " & ex.Message)
         End Try
     End Sub
 
@@ -671,6 +672,7 @@ Partial Public Class frmOP05Maint
             If (tb.Editable = False) Then
                 Exit Sub
             End If
+            Me.ErrorProvider1.SetError(tb, String.Empty)
 
             Dim ctrlName As String = tb.Name
             Dim curr_val As String = Trim(tb.Text)
