@@ -208,7 +208,7 @@ Partial Public Class frmOP05Maint
                 Double.TryParse(elow, dlow)
 
                 ' if the low is below the high or more than 1 / 10000 above it then flag error
-                If dlow < dhigh OrElse (dlow - dhigh) > 0.0001 Then
+                If dlow < dhigh OrElse Math.Round(dlow - dhigh, 4) > 0.0001 Then
                     DisplayStatus("Missing/Overlapping FTE ranges specified.")
                     txtFTEHigh1.Focus()
                     Exit Function
