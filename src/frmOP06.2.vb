@@ -76,7 +76,8 @@ Partial Public Class frmOP06
 
             Call EntryPoint._mainForm.DisplayStatus(String.Empty)
         Catch ex As Exception
-
+            MsgBox("The screen could not be loaded completely: " & ex.Message)
+            Mode = TELTANOREnumerations.DATA_FORM_MODE.ReadOnlyMode
         End Try
     End Sub
     Private Sub frmOP06_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
@@ -262,8 +263,9 @@ Partial Public Class frmOP06
             Me.Cursor = Cursors.WaitCursor
             ' The dialog is modal, so the wait cursor stays and this button is blocked until the
             ' dialog closes.
-            Dim x As New frmOP06AllDist
-            x.ShowDialog()
+            Using x As New frmOP06AllDist
+                x.ShowDialog()
+            End Using
         Catch ex As Exception
 
         Finally
