@@ -119,7 +119,7 @@ Public Class frmOP06AllDist
             Return _MyMode
         End Get
         Set(ByVal value As DATA_FORM_MODE)
-            _MyMode = Nothing
+            _MyMode = value
             ' display mode
             DisplayMode()
         End Set
@@ -131,9 +131,10 @@ Public Class frmOP06AllDist
         Try
 
             Me.Cursor = Cursors.WaitCursor
-            Dim testForm As New frmOP06Copy
-            ' The dialog is modal, and this grid is not reloaded after it closes.
-            testForm.ShowDialog()
+            Using testForm As New frmOP06Copy
+                ' The dialog is modal, and this grid is not reloaded after it closes.
+                testForm.ShowDialog()
+            End Using
 
         Catch ex As Exception
             ' ignore
