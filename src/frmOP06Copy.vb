@@ -784,6 +784,8 @@ Public Class frmOP06Copy
                             If updateResults = False Then
                                 MsgBox(districtInfo.DBError)
 
+                                DisplayData()
+
                                 Return False
 
                             End If
@@ -803,7 +805,9 @@ Public Class frmOP06Copy
                 DisplayData()
 
             Catch ex As Exception
-                'do nothing
+                MsgBox(ex.Message)
+                DisplayData()
+                Return False
             Finally
 
             End Try
