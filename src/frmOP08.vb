@@ -267,11 +267,14 @@ Public Class frmOP08
 
     Private Sub SubmitJob(sender As Object, e As EventArgs)
         ' Only the toolbar button is disabled while the synchronous submit runs. It is re-enabled
-        ' only if SaveData returns normally.
+        ' whether SaveData returns normally or throws.
         tsbSubmitJob.Enabled = False
-        DisplayStatus("Submitting report. Please wait...")
-        SaveData()
-        tsbSubmitJob.Enabled = True
+        Try
+            DisplayStatus("Submitting report. Please wait...")
+            SaveData()
+        Finally
+            tsbSubmitJob.Enabled = True
+        End Try
     End Sub
 
     Private Sub SavePresets()
@@ -584,7 +587,11 @@ Public Class frmOP08
         Try
             Me.SubmitJob(sender, e)
         Catch ex As Exception
-
+            Try
+                Me.DisplayStatus("Report submission failed.")
+            Catch
+            End Try
+            MsgBox("Report submission failed: " & ex.Message, MsgBoxStyle.Exclamation, "Submit job")
         End Try
     End Sub
 
