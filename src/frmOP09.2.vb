@@ -196,7 +196,7 @@ Partial Public Class frmOP09
         Try
             'Set text box control attributes
             'If a text box, set it up
-            If e.Control.GetType Is GetType(TELTANORSystem.GUI.Controls.TELTANORTextBoxEditingControl) Then
+            If e.Control.GetType Is GetType(TELTANORSystem.GUI.Controls.TELTANORTextBoxEditingControl) OrElse TypeOf e.Control Is TELTANORSystem.GUI.Controls.TELTANORMoneyTextBoxEditingControl Then
                 Select Case grdMain.GetCurrentColumn()
                     Case 1, 2
                         Dim ctl As TELTANORSystem.GUI.Controls.TELTANORTextBox = TryCast(e.Control, TELTANORSystem.GUI.Controls.TELTANORTextBox)
@@ -539,9 +539,10 @@ Partial Public Class frmOP09
             ' The flag is cleared before the dialog opens, so only edits made in this dialog are
             ' copied back below.
             __ChangesMadeInForm = False ' changes_made flag, false so use does not have to save changes
-            Dim infoxmlform As New frmOP09XML(currInfo)
+            Using infoxmlform As New frmOP09XML(currInfo)
 
-            infoxmlform.ShowDialog()
+                infoxmlform.ShowDialog()
+            End Using
 
             If __ChangesMadeInForm Then
                 ' update form with changes made from 
