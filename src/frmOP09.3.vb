@@ -8,6 +8,9 @@ Partial Public Class frmOP09
     'An instance variable that encapsulates all the contact information
     'for OP09s and void information
 
+    ' True when the last display found no record for the employee.
+    Private _NoRecordFound As Boolean
+
 #End Region
 
 
@@ -43,6 +46,7 @@ Partial Public Class frmOP09
             Else
                 Me.Mode = TELTANOREnumerations.DATA_FORM_MODE.NoInstances
             End If
+            _NoRecordFound = (Me.Mode = TELTANOREnumerations.DATA_FORM_MODE.NoInstances)
 
             If Me.Mode <> TELTANOREnumerations.DATA_FORM_MODE.NoInstances Then
                 tslAudit.Visible = True
@@ -61,8 +65,7 @@ Partial Public Class frmOP09
                 txtMiddleName.Text = .MiddleName.Trim
                 txtSuffix.Text = .Suffix.Trim
 
-                ' When AddressFlag is blank, none of the address controls are touched by this
-                ' method.
+                ' When AddressFlag is blank, all of the address controls are cleared.
                 If String.IsNullOrWhiteSpace(.AddressFlag) = False Then
                     txtAddres1.Text = .Address1.Trim
                     txtAddres2.Text = .Address2.Trim
@@ -87,6 +90,16 @@ Partial Public Class frmOP09
                             cboCountry.SelectedValue = .FACountryCode
                             txtCountryName.Text = Trim(.FACountryName)
                     End Select
+                Else
+                    txtAddres1.Clear()
+                    txtAddres2.Clear()
+                    txtCity.Clear()
+                    txtFAProvince.Clear()
+                    txtFAPostalCode.Clear()
+                    cboCountry.SelectedIndex = 0
+                    txtCountryName.Clear()
+                    cboState.SelectedIndex = 0
+                    txtZIP.Clear()
                 End If
 
                 txtACASSN.Text = .ACASSN.Trim
@@ -118,9 +131,9 @@ Partial Public Class frmOP09
                     txtPlanStart.Text = CStr(.PlanStart).PadLeft(2, "0")
                 End If
 
-                ' PrintFlag is matched untrimmed here; any value other than R, P or C, blank
+                ' PrintFlag is matched trimmed here; any value other than R, P or C, blank
                 ' included, reads as "Okay to print".
-                Select Case .PrintFlag
+                Select Case .PrintFlag.Trim
                     Case "R" : txtPrintStatus.Text = "Reprinted"
                     Case "P" : txtPrintStatus.Text = "Printed"
                     Case "C" : txtPrintStatus.Text = "Will be reprinted"
@@ -205,8 +218,10 @@ Partial Public Class frmOP09
             End With
 
         Catch ex As Exception
+            Me.Mode = TELTANOREnumerations.DATA_FORM_MODE.ViewMode
+            MessageBox.Show("Unable to display the employee data." & vbCrLf & ex.Message, "Display Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            ' Runs even after a swallowed exception, so the form never stays in the loading state.
+            ' Runs even after an exception, so the form never stays in the loading state.
             _InitialLoad = False
             ' Filling the controls must not count as a user change; clearing IsDirty here keeps
             ' the save buttons off straight after a load.
@@ -286,8 +301,9 @@ Partial Public Class frmOP09
 
             End If
 
-            ' btnCI stays enabled in ViewMode because only NoInstances turns it off.
-            If Me.Mode = TELTANOREnumerations.DATA_FORM_MODE.NoInstances Then
+            ' btnCI is turned off in NoInstances, or in ViewMode when no record was found.
+            If Me.Mode = TELTANOREnumerations.DATA_FORM_MODE.NoInstances OrElse _
+                (Me.Mode = TELTANOREnumerations.DATA_FORM_MODE.ViewMode AndAlso _NoRecordFound) Then
                 btnCI.Enabled = False
             Else
                 btnCI.Enabled = True
