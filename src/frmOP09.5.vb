@@ -125,7 +125,7 @@ Partial Public Class frmOP09
 
                 End If
 
-                If txtACASSN.Text.ToString.Length < 9 Then
+                If txtACASSN.Text.Trim.Length < 9 Then
 
                     MsgBox("A valid SSN is required if the Override 'MA' SSN is selected.")
 
@@ -156,6 +156,8 @@ Partial Public Class frmOP09
                 Return False
             End If
         Catch ex As Exception
+
+            Return False
 
         End Try
 
@@ -352,9 +354,9 @@ Partial Public Class frmOP09
 
                 End If
 
-                ' Length is measured on the untrimmed text, so spaces or dashes count toward the
-                ' nine characters.
-                If txtACASSN.Text.ToString.Length < 9 Then
+                ' Length is measured after trimming outer spaces, so inner spaces or dashes count
+                ' toward the nine characters.
+                If txtACASSN.Text.Trim.Length < 9 Then
 
                     MsgBox("A valid SSN is required if the Override 'MA' SSN is selected.")
 
@@ -392,10 +394,12 @@ Partial Public Class frmOP09
             End If
         Catch ex As Exception
 
+            Return False
+
         End Try
 
-        ' Reached when every check passes and also when any check throws, because the outer Catch
-        ' is empty. A null SelectedValue on a flag combo therefore ends here with True.
+        ' Reached only when every check passes. A check that throws, such as a null SelectedValue
+        ' on a flag combo, fails validation in the outer Catch.
         Return True
 
     End Function
