@@ -77,7 +77,7 @@ Partial Public Class frmOP10
             doStartUpSynchronization()
             Call ClearForm()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 #Region "synchronizaion"
@@ -125,6 +125,8 @@ Partial Public Class frmOP10
             TELTANORGlobal.RegisterXDSCallBack(EntryPoint._XDSCB)
 
         Catch ex As Exception
+            Call ClearStatus()
+            Throw
         End Try
     End Sub
     ''' <summary>
