@@ -514,6 +514,7 @@ Partial Public Class frmOP10
             Else
                 Dim paycodelist() As W4Manager.PAY_CODE_RECORD
 
+                Paycodecdt.Clear()
                 paycodelist = W4Manager.GetLinkedPayCodes(EntryPoint._MySocketProxy, dist, Nothing)
 
                 With Paycodecdt
@@ -544,9 +545,11 @@ Partial Public Class frmOP10
         tsbSubmitJob.Enabled = False
         DisplayStatus("Submitting report. Please wait...")
 
-        Me.SaveData()
-
-        tsbSubmitJob.Enabled = True
+        Try
+            Me.SaveData()
+        Finally
+            tsbSubmitJob.Enabled = True
+        End Try
     End Sub
 
     Private Sub SavePresets()
