@@ -81,6 +81,7 @@ Partial Public Class frmOP11
             Call ClearForm()   'populate form's field with default values
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
     Private Sub doStartUpSynchronization()  'This is executed first when this form is called.
@@ -132,6 +133,8 @@ Partial Public Class frmOP11
             Call RegisterXDSCallBack(EntryPoint._XDSCB)  'make sure main form's XDS instance is first to receive any messages
 
         Catch ex As Exception
+            Call ClearStatus()
+            Throw
         End Try
     End Sub
     ''' <summary>
