@@ -396,6 +396,7 @@ Partial Public Class frmOP11
             Else
                 ' If the lookup returns Nothing, an empty table is cached for the district and the
                 ' lookup is not repeated for it.
+                Paycodecdt.Clear()
                 Dim curPayCodes As W4Manager.PAY_CODE_RECORD() = W4Manager.GetLinkedPayCodes(_MySocketProxy, dist, Nothing)
 
                 With Paycodecdt
@@ -427,9 +428,11 @@ Partial Public Class frmOP11
         Me.tsbSubmitJob.Enabled = False
         DisplayStatus("Submitting report. Please wait...")
 
-        SaveData()
-
-        Me.tsbSubmitJob.Enabled = True
+        Try
+            SaveData()
+        Finally
+            Me.tsbSubmitJob.Enabled = True
+        End Try
 
     End Sub
 
