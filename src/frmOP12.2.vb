@@ -87,6 +87,7 @@ Partial Public Class frmOP12
                 ' needs the WithEvents field to hold this instance.
                 holdfrmOP12Numeric = New frmOP12Numeric(FormMode)
                 holdfrmOP12Numeric.ShowDialog()
+                holdfrmOP12Numeric.Dispose()
             Catch ex As Exception
             Finally
                 Me.Cursor = Cursors.Default
@@ -136,6 +137,7 @@ Partial Public Class frmOP12
                 End If
             End With
         Catch ex As Exception
+            DisplayStatus(ex.Message)
         End Try
         EnableDisableMenu()
     End Sub
@@ -197,6 +199,7 @@ Partial Public Class frmOP12
                 Me.Cursor = Cursors.WaitCursor
                 TELTANORSystem.TELTANORNetBase.TELTANORFormPrinter.PrintForm(Me, True, True)
             Catch ex As Exception
+                MessageBox.Show("The form could not be printed: " & ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 Me.Cursor = Cursors.Default
             End Try
@@ -283,8 +286,8 @@ Partial Public Class frmOP12
                     With SDL
                         Dim dgtxt As DataGridViewTextBoxColumn
                         ' Every grid column must be a DataGridViewTextBoxColumn. Any other type
-                        ' throws on the cast and is caught below, which stops building lines; the
-                        ' lines added so far are still uploaded.
+                        ' throws on the cast and is caught below, which stops the save before
+                        ' anything is uploaded.
                         For Each dgtxt In grdMain.Columns
                             ColumnCounter += 1
                             Select Case dgtxt.Name
@@ -417,6 +420,9 @@ Partial Public Class frmOP12
                     .AddLineToDataTable(SDL)
                 Next
             Catch ex As Exception
+                DisplayStatus(ex.Message)
+                Me.Enabled = True
+                Return False
             End Try
 
             holdError = False
@@ -452,6 +458,7 @@ Partial Public Class frmOP12
                         End If
                     Next
                 Catch ex As Exception
+                    holdError = True
                 End Try
             Else
                 'FAIL
