@@ -14,8 +14,8 @@ Partial Public Class frmOP12
 
       Dim Ret As Boolean = False
 
-      ' Keeps the user from editing the grid while the server call runs. Both exit paths below
-      ' turn the form back on.
+      ' Keeps the user from editing the grid while the server call runs. Every exit path below
+      ' turns the form back on.
       Me.Enabled = False
       DisplayStatus("Saving data...")
 
@@ -51,7 +51,7 @@ Partial Public Class frmOP12
          ' monthly slots per field instead.
          If Me.rdoNarrow.Checked Then
             ' This Try covers the whole row loop. An error outside the per-cell handlers stops
-            ' adding the remaining rows, but the rows already added are still sent.
+            ' the save before anything is sent.
             Try
                For R = 0 To Me.grdMain.RowCount - 1
                   ' Starts at -1 so the first increment gives 0. C must track the column's
@@ -146,7 +146,9 @@ Partial Public Class frmOP12
                   .AddNarrowLineToDataTable(NewLine)
                Next
             Catch ex As Exception
-
+               DisplayStatus(ex.Message)
+               Me.Enabled = True
+               Return False
             End Try
          Else
             Try
@@ -506,6 +508,9 @@ Partial Public Class frmOP12
                   .AddWideLineToDataTable(NewLine)
                Next
             Catch ex As Exception
+               DisplayStatus(ex.Message)
+               Me.Enabled = True
+               Return False
             End Try
          End If
       End With
@@ -526,8 +531,14 @@ Partial Public Class frmOP12
             For R = 0 To Me.grdMain.RowCount - 1
                ' --- get the status for this row: we need the employee ID to get there
                Dim empid As String
-               ' Column 2 is taken to be EmpID here, and the raw cell text is the lookup key.
-               empid = Me.grdMain.GetCellValue(2, R).ToString
+               ' Column 2 is taken to be EmpID here, and the cell text is shaped the same way as
+               ' the value sent before it is used as the lookup key.
+               empid = Convert.ToString(Me.grdMain.GetCellValue(2, R)).Replace("-", "")
+               If empid.Trim.Length < 7 Then
+                  empid = empid.PadLeft(6, "0")
+               Else
+                  empid = empid.PadLeft(9, "0")
+               End If
                Dim DRs() As DataRow
                ' Single quotes are doubled because DataTable.Select parses the filter as an
                ' expression. An EmpID of O'Neil becomes 'O''Neil' inside the filter.
@@ -563,6 +574,7 @@ Partial Public Class frmOP12
       ' Reached only after the server accepted the upload. Saved is set and verified is cleared
       ' only when every matched row reported success.
       If Res = False Then
+         Ret = True
          Me._booDataVerified = False
          Me._booDataSaved = True
       End If
