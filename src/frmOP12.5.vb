@@ -60,7 +60,7 @@ Partial Public Class frmOP12
                         With NarrowRecord
                             ' Each column is cast to DataGridViewTextBoxColumn, so the grid may
                             ' hold only text box columns. Any other type throws, the outer Catch
-                            ' receives it, and the row loop ends.
+                            ' receives it, and the check ends before anything is sent.
                             For Each c As DataGridViewTextBoxColumn In grdMain.Columns
                                 ColNumber += 1
                                 Select Case c.Name
@@ -189,7 +189,8 @@ Partial Public Class frmOP12
                         UploadData.AddNarrowLineToDataTable(NarrowRecord)
                     Next RowNumber
                 Catch ex As Exception
-
+                    EnableDisableMenu()
+                    Exit Sub
                 End Try
             Else
 
@@ -688,7 +689,8 @@ Partial Public Class frmOP12
                     UploadData.AddWideLineToDataTable(WideRecord)
                 Next RowNumber
             Catch ex As Exception
-
+                EnableDisableMenu()
+                Exit Sub
             End Try
             End If
         End With
@@ -704,6 +706,12 @@ Partial Public Class frmOP12
                 For RowNumber As Integer = 0 To grdMain.RowCount - 1
                     'search for emp id
                     Dim tmpEmpID As String = grdMain.GetCellValue(2, RowNumber).ToString
+                    tmpEmpID = tmpEmpID.Replace("-", "")
+                    If tmpEmpID.Trim.Length < 7 Then
+                        tmpEmpID = tmpEmpID.PadLeft(6, "0")
+                    Else
+                        tmpEmpID = tmpEmpID.PadLeft(9, "0")
+                    End If
                     ' The lookup reads grid column 2, so the EmpID column must stay at that
                     ' position. The ID sits inside a quoted DataTable.Select filter, so each
                     ' apostrophe is doubled. Left unescaped, an ID containing an apostrophe would
@@ -727,8 +735,10 @@ Partial Public Class frmOP12
 
                 Next
             Catch ex As Exception
-
+                boolHasDataWithError = True
             End Try
+        Else
+            boolHasDataWithError = True
         End If
         If boolHasDataWithError = False Then
             _booDataVerified = True
