@@ -29,8 +29,7 @@ Partial Public Class frmOP12
             'Insert the year
             .Year = _GlobalYear
 
-            ' An exception here stops adding the remaining rows, but the lines added so far are
-            ' still sent to the server below.
+            ' An exception here stops the check before anything is sent to the server.
             Try
                 'Loop through each row and create the line
                 For icount As Integer = 0 To grdMain.RowCount - 1
@@ -189,6 +188,8 @@ Partial Public Class frmOP12
                     .AddLineToDataTable(objDataLine)
                 Next
             Catch ex As Exception
+                EnableDisableMenu()
+                Exit Sub
             End Try
         End With
 
@@ -218,8 +219,11 @@ Partial Public Class frmOP12
                     End If
                 Next
             Catch ex As Exception
-
+                blnErrors = True
             End Try
+        Else
+            _BooServerError = True
+            blnErrors = True
         End If
 
         ' A row with no matching result does not block this flag.
