@@ -145,6 +145,7 @@ Public Class frmOP12Numeric
             Me.Close()
 
         Catch ex As Exception
+            MessageBox.Show("The values could not be returned: " & ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -171,6 +172,7 @@ Public Class frmOP12Numeric
             Me.Cursor = Cursors.WaitCursor
             TELTANORSystem.TELTANORNetBase.TELTANORFormPrinter.PrintForm(Me, True, True)
         Catch ex As Exception
+            MessageBox.Show("The form could not be printed: " & ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Me.Cursor = Cursors.Default
         End Try
