@@ -613,6 +613,10 @@ Public Class frmReport
         Catch ex As Exception
         End Try
         Try
+            RemoveHandler _SCB.NotifyServerTimeout, AddressOf HandleTimeout
+        Catch ex As Exception
+        End Try
+        Try
             RemoveHandler _SCBJobMenu.NotifyProcessCommand, AddressOf ProcessReport
         Catch ex As Exception
         End Try
