@@ -4,6 +4,8 @@ Imports System.Drawing.Drawing2D
 Public Class frmWait
 
     Private WithEvents BW As New BackgroundWorker
+    ' Icon box added by the most recent worker completion.
+    Private _gifBox As PictureBox = Nothing
     ' Message to display.
     Private Shared _waitMessage As String = Nothing
 
@@ -37,8 +39,10 @@ Public Class frmWait
     ''' </summary>
     Private Sub frmWait_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Prevent the form from being unloaded.
-        Visible = False
-        e.Cancel = True
+        If e.CloseReason = CloseReason.UserClosing Then
+            Visible = False
+            e.Cancel = True
+        End If
     End Sub
 
     Private Sub frmWait_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
@@ -65,6 +69,9 @@ Public Class frmWait
 
         Application.DoEvents()
         e.Graphics.FillPath(fillBrush, gp)
+        gp.Dispose()
+        format.Dispose()
+        fillBrush.Dispose()
     End Sub
 
     Private Sub frmWait_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -83,17 +90,23 @@ Public Class frmWait
         Dim pic As New PictureBox
         pic.Image = picIcon.Image
         pic.Location = picIcon.Location
-        pic.BringToFront()
+
+        If _gifBox IsNot Nothing Then
+            Me.Controls.Remove(_gifBox)
+            _gifBox.Dispose()
+        End If
 
         Me.Controls.Add(pic)
+        pic.BringToFront()
+        _gifBox = pic
 
     End Sub
 
     Private Sub frmWait_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         If Me.Visible = True Then
-            ' Each time the form becomes visible the worker restarts, and each completion adds
-            ' another icon box.
-            BW.RunWorkerAsync()
+            ' Each time the form becomes visible the worker restarts, and each completion replaces
+            ' the icon box.
+            If Not BW.IsBusy Then BW.RunWorkerAsync()
         End If
     End Sub
 
