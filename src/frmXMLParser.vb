@@ -59,6 +59,7 @@ Public Class frmXMLParser
     End Sub
 
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
+        Dim xr As XmlReader = Nothing
         Try
             ' The old tree and grid are cleared before the dialog opens, so cancelling leaves an
             ' empty screen.
@@ -84,7 +85,7 @@ Public Class frmXMLParser
             xmlSettings.IgnoreWhitespace = True
             xmlSettings.IgnoreComments = True
 
-            Dim xr As XmlReader = XmlReader.Create(theFile, xmlSettings)
+            xr = XmlReader.Create(theFile, xmlSettings)
             Dim rowData As DataRow
 
             ' With no such group nothing is parsed, but the file name is still shown and an empty
@@ -158,18 +159,20 @@ Public Class frmXMLParser
                                 Dim idData As String = xr.ReadElementContentAsString
                                 Dim delimPosn1 As Integer = idData.IndexOf("|")
                                 Dim delimPosn2 As Integer = idData.IndexOf("|", idData.IndexOf("|") + 1)
+                                If delimPosn2 = -1 Then delimPosn2 = delimPosn1
 
                                 Dim rId As String = ""
                                 Dim sId As String = ""
                                 Dim recId As String = ""
                                 If delimPosn1 > -1 Then
                                     rId = Mid(idData, 1, 17)
-                                    ' Needs two "|" separators: the submission number sits between
-                                    ' them and the record number follows the second. For example,
+                                    ' With two "|" separators the submission number sits between
+                                    ' them and the record number follows the second; with one, the
+                                    ' submission part is empty and the record follows it. For example,
                                     ' with "R|12|5" the separators are at 1 and 4. Mid then reads
                                     ' 2 characters from position 3, giving "12", padded to
                                     ' "000012", and the record becomes "000005".
-                                    sId = Mid(idData, delimPosn1 + 2, delimPosn2 - delimPosn1 - 1).PadLeft(6, "0"c)
+                                    sId = Mid(idData, delimPosn1 + 2, Math.Max(delimPosn2 - delimPosn1 - 1, 0)).PadLeft(6, "0"c)
                                     recId = Mid(idData, delimPosn2 + 2, idData.Length - delimPosn2).PadLeft(6, "0"c)
                                 End If
                                 rowData.Item("ReceiptID") = rId
@@ -266,6 +269,8 @@ Public Class frmXMLParser
 
         Catch ex As Exception
             MsgBox(ex.ToString)
+        Finally
+            If xr IsNot Nothing Then xr.Close()
         End Try
     End Sub
 
