@@ -12,8 +12,8 @@ Public Module modDistricts
     Friend _dtM_Field_Master As DataTable = _dsMasterFiles.Tables.Add("M_Field_Master")
     Friend CurrentDistRecord As GLDSYS.DISTRICT
     ''' <summary>
-    ''' Set to True only when the looked-up record matches both the user's district and year. This
-    ''' sub never sets it back to False.
+    ''' Set to True only when the looked-up record matches both the user's district and year. Each
+    ''' call of this sub sets it again, to False on no match.
     ''' </summary>
     Friend _booDistrictFound As Boolean = False
     Friend Sub GetFieldMasterField1()
@@ -21,7 +21,7 @@ Public Module modDistricts
         CurrentDistRecord = GetDistrict(TELTANORClass.UserDiNo, TELTANORClass.UserYear)
         ' On a blank key, a repeat call or a miss, GetDistrict returns a new empty record, so
         ' matching both key parts is what shows a real hit.
-        If CurrentDistRecord.No = TELTANORClass.UserDiNo AndAlso CurrentDistRecord.YrNo = TELTANORClass.UserYear Then _booDistrictFound = True
+        _booDistrictFound = (CurrentDistRecord.No = TELTANORClass.UserDiNo AndAlso CurrentDistRecord.YrNo = TELTANORClass.UserYear)
         'Field Master by Field Code
         If _FieldMasterDictionary.Count = 0 Then
             dctTempDictionary.Clear()
