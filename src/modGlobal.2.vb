@@ -258,8 +258,8 @@ Partial Module modGlobal
                             End If
                         Else
 
-                            If ((nocase AndAlso (InStr(s.ToLower, currentString.ToLower) > 0)) OrElse
-                                InStr(s, currentString) > 0) Then
+                            If ((nocase AndAlso (InStr(theDt.Rows(i).Item(ColumnIndex).ToString.ToLower, s.ToLower) > 0)) OrElse
+                                InStr(theDt.Rows(i).Item(ColumnIndex).ToString, s) > 0) Then
                                 found = True
                                 Exit For
                             End If
@@ -635,8 +635,16 @@ Partial Module modGlobal
     Friend Function GenderInfoToString(ByVal GI As TELTANOREnumerations.GENDERINFO) As String
         Dim retString As String = Space(1)
         If GI <> TELTANOREnumerations.GENDERINFO.Unknown Then
-            ' Returns the first letter of the enum member name. Unknown gives a single space.
+            ' Returns the first letter of the enum member name, except for the codes set below.
+            ' Unknown gives a single space.
             retString = GI.ToString.Substring(0, 1)
+            If GI = TELTANOREnumerations.GENDERINFO.Probable_Female Then
+                retString = "X"
+            ElseIf GI = TELTANOREnumerations.GENDERINFO.Probable_Male Then
+                retString = "N"
+            ElseIf GI = TELTANOREnumerations.GENDERINFO.Neither Then
+                retString = "G"
+            End If
         End If
         Return retString
     End Function
@@ -711,9 +719,9 @@ Partial Module modGlobal
             Try
                 theDate = New Date(CInt(theString.Substring(0, 4)), CInt(theString.Substring(4, 2)), CInt(theString.Substring(6, 2)))
             Catch ex As Exception
+                theDate = TELTANORDateTimePicker.ZERO_DATE
             End Try
-            ' Text that does not form a valid date leaves theDate at the default Date value, which
-            ' is not ZERO_DATE.
+            ' Text that does not form a valid date, including all zeros, returns ZERO_DATE.
             Return theDate
         End If
 
