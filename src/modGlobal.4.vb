@@ -68,9 +68,20 @@ Partial Module modGlobal
 
     Public Function GenderInfoToHPSex(ByVal GI As GENDERINFO) As String
         Dim nS As String = Space(1)
-        ' The code is the first letter of the enum member name, so renaming a member changes the
-        ' code it produces. Null gives a single space.
-        If GI <> GENDERINFO.Null Then nS = GI.ToString.Substring(0, 1)
+        ' Male and Female use the first letter of the enum member name, so renaming either changes
+        ' the code it produces. The other members map to their HP codes. Null gives a single space.
+        Select Case GI
+            Case GENDERINFO.NonBinary
+                nS = "X"
+            Case GENDERINFO.UnSpecified
+                nS = "N"
+            Case GENDERINFO.UnSpecifiedMale
+                nS = "B"
+            Case GENDERINFO.UnSpecifiedFemale
+                nS = "G"
+            Case Else
+                If GI <> GENDERINFO.Null Then nS = GI.ToString.Substring(0, 1)
+        End Select
         Return nS
     End Function
 
@@ -432,7 +443,7 @@ Partial Module modGlobal
             ' The DataSource must be a DataTable. Otherwise the cast throws, the exception is
             ' swallowed, and the width is left as it was.
             Dim tbl As DataTable = qdd.DataSource
-            Dim width As Integer = (GetLongestItem(qdd, tbl, ColumnName) + padRight + padLeft)
+            Dim width As Integer = (GetLongestItem(qdd, tbl, ColumnName, ColumnIndex) + padRight + padLeft)
 
             With qdd
                 If width > 0 AndAlso width > .Width Then
@@ -445,7 +456,7 @@ Partial Module modGlobal
         End Try
     End Sub
     Friend Function GetLongestItem(ByVal qdd As TELTANORComboBox) As Integer
-        Dim g = qdd.CreateGraphics
+        Using g = qdd.CreateGraphics
         Dim s As String
         Dim size As SizeF
         Dim longest As Single
@@ -460,9 +471,10 @@ Partial Module modGlobal
             End If
         Next
         Return CInt(longest)
+        End Using
     End Function
     Friend Function GetLongestItem(ByVal cbo As ComboBox) As Integer
-        Dim g = cbo.CreateGraphics
+        Using g = cbo.CreateGraphics
         Dim s As String
         Dim size As SizeF
         Dim longest As Single
@@ -475,9 +487,10 @@ Partial Module modGlobal
             End If
         Next
         Return CInt(longest)
+        End Using
     End Function
     Friend Function GetLongestItem(ByVal qdd As TELTANORComboBox, ByVal tbl As DataTable, Optional ByVal ColumnName As String = "", Optional ByVal ColumnIndex As Integer = 0) As Integer
-        Dim g As Graphics
+        Dim g As Graphics = Nothing
         Dim s As String
         Dim size As SizeF
         Dim longest As Single
@@ -504,6 +517,8 @@ Partial Module modGlobal
             Next
         Catch ex As Exception
             Return 0
+        Finally
+            If g IsNot Nothing Then g.Dispose()
         End Try
 
         Return CInt(longest)
