@@ -339,10 +339,10 @@ Partial Module modGlobal
                      My.Computer.Screen.WorkingArea.Left, My.Computer.Screen.WorkingArea.Top,
                      My.Computer.Screen.WorkingArea.Size.Width, My.Computer.Screen.WorkingArea.Size.Height)
 
-            ' Only the second screen is checked; a saved X at or past its left edge clamps the
+            ' Only the second screen is checked; a saved X within its left and right edges clamps the
             ' form to that screen, otherwise to the primary one.
             If Screen.AllScreens.Length > 1 Then
-                If pt_x >= Screen.AllScreens(1).WorkingArea.Left Then
+                If pt_x >= Screen.AllScreens(1).WorkingArea.Left AndAlso pt_x < Screen.AllScreens(1).WorkingArea.Right Then
                     insideRect = New Global.System.Drawing.Rectangle(
                         Screen.AllScreens(1).WorkingArea.Left, Screen.AllScreens(1).WorkingArea.Top,
                         Screen.AllScreens(1).WorkingArea.Size.Width, Screen.AllScreens(1).WorkingArea.Size.Height)
