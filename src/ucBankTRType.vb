@@ -320,6 +320,7 @@ Public Class ucBankTRType
             ' ReturnData and SetupData handlers attach to this instance.
             _SelectorForm = New frmMasterFileSelect("useevents", "banktr", CurrDataTable, False, CurrSortMode)
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
