@@ -323,6 +323,7 @@ Public Class ucBargainingUnit
 
             _SelectorForm = New frmMasterFileSelect("useevents", "bargainingunit", CurrDataTable, False, CurrSortMode)
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
