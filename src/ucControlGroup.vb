@@ -314,6 +314,7 @@ qtbCode1.KeyPress, qtbCode2.KeyPress, qtbCode3.KeyPress, qtbCode4.KeyPress, qtbC
             ' converted between the two enums by value.
             _SelectorForm = New frmMasterFileSelect("useevents", "controlgrp", Me.CurrDataTable, False, CType(Me.CurrSortMode, frmMasterFileSelect.SortMode))
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
 
         Catch ex As Exception
 
