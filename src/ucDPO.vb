@@ -363,6 +363,7 @@ Public Class ucDPO
             _SelectorForm = New frmMasterFileSelect("useevents", "dpo", CurrDataTable, False, CType(CurrSortMode, frmMasterFileSelect.SortMode))
             ' Modal, so the handlers above run while this call waits.
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
