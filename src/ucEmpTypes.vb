@@ -266,6 +266,7 @@ Public Class ucEmpTypes
             ' dialog on each click.
             _SelectorForm = New frmMasterFileSelect("useevents", "EmpType", CurrDataTable, False, CurrSortMode)
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
 
         Catch ex As Exception
         End Try
