@@ -265,6 +265,7 @@ Public Class ucEthnicCode
             _SelectorForm = New frmMasterFileSelect("useevents", "ethniccode", CurrDataTable, False, CurrSortMode)
             ' The picker is modal, so ReturnData has filled the boxes by the time this returns.
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
         End Try
     End Sub
