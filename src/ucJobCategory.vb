@@ -291,6 +291,7 @@ Public Class ucJobCategory
             ' underlying numbers.
             _SelectorForm = New frmMasterFileSelect("useevents", "jobcat", Me.CurrDataTable, False, CType(CurrSortMode, frmMasterFileSelect.SortMode))
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
         End Try
     End Sub
