@@ -298,6 +298,7 @@ Public Class ucJobCode
             ' SetupData and ReturnData events to the handlers here.
             _SelectorForm = New frmMasterFileSelect("useevents", "jobcode", CurrDataTable, False, CType(CurrSortMode, frmMasterFileSelect.SortMode))
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
