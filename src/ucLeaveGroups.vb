@@ -295,6 +295,7 @@ Public Class ucLeaveGroups
             ' handled below through WithEvents.
             _SelectorForm = New frmMasterFileSelect("useevents", "leavegrp", CurrDataTable, False, CurrSortMode)
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
