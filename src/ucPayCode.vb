@@ -306,6 +306,8 @@ Public Class ucPayCode
             ' underlying values.
             _SelectorForm = New frmMasterFileSelect("useevents", "paycode", Me.CurrDataTable, False, CType(CurrSortMode, frmMasterFileSelect.SortMode))
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
+            _SelectorForm = Nothing
         Catch ex As Exception
 
         End Try
