@@ -305,6 +305,7 @@ Public Class ucPayLocation
             ' The dialog is modal. SetupData and ReturnData fire while it is open, so the boxes
             ' are up to date when this call returns.
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
 
         Catch ex As Exception
 
