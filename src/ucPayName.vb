@@ -313,6 +313,7 @@ Public Class ucPayName
             ' connects its ReturnData and SetupData events to this control.
             _SelectorForm = New frmMasterFileSelect("useevents", "payname", CurrDataTable, False, CType(CurrSortMode, frmMasterFileSelect.SortMode))
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
         End Try
 
