@@ -298,7 +298,11 @@ Public Class ucPaySchedule
             ' SetupData handlers to it.
             _SelectorForm = New frmMasterFileSelect("useevents", "payschedule",
                                                     CurrDataTable, False, CurrSortMode)
-            _SelectorForm.ShowDialog()
+            Try
+                _SelectorForm.ShowDialog()
+            Finally
+                _SelectorForm.Dispose()
+            End Try
         Catch ex As Exception
 
         End Try
