@@ -301,6 +301,7 @@ Public Class ucRace
             ' ReturnData and SetupData to the handlers below.
             _SelectorForm = New frmMasterFileSelect("useevents", "race", CurrDataTable, False, CType(CurrSortMode, frmMasterFileSelect.SortMode))
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
         End Try
 
