@@ -293,6 +293,7 @@ Public Class ucRaceEthnic
             ' here moves both handlers to it. ShowDialog blocks until the dialog closes.
             Me._SelectorForm = New frmMasterFileSelect("useevents", "raceethnic", CurrDataTable, False, CurrSortMode)
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
 
         Catch ex As Exception
         End Try
