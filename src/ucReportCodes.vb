@@ -313,6 +313,7 @@ Public Class ucReportCodes
             ' Each click builds a new modal picker over CurrDataTable, sorted by CurrSortMode.
             Me._SelectorForm = New frmMasterFileSelect("useevents", "repcode", Me.CurrDataTable, False, CurrSortMode)
             Me._SelectorForm.ShowDialog()
+            Me._SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
