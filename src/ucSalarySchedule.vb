@@ -323,6 +323,7 @@ Public Class ucSalarySchedule
             ' its ReturnData and SetupData to the handlers here.
             _SelectorForm = New frmMasterFileSelect("useevents", "salaryschedule", CurrDataTable, False, CType(CurrSortMode, FenvaZo.frmMasterFileSelect.SortMode))
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
 
         Catch ex As Exception
         End Try
