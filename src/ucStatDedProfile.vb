@@ -301,6 +301,7 @@ Public Class ucStatDedProfile
             ' assigning it to the WithEvents field hooks its events to the handlers below.
             _SelectorForm = New frmMasterFileSelect("useevents", "statdedprofile", Me.CurrDataTable, False, CType(Me.CurrSortMode, frmMasterFileSelect.SortMode))
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
         End Try
     End Sub
