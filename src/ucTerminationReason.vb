@@ -292,6 +292,7 @@ Public Class ucTerminationReason
             ' CurrSortMode is cast to the dialog's own SortMode type.
             _SelectorForm = New frmMasterFileSelect("useevents", "terminationreason", Me.CurrDataTable, False, CType(Me.CurrSortMode, frmMasterFileSelect.SortMode))
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
