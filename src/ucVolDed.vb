@@ -230,8 +230,8 @@ Public Class ucVolDed
 
         Dim strArray(Me.Count - 1) As String
 
-        ' Only boxes 1 to 10 are cleared, whatever Count is.
-        For i As Integer = 1 To 10
+        ' All twenty boxes are cleared, whatever Count is.
+        For i As Integer = 1 To 20
 
             Dim txtName As String = "qtbCode" & i.ToString
 
@@ -436,7 +436,10 @@ Public Class ucVolDed
 
             ' 120 DPI is 125% scaling against the 96 DPI base. At that scale widths grow by 1.5
             ' and boxes by 1.25.
-            Dim Large As Boolean = Me.CreateGraphics().DpiX >= 120
+            Dim Large As Boolean
+            Using g As System.Drawing.Graphics = Me.CreateGraphics()
+                Large = g.DpiX >= 120
+            End Using
 
             Dim dpiMultWidth As Double = 1.0
             Dim dpiMultNumBox As Double = 1.0
@@ -612,6 +615,7 @@ Public Class ucVolDed
 
             _SelectorForm = New frmMasterFileSelect("useevents", "deductions", Me.CurrDataTable, False, CurrSortMode)
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
 
         Catch ex As Exception
 
@@ -625,7 +629,10 @@ Public Class ucVolDed
     Private Sub ChangeSelectionType()
         Try
 
-            Dim Large As Boolean = Me.CreateGraphics().DpiX >= 120
+            Dim Large As Boolean
+            Using g As System.Drawing.Graphics = Me.CreateGraphics()
+                Large = g.DpiX >= 120
+            End Using
 
             Dim dpiMultWidth As Double = 1.0
             Dim dpiMultNumBox As Double = 1.0
