@@ -294,6 +294,7 @@ Public Class ucWorkCalendar
             ' handlers onto that dialog.
             _SelectorForm = New frmMasterFileSelect("useevents", "workcalendar", CurrDataTable, False, CurrSortMode)
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
         End Try
     End Sub
