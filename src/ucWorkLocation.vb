@@ -302,6 +302,7 @@ Public Class ucWorkLocation
             _SelectorForm = New frmMasterFileSelect("useevents", "workloc", _
                                       CurrDataTable, False, CType(CurrSortMode, frmMasterFileSelect.SortMode))
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
 
         End Try
