@@ -6,6 +6,16 @@ Public Class StartTests
         OnUi(Sub()
                  Assert.Equal("ACA Management (2026/Update)", MainForm.Text)
                  Assert.Equal(Global.FenvaZo.UserSecurityManager.USERSEC_ACAYEAR.UpdateAccess.Update, Global.FenvaZo.modGlobal._GlobalAccess)
+                 ' Arguments without a PORT pair (here: none could be parsed) still connect the JobMenu socket.
+                 Dim args = TELTANORSystem.TELTANORNetBase.TELTANORGlobal.CmdLineDictionary
+                 TELTANORSystem.TELTANORNetBase.TELTANORGlobal.CmdLineDictionary = New Dictionary(Of String, String)
+                 Try
+                     GetType(Global.FenvaZo.frmMain).Assembly.GetType("FenvaZo.EntryPoint").
+                         GetMethod("SetupJobMenuSocket", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, Nothing)
+                 Finally
+                     TELTANORSystem.TELTANORNetBase.TELTANORGlobal.CmdLineDictionary = args
+                     TELTANORSystem.TELTANORNetBase.TELTANORGlobal.CloseProgress()
+                 End Try
              End Sub)
     End Sub
 
