@@ -28,6 +28,11 @@ Public Class EmployerTests
                  Assert.True(f.chkSection4980H.Checked)
                  Assert.Equal("TESTUSER", Stored("01", "2026").RecordData.AuditID.Trim())
                  f.Close()
+                 ' A refused write reports its error on the record written, also after a read into another one.
+                 Dim again = Stored("01", "2026") : Stored("02", "2026")
+                 again.UpdateMode = The1095ALEData.UploadMode.Add
+                 Assert.False(Update1095ALEData(again))
+                 Assert.Equal("Record already exists.", again.DBError)
              End Sub, "ACAALE")
     End Sub
 
