@@ -241,6 +241,9 @@ Public Class PreferencesTests
         Assert.StartsWith("System.Xml.XmlException", import("employee,error" & vbLf & "ADAMS,R0000-918"))
         Assert.Equal("The file holds no IRS transmission error details (TransmitterErrorDetailGrp).",
                      import("<?xml version=""1.0""?><Employees><Employee>ADAMS</Employee></Employees>"))
+        ' A record ID with a single separator, as in the form's sample, is read without an error box.
+        Assert.Equal("", import("<r xmlns:ns2=""x""><TransmitterErrorDetailGrp><UniqueRecordId>1095C-26-00000101|7</UniqueRecordId>" &
+                                "<ns2:ErrorMessageDetail><ns2:Cd>AIRSH100</ns2:Cd></ns2:ErrorMessageDetail></TransmitterErrorDetailGrp></r>"))
     End Sub
 
 End Class
