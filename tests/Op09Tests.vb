@@ -65,6 +65,9 @@ Public Class Op09Tests
                                   {CStr(f.cboNameFlag.SelectedValue), f.txtFirstName.Text, CStr(f.cboAddressFlag.SelectedValue), f.txtAddres1.Text, f.txtCity.Text,
                                    CStr(f.cboState.SelectedValue), f.txtZIP.Text, CStr(f.cboFormFlag.SelectedValue)})
                      Assert.Equal({"1A", "2B", "99.50", "1E"}, {Cell(f, 0, 1), Cell(f, 0, 2), Cell(f, 0, 3), Cell(f, 1, 1)})
+                     f.tsbNext.PerformClick()
+                     Assert.Equal({"BAKER", "", ""}, {f.txtLastName.Text, f.txtAddres1.Text, f.txtCity.Text})
+                     f.tsbPrevious.PerformClick()
 
                      f.tsbDelete.PerformClick()
                      Assert.Null(Stored1095C("900000001"))
@@ -105,6 +108,8 @@ Public Class Op09Tests
                  Try
                      TypeCell(f, 4, 1, "1*H9") : TypeCell(f, 4, 2, "2-%") : TypeCell(f, 4, 3, "12a.345") : TypeCell(f, 4, 8, "9A02199")
                      Assert.Equal({"1H", "2-", "12.34", "90219"}, {Cell(f, 4, 1), Cell(f, 4, 2), Cell(f, 4, 3), Cell(f, 4, 8)})
+                     TypeCell(f, 4, 5, "1.23456")
+                     Assert.Equal("1.2345", Cell(f, 4, 5))
                      f.tsbSaveAndStay.PerformClick()
                      Dim m = Stored1095C("900000001").RecordData
                      Assert.Equal({"1H", "2-", "12.34", "90219"}, {m.OfferOfCoverage(4), m.SafeHarbor(4), m.MVCAmountYr(4).Trim(), m.MonthZip(4)})
@@ -131,6 +136,9 @@ Public Class Op09Tests
                      Assert.Equal({"A name is required if the Name Flag is set to Override Name.",
                                    "A valid SSN is required if the Override 'MA' SSN is selected.",
                                    "A valid State must be entered when the Address Flag is set to Override Address (US)."}, Messages.Skip(before))
+                     f.cboAddressFlag.SelectedValue = " " : f.chkOverrideSSN.Checked = True : f.txtACASSN.Text = "90000000 "
+                     f.tsbSaveAndStay.PerformClick()
+                     Assert.Equal("A valid SSN is required if the Override 'MA' SSN is selected.", Messages.Last())
                      Assert.Equal(" ", Stored1095C("900000001").RecordData.NameFlag)
                  Finally
                      f.IsDirty = False
