@@ -57,6 +57,10 @@ Public Class SearchTests
                  f.txtACAClassFrom.Text = "3"
                  f.tsmPerformSearch.PerformClick()
                  Assert.Equal({"DIAZ, ROBERT"}, Listed())
+                 f = Advanced()
+                 f.dtpHireDateEnd.DateOnScreen = #1/1/2017#
+                 f.tsbPerformSearch.PerformClick()
+                 Assert.Equal({"ADAMS, MARY L"}, Listed())
              End Sub)
     End Sub
 
@@ -119,6 +123,7 @@ Public Class SearchTests
                  f.tsmSortByCode.PerformClick()
                  Assert.Equal("01 - Alder Unified", f.cmbDistrict.Text)
                  Assert.Equal("02", f.ucEmpType.GetValues(False)(0))
+                 Assert.Equal(f.Racecdt.DefaultView.ToTable(True, "Value").Rows.Count, f.Racecdt.Rows.Count)
                  f.cmbTerminated.SelectedIndex = 2
                  f.tsbPerformSearch.PerformClick()
                  Assert.Equal({"CHEN, LINDA R"}, Listed())
