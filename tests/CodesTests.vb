@@ -96,7 +96,17 @@ Public Class CodesTests
                  f.tsbAdd.PerformClick()
                  Assert.Equal({"TableID can't be empty", "Missing/Overlapping FTE ranges specified.", "FTE ranges must be specified all the way up to 1.0000", "True"}, refusals)
                  Assert.DoesNotContain("BT06", Cells(f.grdMain, "colTableID"))
+                 ' Bands one 0.0001 step apart leave no gap.
+                 WhenShown(Of frmOP05Maint)(Sub(m)
+                                                m.txtTableID.Text = "BT07" : Band(m, 1, "0.0000", "0.3999") : Band(m, 2, "0.4000", "1.0000")
+                                                m.tsbSaveAndReturn.PerformClick()
+                                                If m.Visible Then m.tsbExit.PerformClick()
+                                            End Sub)
+                 f.tsbAdd.PerformClick()
+                 Assert.Equal("Record successfully added.", StatusText(f))
                  f.Close()
+                 Dim t = OP5Manager.GetACABenTableDetail(New OP5Manager.ACABenTableDetailRequestParms("001", "2026", "BT07"))
+                 OP5Manager.AddChangeDeleteACABenTable(New OP5Manager.AddChangeDeleteACABenTableRequestParm("2026", t) With {.UpdateMode = "D"})
              End Sub)
     End Sub
 #End Region
