@@ -163,6 +163,12 @@ Public Class CodesTests
                  Try
                      Assert.Equal({"0001 Teachers", "0002 Support Staff", "0007 Renamed 0007"},
                                   AddChangeDelete(Of frmMFClassCode)("MFCC", "ClassCode", "0007", "0008", Sub(f) f.cboDistricts.SelectedValue = "02"))
+                     ' With unsaved edits, cancelling a district change keeps the district shown.
+                     Dim g = Open(Of frmMFClassCode)("MFCC")
+                     Click(g, "tsbAddLine")
+                     Answer = DialogResult.Cancel : g.cboDistricts.SelectedValue = "02" : Answer = DialogResult.OK
+                     Assert.Equal("01", CStr(g.cboDistricts.SelectedValue))
+                     g.Close()
                  Finally
                      UpdateClassCodeMasterfile(New ClassCodeData With {.District = "02", .ClassCode = "0007", .UpdateMode = ClassCodeData.CCUpdateMode.Delete})
                  End Try
