@@ -96,6 +96,7 @@ Public Class ucRetSys
         Try
             _SelectorForm = New frmMasterFileSelect("useevents", "retsys", Me.CurrDataTable, False, CType(CurrSortMode, frmMasterFileSelect.SortMode))
             _SelectorForm.ShowDialog()
+            _SelectorForm.Dispose()
         Catch ex As Exception
         End Try
     End Sub
