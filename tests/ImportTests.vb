@@ -40,6 +40,10 @@ Public Class ImportTests
                      c = Stored1095C("900000004")
                      Assert.Equal({"1H", "1E", "1E"}, {0, 3, 11}.Select(Function(i) c.RecordData.OfferOfCoverage(i)))
                      Assert.Equal({"90210", "110.25"}, {c.RecordData.MonthZip(11).Trim(), c.RecordData.MVCAmountYr(3).Trim()})
+                     ' Save and Close closes the screen once the save went through.
+                     frm.tsbVerify.PerformClick()
+                     frm.tsbSaveClose.PerformClick()
+                     Assert.True(frm.IsDisposed)
                      c.UpdateMode = The1095CData.UploadMode.Delete
                      Assert.True(Update1095CData(c))
                  Finally
