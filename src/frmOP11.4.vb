@@ -384,7 +384,11 @@ Partial Public Class frmOP11
         Try
             SubmitJob(sender, e)
         Catch ex As Exception
-
+            Try
+                Me.DisplayStatus("Report submission failed.")
+            Catch
+            End Try
+            MsgBox("Report submission failed: " & ex.Message, MsgBoxStyle.Exclamation, "Submit job")
         End Try
     End Sub
 
