@@ -128,6 +128,14 @@ Public Class ImportTests
                  save(RetUploadData.BlankMeaning.Significant, "")
                  Dim c = Stored1095C("900000004")
                  Assert.Equal("", c.RecordData.OfferOfCoverage(1).Trim())
+                 ' A wide row in Ignore mode skips its blank January and still applies March.
+                 Dim wide As New RetUploadData With {.UpdateMode = RetUploadData.UploadMode.Change, .BlankLines = RetUploadData.BlankMeaning.Ignore}
+                 Dim line As New RetUploadData.WideDataLine With {.District = "001", .EmpID = "900000004", .PlanStart = "1"}
+                 line.Data14(2) = "1A"
+                 wide.AddWideLineToDataTable(line)
+                 Assert.True(UpdateUploadData(wide), wide.DBError)
+                 c = Stored1095C("900000004")
+                 Assert.Equal("1A", c.RecordData.OfferOfCoverage(2))
                  c.UpdateMode = The1095CData.UploadMode.Delete
                  Assert.True(Update1095CData(c))
              End Sub)
