@@ -43,29 +43,26 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         ' added 2/28/08 for Districts
         With ucEmpType
             .CurrSortMode = Me.SortMode
-            'BZ1389 
             If .CurrDataTable Is Nothing OrElse districtChanged Then
                 ' Cleared before the new table is set, so a value picked under the old
                 ' district does not survive.
-                If districtChanged Then .ClearField() 'BZ1906 
+                If districtChanged Then .ClearField()
                 .CurrDataTable = Emptypecdt
             End If
         End With
 
         With ucRepCode
             .CurrSortMode = Me.SortMode
-            'BZ1389 
             If .CurrDataTable Is Nothing OrElse districtChanged Then
-                If districtChanged Then .ClearField() 'BZ1906
+                If districtChanged Then .ClearField()
                 .CurrDataTable = Reportcodecdt
             End If
         End With
 
         With ucLeaveGrp
             .CurrSortMode = Me.SortMode
-            'BZ1389 
             If .CurrDataTable Is Nothing OrElse districtChanged Then
-                If districtChanged Then .ClearField() 'BZ1906
+                If districtChanged Then .ClearField()
                 .CurrDataTable = Leavegroupcdt
             End If
         End With
@@ -77,63 +74,56 @@ Partial Public Class frmEmployeeAdvancedSearchEx
             tempDV.RowFilter = "UseFlag = 'W'"
             Workloccdt = tempDV.ToTable
             .CurrSortMode = Me.SortMode
-            'BZ1389 
             If .CurrDataTable Is Nothing OrElse districtChanged Then
                 ' Copies keep the control's table separate from Payloccdt and Workloccdt,
                 ' which are replaced on each call.
-                If districtChanged Then .ClearField() 'BZ1906
+                If districtChanged Then .ClearField()
                 .CurrDataTable = Workloccdt.Copy
             End If
         End With
 
         With ucPayLocation
             .CurrSortMode = Me.SortMode
-            'BZ1389 
             If .CurrDataTable Is Nothing OrElse districtChanged Then
-                If districtChanged Then .ClearField() 'BZ1906
+                If districtChanged Then .ClearField()
                 .CurrDataTable = Payloccdt.Copy
             End If
         End With
 
         With ucJobCategory
             .CurrSortMode = Me.SortMode
-            'BZ1389 
             If .CurrDataTable Is Nothing OrElse districtChanged Then
-                If districtChanged Then .ClearField() 'BZ1906
+                If districtChanged Then .ClearField()
                 .CurrDataTable = Jobcatcdt
             End If
         End With
 
         With ucBargainingUnit
             .CurrSortMode = Me.SortMode
-            'BZ1389 
             If .CurrDataTable Is Nothing OrElse districtChanged Then
-                If districtChanged Then .ClearField() 'BZ1906
+                If districtChanged Then .ClearField()
                 .CurrDataTable = Bargunitcdt
             End If
         End With
 
         With ucTerminationReason
             .CurrSortMode = Me.SortMode
-            'BZ1389 
             If .CurrDataTable Is Nothing OrElse districtChanged Then
-                If districtChanged Then .ClearField() 'BZ1906
+                If districtChanged Then .ClearField()
                 .CurrDataTable = Termcodecdt
             End If
         End With
 
         With ucControlGroup
             .CurrSortMode = Me.SortMode
-            'BZ1389 
             If .CurrDataTable Is Nothing OrElse districtChanged Then
-                If districtChanged Then .ClearField() 'BZ1906
+                If districtChanged Then .ClearField()
                 .CurrDataTable = Controlgrpcdt
             End If
         End With
 
         With ucEthnicCode
             .CurrSortMode = Me.SortMode
-            'BZ1389 
             If .CurrDataTable Is Nothing Then
                 .CurrDataTable = Ethniccdt
             End If
@@ -141,16 +131,14 @@ Partial Public Class frmEmployeeAdvancedSearchEx
 
         With ucPayCode
             .CurrSortMode = Me.SortMode
-            'BZ1389 
             If .CurrDataTable Is Nothing OrElse districtChanged Then
-                If districtChanged Then .ClearField() 'BZ1906
+                If districtChanged Then .ClearField()
                 .CurrDataTable = Paycodecdt
             End If
         End With
 
         With ucRetSys
             .CurrSortMode = Me.SortMode
-            'BZ1389 
             If .CurrDataTable Is Nothing Then
                 .CurrDataTable = Retsyscdt
             End If
@@ -158,16 +146,14 @@ Partial Public Class frmEmployeeAdvancedSearchEx
 
         With ucJobCode
             .CurrSortMode = Me.SortMode
-            'BZ1389 
             If .CurrDataTable Is Nothing OrElse districtChanged Then
-                If districtChanged Then .ClearField() 'BZ1906
+                If districtChanged Then .ClearField()
                 .CurrDataTable = Jobcodecdt
             End If
         End With
 
         With ucRaceEthnic
             .CurrSortMode = Me.SortMode
-            'BZ1389 
             If .CurrDataTable Is Nothing Then
                 ' A copy, so ucRaceEthnic and ucEthnicCode never share one table instance.
                 .CurrDataTable = Ethniccdt.Copy()
@@ -176,36 +162,32 @@ Partial Public Class frmEmployeeAdvancedSearchEx
 
         With ucWorkCalendar
             .CurrSortMode = Me.SortMode
-            'BZ1389 
             If .CurrDataTable Is Nothing OrElse districtChanged OrElse FYChanged Then
-                If districtChanged Then .ClearField() 'BZ1906
+                If districtChanged Then .ClearField()
                 .CurrDataTable = Workcalendarcdt
             End If
         End With
 
         With ucSalarySchedule
             .CurrSortMode = Me.SortMode
-            'BZ1389 
             If .CurrDataTable Is Nothing OrElse districtChanged OrElse FYChanged Then
-                If districtChanged Then .ClearField() 'BZ1906
+                If districtChanged Then .ClearField()
                 .CurrDataTable = Salaryschedulecdt
             End If
         End With
 
         With ucPaySchedule
             .CurrSortMode = Me.SortMode
-            'BZ1389 
             If .CurrDataTable Is Nothing OrElse districtChanged OrElse FYChanged Then
-                If districtChanged Then .ClearField() 'BZ1906
+                If districtChanged Then .ClearField()
                 .CurrDataTable = Payschedulecdt
             End If
         End With
 
         With ucStatDedProfile
             .CurrSortMode = Me.SortMode
-            'BZ1389 
             If .CurrDataTable Is Nothing OrElse districtChanged OrElse FYChanged Then
-                If districtChanged Then .ClearField() 'BZ1906
+                If districtChanged Then .ClearField()
                 .CurrDataTable = Statdedprofilecdt
             End If
         End With
@@ -363,7 +345,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
                 theJobCodeRequest = New JobCodeRequest
                 theJobCodeRequest.DistrictCode = dist
                 theJobCodeRequest.JobCode = Space(6)
-                'BZ #1280 - Make this a synchronous call since it's required to continue
+                'Make this a synchronous call since it's required to continue
                 GetJobCodesEx(EntryPoint._MySocketProxy, theJobCodeRequest.ToString)
                 ' This relies on GetJobCodesEx having filled Jobcodecdt before returning. An
                 ' exception anywhere in this method skips every later step, including the
