@@ -1636,7 +1636,7 @@ ReadyToStartApp:
             'send on a roundtrip to the server every time, especially since the returned array of linknodes (used below) already contains that information
             SetLinkNodeSecFlag(theLinkNodeMatchingMF)
 
-            'bugzilla (issue 3270) now, warn the user if the effective security on the module will be SX (which means no access at all)
+            'now, warn the user if the effective security on the module will be SX (which means no access at all)
             If theLinkNodeMatchingMF.SecurityFlag = "X" Then
                 'so, the access is explictly turned off for this user
                 'show the error message and return from the command argument processing (time to wait for anther adventure in life)
@@ -1825,7 +1825,7 @@ Exiting:
                         LN.SecurityFlag = "R"
                     End If
 
-                Case Else 'access is explicitly turned off for the module/task. PPL bug 3250
+                Case Else 'access is explicitly turned off for the module/task.
 
                     LN.SecurityFlag = "X"
 
