@@ -597,48 +597,48 @@ ReadyToStartApp:
 
     Friend Sub GetUserSecurity()
 
-        Dim variableName As String = Nothing
+        Dim theSecurityReply As String = Nothing
 
-        variableName = QSSClass.ProcessRequestForUSERSEC(EMPMASK, 1, 70)
+        theSecurityReply = QSSClass.ProcessRequestForUSERSEC(EMPMASK, 1, 70)
 
-        Dim theSB_EMPMASK As New StringBuilder(variableName)
+        Dim theSB_EMPMASK As New StringBuilder(theSecurityReply)
 
-        variableName = QSSClass.ProcessRequestForUSERSEC(GUIEMPID, 1, 70)
+        theSecurityReply = QSSClass.ProcessRequestForUSERSEC(GUIEMPID, 1, 70)
 
-        Dim theSB_GUIEMPID As New StringBuilder(variableName)
+        Dim theSB_GUIEMPID As New StringBuilder(theSecurityReply)
 
-        variableName = QSSClass.ProcessRequestForUSERSEC(GETEMX, 1, 70)
+        theSecurityReply = QSSClass.ProcessRequestForUSERSEC(GETEMX, 1, 70)
 
-        Dim theSB_GETEMX As New StringBuilder(variableName)
+        Dim theSB_GETEMX As New StringBuilder(theSecurityReply)
 
 #Region "Sec Grp 1 for PositionMaint"
 
-        variableName = QSSClass.ProcessRequestForUSERSEC(POSCTL, 1, 70)
+        theSecurityReply = QSSClass.ProcessRequestForUSERSEC(POSCTL, 1, 70)
 
-        Dim theSB_POSCTL As New StringBuilder(variableName)
+        Dim theSB_POSCTL As New StringBuilder(theSecurityReply)
 
 #End Region
 
 
-        variableName = QSSClass.ProcessRequestForUSERSEC(CHGDIS0, 1, 70)
+        theSecurityReply = QSSClass.ProcessRequestForUSERSEC(CHGDIS0, 1, 70)
 
-        variableName = Trim(variableName)
+        theSecurityReply = Trim(theSecurityReply)
 
         Const FiftyChars As Integer = 50
 
         ' Each half is forced to exactly 50 characters. This keeps the CHGDIS1 part starting at
         ' index 50 of the combined string, however long the raw reply was.
-        variableName = QSSNetBase.CoreRoutines.GetFixedLengthString(variableName, FiftyChars, " "c, True)
+        theSecurityReply = QSSNetBase.CoreRoutines.GetFixedLengthString(theSecurityReply, FiftyChars, " "c, True)
 
-        Dim theSB_CHGDIS As New StringBuilder(variableName)
+        Dim theSB_CHGDIS As New StringBuilder(theSecurityReply)
 
-        variableName = QSSClass.ProcessRequestForUSERSEC(CHGDIS1, 1, 70)
+        theSecurityReply = QSSClass.ProcessRequestForUSERSEC(CHGDIS1, 1, 70)
 
-        variableName = Trim(variableName)
+        theSecurityReply = Trim(theSecurityReply)
 
-        variableName = QSSNetBase.CoreRoutines.GetFixedLengthString(variableName, FiftyChars, " "c, True)
+        theSecurityReply = QSSNetBase.CoreRoutines.GetFixedLengthString(theSecurityReply, FiftyChars, " "c, True)
 
-        theSB_CHGDIS = theSB_CHGDIS.Append(variableName)
+        theSB_CHGDIS = theSB_CHGDIS.Append(theSecurityReply)
 
         Try
 
@@ -1246,22 +1246,22 @@ ReadyToStartApp:
             CurrentItem += 1
             percentCompleted = CInt(CurrentItem / TotalItems * 100)
 
-            Dim theTreeForeColorArgB As String = QSSXDSProxy.SettingValue("GENERAL", "MainTreeForeColor", "")
+            Dim theTreeColorArgB As String = QSSXDSProxy.SettingValue("GENERAL", "MainTreeForeColor", "")
             CurrentItem += 1
             ' Only a numeric, non-zero ARGB value is used. Zero, which would be fully transparent
             ' black, is treated like a missing value and gives the default black.
-            If IsNumeric(theTreeForeColorArgB) AndAlso theTreeForeColorArgB <> "0" Then
-                SettingsTreeForeColor = Color.FromArgb(CInt(theTreeForeColorArgB))
+            If IsNumeric(theTreeColorArgB) AndAlso theTreeColorArgB <> "0" Then
+                SettingsTreeForeColor = Color.FromArgb(CInt(theTreeColorArgB))
             Else
                 SettingsTreeForeColor = Color.Black
             End If
 
             ' The variable is reused for the back colour, with the same rules and a default of
             ' white.
-            theTreeForeColorArgB = QSSXDSProxy.SettingValue("GENERAL", "MainTreeBackColor", "")
+            theTreeColorArgB = QSSXDSProxy.SettingValue("GENERAL", "MainTreeBackColor", "")
             CurrentItem += 1
-            If IsNumeric(theTreeForeColorArgB) AndAlso theTreeForeColorArgB <> "0" Then
-                SettingsTreeBackColor = Color.FromArgb(CInt(theTreeForeColorArgB))
+            If IsNumeric(theTreeColorArgB) AndAlso theTreeColorArgB <> "0" Then
+                SettingsTreeBackColor = Color.FromArgb(CInt(theTreeColorArgB))
             Else
                 SettingsTreeBackColor = Color.White
             End If
@@ -1906,19 +1906,19 @@ Exiting:
     End Sub
 
 
-    Private Sub _HRSCB_NotifyErrorInfo(ByVal sender As Object, ByRef lngErrorNum As Integer, ByVal strErrorInformation As String) Handles _SCBJobMenu.NotifyErrorInfo
+    Private Sub _SCBJobMenu_NotifyErrorInfo(ByVal sender As Object, ByRef lngErrorNum As Integer, ByVal strErrorInformation As String) Handles _SCBJobMenu.NotifyErrorInfo
 
     End Sub
 
-    Private Sub _HRSCB_NotifyProcessCommand(ByVal sender As Object, ByRef MH As TELTANORNetBase.TELTANORSocketProxy.MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As TELTANORNetBase.TELTANORSocketProxy.ServerRequestStatus) Handles _SCBJobMenu.NotifyProcessCommand
+    Private Sub _SCBJobMenu_NotifyProcessCommand(ByVal sender As Object, ByRef MH As TELTANORNetBase.TELTANORSocketProxy.MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As TELTANORNetBase.TELTANORSocketProxy.ServerRequestStatus) Handles _SCBJobMenu.NotifyProcessCommand
 
     End Sub
 
-    Private Sub _HRSCB_NotifyReceiveComplete(ByVal sender As Object, ByRef MH As TELTANORNetBase.TELTANORSocketProxy.MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As TELTANORNetBase.TELTANORSocketProxy.ServerRequestStatus) Handles _SCBJobMenu.NotifyReceiveComplete
+    Private Sub _SCBJobMenu_NotifyReceiveComplete(ByVal sender As Object, ByRef MH As TELTANORNetBase.TELTANORSocketProxy.MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As TELTANORNetBase.TELTANORSocketProxy.ServerRequestStatus) Handles _SCBJobMenu.NotifyReceiveComplete
 
     End Sub
 
-    Private Sub _HRSCB_NotifyServerTimeout(ByVal sender As Object) Handles _SCBJobMenu.NotifyServerTimeout
+    Private Sub _SCBJobMenu_NotifyServerTimeout(ByVal sender As Object) Handles _SCBJobMenu.NotifyServerTimeout
 
     End Sub
 
