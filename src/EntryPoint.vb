@@ -311,7 +311,7 @@ Module EntryPoint
         End If
 
         'Here we instruct all the HookUpHandlers what the form's Close button does in their own Window Tasks 
-        QSSClass.RegisterMainForm(CType(_mainForm, Form))
+        QSSClass.RegisterMainForm(_mainForm)
 
         'Here we instruct all the HookUpHandlers what the Settings property page do. 
         QSSGlobal.RegisterTerminator(_mainForm)
@@ -1749,7 +1749,7 @@ Exiting:
         'link node which will lead to the form, if an app(link?) node is outside of the RCM, then
         'it is too late to ensure anytging
 
-        Dim theSecFlag As String = CType(__GlobalSecurityFlag, String)
+        Dim theSecFlag As String = __GlobalSecurityFlag
 
         ' security for this module within QPC. always on application read at this point
         Select Case theSecFlag
