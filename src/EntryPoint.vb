@@ -1683,7 +1683,7 @@ ReadyToStartApp:
             ' A 6-character key is treated as an external reference, which matches
             ' EMP_EXT_REF_LEN. A 9-character key is treated as an SSN. Any other length leaves
             ' SearchCategory at its default.
-            If empKey.Length = 6 Then
+            If empKey.Length = EMP_EXT_REF_LEN Then
                 empsearchSpec.SearchCategory = Employee.EMP_SEARCH_CATEGORY.SearchByExternalReference
 
             ElseIf empKey.Length = 9 Then
