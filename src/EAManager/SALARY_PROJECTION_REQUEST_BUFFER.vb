@@ -68,7 +68,6 @@ Public Class SALARY_PROJECTION_REQUEST_BUFFER
             theSB.Append(GetFixedLengthString(.WorkCalendar, 4, Space(1), True))
             theSB.Append(GetFixedLengthString(FormatNumericString(.Percent.Trim(), "##0.00"), 6, Space(1), False))
             theSB.Append(GetFixedLengthString(FormatNumericString(.SalaryYears.Trim(), "##0.00"), 6, Space(1), False))
-            Dim bourceList As String = ""
             Dim bourceListArr As String = ""
             ' Exactly 20 bonus slots are always written. Nothing, or more than 20 codes, gives 20
             ' blank slots; fewer codes are followed by blank slots. The padding assumes each
@@ -77,8 +76,7 @@ Public Class SALARY_PROJECTION_REQUEST_BUFFER
             If Not .EOBBonusCodes Is Nothing AndAlso .EOBBonusCodes.Length <= 20 Then
                 emptyBourceCnt = 20 - .EOBBonusCodes.Length
                 For i As Integer = 0 To .EOBBonusCodes.Length - 1
-                    bourceList = .EOBBonusCodes(i).ToString()
-                    theSB.Append(bourceList)
+                    theSB.Append(.EOBBonusCodes(i).ToString())
                 Next
             End If
             bourceListArr = Space(emptyBourceCnt * EMPLOYEE_BONUS_CODE.BUFFERSIZE)
