@@ -68,20 +68,20 @@ Public Class SALARY_PROJECTION_REQUEST_BUFFER
             theSB.Append(GetFixedLengthString(.WorkCalendar, 4, Space(1), True))
             theSB.Append(GetFixedLengthString(FormatNumericString(.Percent.Trim(), "##0.00"), 6, Space(1), False))
             theSB.Append(GetFixedLengthString(FormatNumericString(.SalaryYears.Trim(), "##0.00"), 6, Space(1), False))
-            Dim bourceListArr As String = ""
+            Dim blankBonusSlots As String = ""
             ' Exactly 20 bonus slots are always written. Nothing, or more than 20 codes, gives 20
             ' blank slots; fewer codes are followed by blank slots. The padding assumes each
             ' code's ToString is EMPLOYEE_BONUS_CODE.BUFFERSIZE wide.
-            Dim emptyBourceCnt As Integer = 20
+            Dim emptyBonusSlotCnt As Integer = 20
             If Not .EOBBonusCodes Is Nothing AndAlso .EOBBonusCodes.Length <= 20 Then
-                emptyBourceCnt = 20 - .EOBBonusCodes.Length
+                emptyBonusSlotCnt = 20 - .EOBBonusCodes.Length
                 For i As Integer = 0 To .EOBBonusCodes.Length - 1
                     theSB.Append(.EOBBonusCodes(i).ToString())
                 Next
             End If
-            bourceListArr = Space(emptyBourceCnt * EMPLOYEE_BONUS_CODE.BUFFERSIZE)
+            blankBonusSlots = Space(emptyBonusSlotCnt * EMPLOYEE_BONUS_CODE.BUFFERSIZE)
 
-            If bourceListArr <> String.Empty Then theSB.Append(bourceListArr)
+            If blankBonusSlots <> String.Empty Then theSB.Append(blankBonusSlots)
             ' Both branches write 50 chars: all blanks when __MPE is set, otherwise two 10-char
             ' dates and 30 blanks.
             If __MPE Then
