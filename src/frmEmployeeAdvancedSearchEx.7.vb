@@ -19,15 +19,15 @@ Partial Public Class frmEmployeeAdvancedSearchEx
     ''' column renames throw.
     ''' </summary>
     Private Sub _XDSCB_DoneGettingMFEx(sender)
-        Dim lstrings As New Dictionary(Of String, Object)
-        lstrings.Clear()
+        Dim selectionParms As New Dictionary(Of String, Object)
+        selectionParms.Clear()
 
         Dim dt As DataTable = Nothing
 
-        QSSXDSProxy.SetupMF("PERPAY.M_RET_SYSTEM", "RETSYS1", lstrings, "MrsCode", _
+        QSSXDSProxy.SetupMF("PERPAY.M_RET_SYSTEM", "RETSYS1", selectionParms, "MrsCode", _
                             "No", "YES", "NO VALUE!", "Yes", "Yes", "NO VALUE!", _
                             "Yes", "Yes", "NO VALUE!", "")
-        DTR.Retsysdt = QSSXDSProxy.ReturnMFAsDataTable(lstrings, New M_RET_SYSTEM, _MySocketProxy.ServerDataType, New String() {"MrsCode", "MrsName"})
+        DTR.Retsysdt = QSSXDSProxy.ReturnMFAsDataTable(selectionParms, New M_RET_SYSTEM, _MySocketProxy.ServerDataType, New String() {"MrsCode", "MrsName"})
         Retsyscdt = DTR.Retsysdt
         dt = Retsyscdt
         ' The renames must come before the computed columns are added, because their expressions
@@ -62,11 +62,11 @@ Partial Public Class frmEmployeeAdvancedSearchEx
 
         ' When not requested, DTR.Ethnicdt from an earlier load is used as it stands.
         If _ethnicRequested Then
-            lstrings.Clear()
+            selectionParms.Clear()
             QSSXDSProxy.SetupMF("PERPAY.M_ETHNIC", _
-                                "ETHNIC1", lstrings, "Code", "No", "Yes", "NO VALUE!", _
+                                "ETHNIC1", selectionParms, "Code", "No", "Yes", "NO VALUE!", _
                                 "Yes", "Yes", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "")
-            DTR.Ethnicdt = QSSXDSProxy.ReturnMFAsDataTable(lstrings, New M_ETHNIC, _MySocketProxy.ServerDataType, New String() {"Code", "Name"})
+            DTR.Ethnicdt = QSSXDSProxy.ReturnMFAsDataTable(selectionParms, New M_ETHNIC, _MySocketProxy.ServerDataType, New String() {"Code", "Name"})
 
         End If
         Ethniccdt = DTR.Ethnicdt
@@ -106,11 +106,11 @@ Partial Public Class frmEmployeeAdvancedSearchEx
 
         End Try
 
-        lstrings.Clear()
+        selectionParms.Clear()
         QSSXDSProxy.SetupMF("PERPAY.M_ABT_LV_GROUP", _
-                            "LG1", lstrings, "LvgCode", "No", "YES", "NO VALUE!", _
+                            "LG1", selectionParms, "LvgCode", "No", "YES", "NO VALUE!", _
                             "Yes", "Yes", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "")
-        DTR.Leavegroupdt = QSSXDSProxy.ReturnMFAsDataTable(lstrings, New M_ABT_LV_GROUP, _MySocketProxy.ServerDataType, New String() {"LvgCode", "LvgName", "LvgDiNo"})
+        DTR.Leavegroupdt = QSSXDSProxy.ReturnMFAsDataTable(selectionParms, New M_ABT_LV_GROUP, _MySocketProxy.ServerDataType, New String() {"LvgCode", "LvgName", "LvgDiNo"})
         Leavegroupcdt = DTR.Leavegroupdt
         dt = Leavegroupcdt
         dt.Columns(0).ColumnName = "Value"
@@ -145,11 +145,11 @@ Partial Public Class frmEmployeeAdvancedSearchEx
 
         End Try
         DTR.Leavegroupdt = Leavegroupcdt
-        lstrings.Clear()
+        selectionParms.Clear()
         QSSXDSProxy.SetupMF("PERPAY.M_JOB_CAT", _
-                            "JOBCAT1", lstrings, "Code", "No", "YES", "NO VALUE!", _
+                            "JOBCAT1", selectionParms, "Code", "No", "YES", "NO VALUE!", _
                             "Yes", "Yes", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "")
-        DTR.Jobcatdt = QSSXDSProxy.ReturnMFAsDataTable(lstrings, New M_JOB_CAT, _MySocketProxy.ServerDataType, New String() {"Code", "Name", "Dist"})
+        DTR.Jobcatdt = QSSXDSProxy.ReturnMFAsDataTable(selectionParms, New M_JOB_CAT, _MySocketProxy.ServerDataType, New String() {"Code", "Name", "Dist"})
         Jobcatcdt = DTR.Jobcatdt
         dt = Jobcatcdt
         dt.Columns(0).ColumnName = "Value"
@@ -171,10 +171,10 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         dt = Nothing
         DTR.Jobcatdt = Jobcatcdt
 
-        lstrings.Clear()
+        selectionParms.Clear()
         QSSXDSProxy.SetupMF("PERPAY.LOCATION", _
-                            "LOC1", lstrings, "No", "No", "YES", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "")
-        DTR.Paylocdt = QSSXDSProxy.ReturnMFAsDataTable(lstrings, New LOCATION, _MySocketProxy.ServerDataType, New String() {"No", "Name", "DiNo", "UseFlag"})
+                            "LOC1", selectionParms, "No", "No", "YES", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "")
+        DTR.Paylocdt = QSSXDSProxy.ReturnMFAsDataTable(selectionParms, New LOCATION, _MySocketProxy.ServerDataType, New String() {"No", "Name", "DiNo", "UseFlag"})
         Payloccdt = DTR.Paylocdt
         dt = Payloccdt
         dt.Columns(0).ColumnName = "Value"
@@ -197,11 +197,11 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         dt = Nothing
         DTR.Paylocdt = Payloccdt
 
-        lstrings.Clear()
+        selectionParms.Clear()
         QSSXDSProxy.SetupMF("PERPAY.M_CONTROL_GROUP", _
-                            "CTRLGRP1", lstrings, "McgGroup", "No", "YES", "NO VALUE!", _
+                            "CTRLGRP1", selectionParms, "McgGroup", "No", "YES", "NO VALUE!", _
                             "Yes", "Yes", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "")
-        DTR.Controlgrpdt = QSSXDSProxy.ReturnMFAsDataTable(lstrings, New M_CONTROL_GROUP, _MySocketProxy.ServerDataType, New String() {"McgGroup", "McgName", "McgDiNo"})
+        DTR.Controlgrpdt = QSSXDSProxy.ReturnMFAsDataTable(selectionParms, New M_CONTROL_GROUP, _MySocketProxy.ServerDataType, New String() {"McgGroup", "McgName", "McgDiNo"})
         Controlgrpcdt = DTR.Controlgrpdt
         dt = Controlgrpcdt
         dt.Columns(0).ColumnName = "Value"
@@ -235,11 +235,11 @@ Partial Public Class frmEmployeeAdvancedSearchEx
 
         End Try
         DTR.Controlgrpdt = Controlgrpcdt
-        lstrings.Clear()
+        selectionParms.Clear()
         QSSXDSProxy.SetupMF("PERPAY.M_TERM_CODE", _
-                            "TERMCODE1", lstrings, "Code", "No", "YES", "NO VALUE!", _
+                            "TERMCODE1", selectionParms, "Code", "No", "YES", "NO VALUE!", _
                             "Yes", "Yes", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "")
-        DTR.Termcodedt = QSSXDSProxy.ReturnMFAsDataTable(lstrings, New M_TERM_CODE, _MySocketProxy.ServerDataType, New String() {"Code", "Name", "Dist"})
+        DTR.Termcodedt = QSSXDSProxy.ReturnMFAsDataTable(selectionParms, New M_TERM_CODE, _MySocketProxy.ServerDataType, New String() {"Code", "Name", "Dist"})
         Termcodecdt = DTR.Termcodedt
         dt = Termcodecdt
         dt.Columns(0).ColumnName = "Value"
@@ -273,11 +273,11 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         DTR.Termcodedt = Termcodecdt
         If _empTypeRequested Then
 
-            lstrings.Clear()
+            selectionParms.Clear()
             QSSXDSProxy.SetupMF("PERPAY.M_EMP_TYPE", _
-                                "EMPTYPE1", lstrings, "Code", "No", "Yes", "NO VALUE!", _
+                                "EMPTYPE1", selectionParms, "Code", "No", "Yes", "NO VALUE!", _
                                 "Yes", "Yes", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "")
-            DTR.Emptypedt = QSSXDSProxy.ReturnMFAsDataTable(lstrings, New M_EMP_TYPE, _MySocketProxy.ServerDataType, New String() {"Code", "Name", "Dist"})
+            DTR.Emptypedt = QSSXDSProxy.ReturnMFAsDataTable(selectionParms, New M_EMP_TYPE, _MySocketProxy.ServerDataType, New String() {"Code", "Name", "Dist"})
         End If
 
         Emptypecdt = DTR.Emptypedt
@@ -313,9 +313,9 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         DTR.Emptypedt = Emptypecdt
         If _bargainingUnitRequested Then
 
-            lstrings.Clear()
-            QSSXDSProxy.SetupMF("PERPAY.M_BARG_UNIT", "BARGAININGUNIT1", lstrings, "Code", "No", "Yes", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "")
-            DTR.Bargunitdt = QSSXDSProxy.ReturnMFAsDataTable(lstrings, New M_BARG_UNIT, _MySocketProxy.ServerDataType, New String() {"Code", "Name", "Dist"})
+            selectionParms.Clear()
+            QSSXDSProxy.SetupMF("PERPAY.M_BARG_UNIT", "BARGAININGUNIT1", selectionParms, "Code", "No", "Yes", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "")
+            DTR.Bargunitdt = QSSXDSProxy.ReturnMFAsDataTable(selectionParms, New M_BARG_UNIT, _MySocketProxy.ServerDataType, New String() {"Code", "Name", "Dist"})
         End If
 
         Bargunitcdt = DTR.Bargunitdt
@@ -340,9 +340,9 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         DTR.Bargunitdt = Bargunitcdt
         If _reportCodeRequested Then
 
-            lstrings.Clear()
-            QSSXDSProxy.SetupMF("PERPAY.M_REPORT_CODE", "REPORTCODE1", lstrings, "Code", "No", "Yes", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "")
-            DTR.Reportcodedt = QSSXDSProxy.ReturnMFAsDataTable(lstrings, New M_REPORT_CODE, _MySocketProxy.ServerDataType, New String() {"Code", "Name", "Dist"})
+            selectionParms.Clear()
+            QSSXDSProxy.SetupMF("PERPAY.M_REPORT_CODE", "REPORTCODE1", selectionParms, "Code", "No", "Yes", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "")
+            DTR.Reportcodedt = QSSXDSProxy.ReturnMFAsDataTable(selectionParms, New M_REPORT_CODE, _MySocketProxy.ServerDataType, New String() {"Code", "Name", "Dist"})
 
         End If
         Reportcodecdt = DTR.Reportcodedt
@@ -367,9 +367,9 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         DTR.Reportcodedt = Reportcodecdt
         If _voldedRequested Then
 
-            lstrings.Clear()
-            QSSXDSProxy.SetupMF("PERPAY.VOL_DEDS", "VOL_DEDS", lstrings, "No", "No", "Yes", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "")
-            DTR.Voldeddt = QSSXDSProxy.ReturnMFAsDataTable(lstrings, New VOL_DEDS, _MySocketProxy.ServerDataType, New String() {"No", "Name"})
+            selectionParms.Clear()
+            QSSXDSProxy.SetupMF("PERPAY.VOL_DEDS", "VOL_DEDS", selectionParms, "No", "No", "Yes", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "Yes", "Yes", "NO VALUE!", "")
+            DTR.Voldeddt = QSSXDSProxy.ReturnMFAsDataTable(selectionParms, New VOL_DEDS, _MySocketProxy.ServerDataType, New String() {"No", "Name"})
         End If
         Voldedcdt = DTR.Voldeddt
         dt = Voldedcdt
