@@ -486,7 +486,6 @@ Partial Public Class frmEmployeeAdvancedSearchEx
 
     Protected Friend Sub GetJobCodesEx(ByRef SearchSocket As QSSSocketProxy, _
                                         ByVal Key As String)
-        Dim TmpUserId As String = Key
         _SCB.Caching = MySocketCallBack.CACHING_MODE.CACHE_RECORDS
         _SCB.ResetRecords()
         _SCB.SuppressStatus = True
@@ -503,7 +502,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
                                                 "03", _
                                                 "00", _
                                                 "N", _
-                                                TmpUserId)
+                                                Key)
         ' The flag is set before SendCommand. If it were set afterwards, a reply that arrives
         ' during the send could clear it first, and the wait loop below would then spin forever.
         _IsProcessing = True
