@@ -93,12 +93,12 @@ Public Class frmMFOfferOfCoverage
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub frmRQInspect_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _
+    Private Sub frmMFOfferOfCoverage_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _
         Me.KeyPress
         ' Any key press or mouse move on the form clears the status message.
         DisplayStatus("")
     End Sub
-    Private Sub frmRQInspect_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles _
+    Private Sub frmMFOfferOfCoverage_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles _
         Me.MouseMove
         DisplayStatus("")
     End Sub
