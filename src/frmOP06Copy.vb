@@ -65,14 +65,14 @@ Public Class frmOP06Copy
     ''' <summary>
     ''' Any key press on the form clears the status message.
     ''' </summary>
-    Private Sub frmRQInspect_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub frmOP06Copy_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         DisplayStatus("")
     End Sub
 
     ''' <summary>
     ''' This handles MouseMove, so any mouse movement over the form clears the status message.
     ''' </summary>
-    Private Sub frmRQInspect_MouseClick(sender As Object, e As MouseEventArgs) Handles Me.MouseMove
+    Private Sub frmOP06Copy_MouseMove(sender As Object, e As MouseEventArgs) Handles Me.MouseMove
         DisplayStatus("")
     End Sub
 
