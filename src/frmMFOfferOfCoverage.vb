@@ -196,7 +196,7 @@ Public Class frmMFOfferOfCoverage
                 Case COfferOfCov
                     cb = TryCast(e.Control, TELTANORSystem.GUI.Controls.TELTANORTextBoxEditingControl)
                     ' Code is limited to 2 characters, Name to 30 and Abbrev to 8.
-                    CType(cb, TELTANORSystem.GUI.Controls.TELTANORTextBoxEditingControl).MaxLength = 2
+                    cb.MaxLength = 2
                     Dim stKey As String = ""
                     Dim stOriginal As String = ""
                     Try
@@ -218,11 +218,11 @@ Public Class frmMFOfferOfCoverage
                     ' code stays editable. Any row carrying an original code has that cell locked,
                     ' so the key used for updates and deletes cannot change.
                     If stOriginal.Trim() = "" Then
-                        CType(cb, TELTANORSystem.GUI.Controls.TELTANORTextBoxEditingControl).Editable = True
+                        cb.Editable = True
                     Else
-                        CType(cb, TELTANORSystem.GUI.Controls.TELTANORTextBoxEditingControl).Editable = False
+                        cb.Editable = False
                     End If
-                    CType(cb, TELTANORSystem.GUI.Controls.TELTANORTextBoxEditingControl).ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.Alphanumeric
+                    cb.ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.Alphanumeric
                 Case CName
                     Dim txt As TELTANORSystem.GUI.Controls.TELTANORTextBoxEditingControl
                     txt = TryCast(e.Control, TELTANORSystem.GUI.Controls.TELTANORTextBoxEditingControl)
