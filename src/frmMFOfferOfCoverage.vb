@@ -582,8 +582,8 @@ Public Class frmMFOfferOfCoverage
             .RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.DisableResizing
 
             .Columns.Add(_OfferOfCovCol)
-            .Columns.Item(0).Name = "OfferOfCov"
-            .Columns.Item(0).HeaderText = "Offer Of Cov"
+            .Columns.Item(COfferOfCov).Name = "OfferOfCov"
+            .Columns.Item(COfferOfCov).HeaderText = "Offer Of Cov"
             .Columns.Item("OfferOfCov").Width = 55
             .Columns.Item("OfferOfCov").ReadOnly = False
             .Columns.Item("OfferOfCov").Visible = True
@@ -593,8 +593,8 @@ Public Class frmMFOfferOfCoverage
             .Columns.Item("OfferOfCov").DataPropertyName = "OfferOfCov"
 
             .Columns.Add(_NameCol)
-            .Columns.Item(1).Name = "Name"
-            .Columns.Item(1).HeaderText = "Name"
+            .Columns.Item(CName).Name = "Name"
+            .Columns.Item(CName).HeaderText = "Name"
             .Columns.Item("Name").Width = 250
             .Columns.Item("Name").ReadOnly = False
             .Columns.Item("Name").Visible = True
@@ -604,8 +604,8 @@ Public Class frmMFOfferOfCoverage
             .Columns.Item("Name").DataPropertyName = "Name"
 
             .Columns.Add(_AbbrevCol)
-            .Columns.Item(2).Name = "Abbrev"
-            .Columns.Item(2).HeaderText = "Abbreviation"
+            .Columns.Item(CAbbrev).Name = "Abbrev"
+            .Columns.Item(CAbbrev).HeaderText = "Abbreviation"
             .Columns.Item("Abbrev").Width = 140
             .Columns.Item("Abbrev").ReadOnly = False
             .Columns.Item("Abbrev").Visible = True
@@ -615,8 +615,8 @@ Public Class frmMFOfferOfCoverage
             .Columns.Item("Abbrev").DataPropertyName = "Abbrev"
 
             .Columns.Add(_AuditIDCol)
-            .Columns.Item(3).Name = "AuditID"
-            .Columns.Item(3).HeaderText = "Audit ID"
+            .Columns.Item(CAuditID).Name = "AuditID"
+            .Columns.Item(CAuditID).HeaderText = "Audit ID"
             .Columns.Item("AuditID").Width = 50
             .Columns.Item("AuditID").ReadOnly = True
             .Columns.Item("AuditID").Visible = True
@@ -626,8 +626,8 @@ Public Class frmMFOfferOfCoverage
             .Columns.Item("AuditID").DataPropertyName = "AuditID"
 
             .Columns.Add(_AuditDateCol)
-            .Columns.Item(4).Name = "AuditDate"
-            .Columns.Item(4).HeaderText = "Audit Date"
+            .Columns.Item(CAuditDate).Name = "AuditDate"
+            .Columns.Item(CAuditDate).HeaderText = "Audit Date"
             .Columns.Item("AuditDate").Width = 90
             .Columns.Item("AuditDate").ReadOnly = True
             .Columns.Item("AuditDate").Visible = True
@@ -637,8 +637,8 @@ Public Class frmMFOfferOfCoverage
             .Columns.Item("AuditDate").DataPropertyName = "AuditDate"
 
             .Columns.Add(_AuditTimeCol)
-            .Columns.Item(5).Name = "AuditTime"
-            .Columns.Item(5).HeaderText = "Audit Time"
+            .Columns.Item(CAuditTime).Name = "AuditTime"
+            .Columns.Item(CAuditTime).HeaderText = "Audit Time"
             .Columns.Item("AuditTime").Width = 90
             .Columns.Item("AuditTime").ReadOnly = True
             .Columns.Item("AuditTime").Visible = True
@@ -650,8 +650,8 @@ Public Class frmMFOfferOfCoverage
             ' SeqNo and OriginalOfferOfCov are hidden but must stay in the grid, because delete
             ' and edit read them from the current row.
             .Columns.Add(_SeqNoCol)
-            .Columns.Item(6).Name = "SeqNo"
-            .Columns.Item(6).HeaderText = "SeqNo"
+            .Columns.Item(CSeqNo).Name = "SeqNo"
+            .Columns.Item(CSeqNo).HeaderText = "SeqNo"
             .Columns.Item("SeqNo").Width = 90
             .Columns.Item("SeqNo").ReadOnly = True
             .Columns.Item("SeqNo").Visible = False
@@ -661,8 +661,8 @@ Public Class frmMFOfferOfCoverage
             .Columns.Item("SeqNo").DataPropertyName = "SeqNo"
 
             .Columns.Add(_OriginalOfferOfCovCol)
-            .Columns.Item(7).Name = "OriginalOfferOfCov"
-            .Columns.Item(7).HeaderText = "OriginalOfferOfCov"
+            .Columns.Item(COriginalOfferOfCov).Name = "OriginalOfferOfCov"
+            .Columns.Item(COriginalOfferOfCov).HeaderText = "OriginalOfferOfCov"
             .Columns.Item("OriginalOfferOfCov").Width = 90
             .Columns.Item("OriginalOfferOfCov").ReadOnly = True
             .Columns.Item("OriginalOfferOfCov").Visible = False
