@@ -131,9 +131,9 @@ Public Class frmOP06AllDist
         Try
 
             Me.Cursor = Cursors.WaitCursor
-            Using testForm As New frmOP06Copy
+            Using copyForm As New frmOP06Copy
                 ' The dialog is modal, and this grid is not reloaded after it closes.
-                testForm.ShowDialog()
+                copyForm.ShowDialog()
             End Using
 
         Catch ex As Exception
