@@ -244,12 +244,12 @@ Public Class frmOP06Copy
 
             For row As Integer = 0 To grdMain.RowCount - 1
 
-                Dim DISTRICT As String = CStr(grdMain.GetCellValue(CDistrict, row))
+                Dim districtCode As String = CStr(grdMain.GetCellValue(CDistrict, row))
                 Dim vFilter As String = ""
 
                 ' Matches this row's district against the District column of the next year's data
                 ' only.
-                vFilter = "District = '" & DISTRICT & "'"
+                vFilter = "District = '" & districtCode & "'"
                 Dim rws As New DataView(copyToInfo.MultiDistData, vFilter, "District", DataViewRowState.CurrentRows)
 
                 If rws.Count <> 0 Then
@@ -708,13 +708,13 @@ Public Class frmOP06Copy
 
                     If selected = True Then
 
-                        Dim DISTRICT As String = CStr(grdMain.GetCellValue(CDistrict, row))
+                        Dim districtCode As String = CStr(grdMain.GetCellValue(CDistrict, row))
 
                         Dim districtInfo As New GlobalServerCalls.The1095ALEData
                         ' The full current-year record is reloaded for each district, because the
                         ' grid holds only the displayed columns. Fields not cleared below carry
                         ' over to the next year unchanged.
-                        Get1095ALEData(districtInfo, DISTRICT, _GlobalYear)
+                        Get1095ALEData(districtInfo, districtCode, _GlobalYear)
 
                         ' Add mode creates a new next-year record. VerifyData has already ensured
                         ' that the district is absent from that year.
@@ -724,7 +724,7 @@ Public Class frmOP06Copy
 
                             ' The grid value is a string, so a zero-padded district such as "007"
                             ' is stored as 7.
-                            .District = CInt(DISTRICT)
+                            .District = CInt(districtCode)
                             ' This moves the copy into the next year, for example "2023" becomes
                             ' 2024.
                             .Year = CInt(_GlobalYear) + 1
@@ -832,12 +832,12 @@ Public Class frmOP06Copy
 
                 Dim selected As Boolean = CBool(grdMain.GetCellValue(CCopySelect, row))
                 Dim changeable As String = CStr(grdMain.GetCellValue(CCanChange, row))
-                Dim DISTRICT As String = CStr(grdMain.GetCellValue(CDistrict, row))
+                Dim districtCode As String = CStr(grdMain.GetCellValue(CDistrict, row))
 
                 If selected = True Then
                     If changeable <> "Y" Then
 
-                        MsgBox("You cannot copy district " & DISTRICT & ", it already exist in the fiscal year.", , "")
+                        MsgBox("You cannot copy district " & districtCode & ", it already exist in the fiscal year.", , "")
                         Return False
 
                     End If
