@@ -867,7 +867,7 @@ Public Class frmOP06Copy
                 masterfile = CType(_DistrictsDictionary(DistrictNo), PERPAY.DISTRICT)
             End If
             If masterfile.Name IsNot Nothing Then
-                DistrictName = CStr(masterfile.Name)
+                DistrictName = masterfile.Name
             End If
 
             ' For example, district "12" named "Central" gives "12 - Central", and a missing name
