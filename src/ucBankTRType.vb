@@ -227,7 +227,7 @@ Public Class ucBankTRType
         Next
     End Sub
 
-    Private Sub ucPayCode_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ucBankTRType_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             btnPayCodeSelections.Image = TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap
             ' Clearing the text leaves only the image on the button. If loading the icon fails,
