@@ -199,7 +199,7 @@ Public Class ucJobCode
         Next
     End Sub
 
-    Private Sub ucPayCode_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub ucJobCode_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             ' If the icon cannot be loaded, the error is swallowed and the button keeps its
             ' default look.
