@@ -223,7 +223,7 @@ Public Class ucPayName
         Next
     End Sub
 
-    Private Sub ucPayCode_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ucPayName_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             Me.btnPayCodeSelections.Image = TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap()
             ' The button shows only the icon. If loading it fails, the button keeps its designer
