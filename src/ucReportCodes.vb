@@ -271,7 +271,7 @@ Public Class ucReportCodes
         Next
     End Sub
 
-    Private Sub ucPayCode_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucReportCodes_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
 
         Try
             ' If the icon fails to load, the button simply stays without an image.
