@@ -120,8 +120,7 @@ Public Class ucBankTRType
                 If Me.Controls.ContainsKey(name) Then
                     Dim txt As TELTANORTextBox
                     txt = Controls(name)
-                    Dim val As String = values(i - 1)
-                    txt.Text = val
+                    txt.Text = values(i - 1)
                     If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                         FormatNumericTextBox(txt)
                     End If
