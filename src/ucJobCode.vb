@@ -96,8 +96,7 @@ Public Class ucJobCode
                 If Me.Controls.ContainsKey(name) Then
                     Dim currBox As TELTANORTextBox = CType(Me.Controls(name), TELTANORTextBox)
                     With currBox
-                        Dim Fval As String = values(i - 1)
-                        .Text = Fval
+                        .Text = values(i - 1)
                         ' Numeric codes are reformatted as soon as they are written, the same way
                         ' as on Validated.
                         If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
