@@ -110,8 +110,7 @@ Public Class ucPayName
                 Dim sKey As String = "qtbCode" & idx.ToString()
                 If Controls.ContainsKey(sKey) Then
                     Dim ctrl As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Controls(sKey), TELTANORSystem.GUI.Controls.TELTANORTextBox)
-                    Dim value As String = values(idx - 1)
-                    ctrl.Text = value
+                    ctrl.Text = values(idx - 1)
                     ''Format only a numeric value
                     If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                         FormatNumericTextBox(ctrl)
