@@ -146,9 +146,9 @@ Public Class SerializedObjectSaver
                 ' The block length is record count times record size from the header: strNum_Recs
                 ' "0002" and strRec_Size "0100" take the first 200 characters of strInfo. A block
                 ' whose text is shorter than that is taken whole.
-                Dim strFileSize As Integer = CType(MH.strNum_Recs, Integer) * CType(MH.strRec_Size, Integer)
+                Dim blockLength As Integer = CType(MH.strNum_Recs, Integer) * CType(MH.strRec_Size, Integer)
                 Try
-                    _returnString += strInfo.Substring(0, Math.Min(strFileSize, strInfo.Length))
+                    _returnString += strInfo.Substring(0, Math.Min(blockLength, strInfo.Length))
                 Catch ex As Exception
                 End Try
             Case "03"         'complete
