@@ -76,12 +76,12 @@ Public Class EMPLOYEE_POSITION_RECORD
     Private _RecNumValid As String = ""
     Private _EOHRecNum As String = ""
 
-    Private _SeniorityDate As String = "" 'I-00020686 u
-    Private _Status As String = "" 'I-00020686 u   
-    Private _LongBase As String = "" 'I-00020686 u
-    Private _AnnBase As String = "" 'I-00020686 u
-    Private _ContractNumber As String = "" 'I-00020686 u
-    Private _RFU As String = "" 'I-00020686 u
+    Private _SeniorityDate As String = ""
+    Private _Status As String = ""
+    Private _LongBase As String = ""
+    Private _AnnBase As String = ""
+    Private _ContractNumber As String = ""
+    Private _RFU As String = ""
 
     Private _SequenceNumber As String = ""
 
@@ -269,12 +269,12 @@ Public Class EMPLOYEE_POSITION_RECORD
                 _RecNumValid = theString.Substring(1923, 2).Trim
                 _EOHRecNum = theString.Substring(1925, 9).Trim
 
-                _SeniorityDate = theString.Substring(1934, 6).Trim 'I-00020686 u
-                _Status = theString.Substring(1940, 6).Trim 'I-00020686  u
-                _LongBase = theString.Substring(1946, 6).Trim 'I-00020686
-                _AnnBase = theString.Substring(1952, 6).Trim 'I-00020686
-                _ContractNumber = theString.Substring(1958, 2).Trim 'I-00020686
-                _RFU = theString.Substring(1960, 48).Trim 'I-00020686 new record
+                _SeniorityDate = theString.Substring(1934, 6).Trim
+                _Status = theString.Substring(1940, 6).Trim
+                _LongBase = theString.Substring(1946, 6).Trim
+                _AnnBase = theString.Substring(1952, 6).Trim
+                _ContractNumber = theString.Substring(1958, 2).Trim
+                _RFU = theString.Substring(1960, 48).Trim 'new record
                 ' A freshly parsed record starts clean, so only later property sets can mark it
                 ' dirty.
                 _IsDirty = False
@@ -368,12 +368,10 @@ Public Class EMPLOYEE_POSITION_RECORD
 
         _SeniorityDate = src._SeniorityDate
         _Status = src._Status
-        ' I-00020686 start
         _LongBase = src._LongBase
         _AnnBase = src._AnnBase
         _ContractNumber = src._ContractNumber
         _RFU = src._RFU
-        'I-00020686 end
 
         _SequenceNumber = src._SequenceNumber
 
