@@ -545,7 +545,7 @@ Partial Public Class frmEmployeeAdvancedSearch
         ' value without that space does not trigger the name rules below.
         If _selectedDist = " A" Then
 
-            'When ALL districts selected we must specify Name and only that name with no wildcards.  See bug 61827. 
+            'When ALL districts selected we must specify Name and only that name with no wildcards.
 
             Dim ename As String = Trim(txtName.Text)
             ' The name is trimmed first, so a name made only of spaces is treated as missing.
