@@ -331,66 +331,66 @@ Public Class ucSalarySchedule
 
     Private Sub ChangeSelectionType(ByVal selType As frmEmployeeAdvancedSearchEx.MasterfileCodeSelectionType)
         Dim qtb As TELTANORTextBox
-        Dim cB As String
-        Dim cA As String
-        Dim cV As Boolean
+        Dim baseName As String
+        Dim rangelblbaseName As String
+        Dim isRange As Boolean
 
         Try
 
 
-            ' Layout numbers: box width fI = 21, list step tW = 30, in-pair offset tp = 32, pair
+            ' Layout numbers: box width boxWidth = 21, list step boxIncr = 30, in-pair offset rbIncr = 32, pair
             ' step nextRangeLocation = 2 * 21 + 22 = 64, first box at x 117. qtbCode1 is never
             ' moved; the loops start at qtbCode2.
-            Dim hw As Size = New Size(409, 26)
-            Dim fw As Size = New Size(454, 26)
-            Dim fI As Integer = 21
-            Dim tW As Integer = fI + 9
-            Dim tp As Integer = tW + 2
-            Dim tl As Integer = 117
-            Dim tT As Integer = 3
-            Dim fs As Integer = tl + fI
+            Dim singleboxSize As Size = New Size(409, 26)
+            Dim rangeboxSize As Size = New Size(454, 26)
+            Dim boxWidth As Integer = 21
+            Dim boxIncr As Integer = boxWidth + 9
+            Dim rbIncr As Integer = boxIncr + 2
+            Dim boxLeft As Integer = 117
+            Dim boxTop As Integer = 3
+            Dim rangeboxLeft As Integer = boxLeft + boxWidth
             Dim rangeLocationTop As Integer = 7
-            Dim nextRangeLocation As Integer = (2 * fI + 22)
-            cB = "qtbCode"
-            cA = "lblRange_"
-            cV = (selType = MasterfileCodeSelectionType.Range)
+            Dim nextRangeLocation As Integer = (2 * boxWidth + 22)
+            baseName = "qtbCode"
+            rangelblbaseName = "lblRange_"
+            isRange = (selType = MasterfileCodeSelectionType.Range)
             ' Range mode pairs boxes (1,2), (3,4) and so on as from-to. Pair n starts at 117 + (n
             ' - 1) * 64 and its second box sits 32 further, e.g. qtbCode3 at 181 and qtbCode4 at
             ' 213. Dash label lblRange_n goes at 138 + (n - 1) * 64, in the gap between them.
             If selType = MasterfileCodeSelectionType.Range Then
-                Me.Size = fw
+                Me.Size = rangeboxSize
                 Dim i As Integer = 2
                 Do
-                    qtb = CType(Me.Controls((cB & i.ToString)), TELTANORTextBox)
+                    qtb = CType(Me.Controls((baseName & i.ToString)), TELTANORTextBox)
                     ' The collection indexer gives Nothing for an unknown name, so a missing box
                     ' ends the layout early.
                     If qtb Is Nothing Then Exit Do
                     If ((i Mod 2) = 0) Then
-                        qtb.Location = New Point(tl + ((CInt(i / 2) - 1) * nextRangeLocation + tp), tT)
-                        Dim rNb As Integer = CInt(i / 2)
-                        Dim cR As String = (cA & rNb.ToString)
-                        Dim ll As Label = Nothing
-                        If Me.Controls.ContainsKey(cR) Then
-                            ll = CType(Me.Controls(cR), Label)
-                            ll.Visible = cV
-                            ll.BringToFront()
+                        qtb.Location = New Point(boxLeft + ((CInt(i / 2) - 1) * nextRangeLocation + rbIncr), boxTop)
+                        Dim lbl_index As Integer = CInt(i / 2)
+                        Dim rnglbl_base As String = (rangelblbaseName & lbl_index.ToString)
+                        Dim rnglbl As Label = Nothing
+                        If Me.Controls.ContainsKey(rnglbl_base) Then
+                            rnglbl = CType(Me.Controls(rnglbl_base), Label)
+                            rnglbl.Visible = isRange
+                            rnglbl.BringToFront()
                         Else
                             ' Dash labels are created on first use and reused after that; lblRange
                             ' itself stays hidden and only supplies their text and font.
-                            ll = New Label
-                            ll.Name = cR
-                            ll.Text = (lblRange.Text)
-                            ll.Font = (lblRange.Font)
-                            Me.Controls.Add(ll)
-                            With ll
-                                .Location = New Point(fs + nextRangeLocation * (rNb - 1), rangeLocationTop)
-                                .Visible = cV
+                            rnglbl = New Label
+                            rnglbl.Name = rnglbl_base
+                            rnglbl.Text = (lblRange.Text)
+                            rnglbl.Font = (lblRange.Font)
+                            Me.Controls.Add(rnglbl)
+                            With rnglbl
+                                .Location = New Point(rangeboxLeft + nextRangeLocation * (lbl_index - 1), rangeLocationTop)
+                                .Visible = isRange
                                 .BringToFront()
                             End With
                         End If
 
                     Else
-                        qtb.Location = New Point(tl + CInt((i - 1) / 2) * nextRangeLocation, tT)
+                        qtb.Location = New Point(boxLeft + CInt((i - 1) / 2) * nextRangeLocation, boxTop)
                     End If
                     qtb.BringToFront()
                     i += 1
@@ -398,23 +398,23 @@ Public Class ucSalarySchedule
             Else
                 Dim i As Integer = 2
                 Do
-                    qtb = CType(Me.Controls((cB & i.ToString)), TELTANORTextBox)
+                    qtb = CType(Me.Controls((baseName & i.ToString)), TELTANORTextBox)
                     If qtb Is Nothing Then Exit Do
                     ' List mode spaces boxes 30 apart from 117, e.g. qtbCode2 at 147 and qtbCode10
                     ' at 387, matching the designer. Existing dash labels are hidden, never
                     ' removed.
-                    qtb.Location = New Point(tl + ((i - 1) * tW), tT)
+                    qtb.Location = New Point(boxLeft + ((i - 1) * boxIncr), boxTop)
                     If (i Mod 2) = 0 Then
-                        Dim rNb As Integer = CInt(i / 2)
-                        Dim cR As String = (cA & rNb.ToString)
-                        If Me.Controls.ContainsKey(cR) Then
-                            CType(Me.Controls(cR), Label).Visible = cV
+                        Dim lbl_index As Integer = CInt(i / 2)
+                        Dim rnglbl_base As String = (rangelblbaseName & lbl_index.ToString)
+                        If Me.Controls.ContainsKey(rnglbl_base) Then
+                            CType(Me.Controls(rnglbl_base), Label).Visible = isRange
                         End If
                     End If
                     i += 1
                 Loop While i <= 10
                 ' 409 x 26 is the designer size; range mode uses 454 x 26.
-                Me.Size = hw
+                Me.Size = singleboxSize
             End If
         Catch ex As Exception
         End Try
