@@ -354,14 +354,14 @@ Partial Public Class frmEmployeeAdvancedSearch
 
         Dim theDistrict As DISTRICT
         theDistrict = Nothing
-        Dim shx As Integer
-        shx = 0
+        Dim nextIndex As Integer
+        nextIndex = 0
 
         Dim de As Dictionary(Of String, TELTANORSystem.TELTANORNetBase.IMasterfileRetriever).Enumerator
         de = _DistrictsDictionary.GetEnumerator
 
         ' Only districts the user holds USERSEC_CHGDIS access to are kept. The array grows by one
-        ' slot per accepted district, and shx is always the next free index.
+        ' slot per accepted district, and nextIndex is always the next free index.
         While de.MoveNext()
 
             theDistrict = de.Current.Value
@@ -371,14 +371,14 @@ Partial Public Class frmEmployeeAdvancedSearch
                 ' The first accepted district needs no duplicate check, because the array is still
                 ' Nothing.
                 If _DistrictsArray Is Nothing Then
-                    ReDim Preserve _DistrictsArray(shx)
-                    _DistrictsArray(shx) = theDistrict
-                    shx += 1
+                    ReDim Preserve _DistrictsArray(nextIndex)
+                    _DistrictsArray(nextIndex) = theDistrict
+                    nextIndex += 1
                 Else
                     If IsDuplicateDistrict(theDistrict) = False Then
-                        ReDim Preserve _DistrictsArray(shx)
-                        _DistrictsArray(shx) = theDistrict
-                        shx += 1
+                        ReDim Preserve _DistrictsArray(nextIndex)
+                        _DistrictsArray(nextIndex) = theDistrict
+                        nextIndex += 1
                     End If
                 End If
             End If
