@@ -105,17 +105,17 @@ Partial Public Class frmMasterFileSelect
         End With
 
 
-        Dim leavecode As String = ""
+        Dim code As String = ""
         Dim counter As Integer
         ' tempArray mirrors arrayEntryValue slot by slot. arrayEntryFound is indexed by the same
         ' counter, so it must be at least as long as arrayEntryValue.
         Dim tempArray(CInt(arrayEntryValue.Length - 1)) As String
 
         For Each ldrow As DataRow In Me.CurrDataTable.Rows
-            leavecode = ldrow.Item("Value")
+            code = ldrow.Item("Value")
             For counter = 0 To CInt(arrayEntryValue.Length - 1)
                 If Trim(arrayEntryValue(counter)) <> "" Then
-                    If arrayEntryValue(counter).ToString().Trim() = leavecode.ToString().Trim() Then
+                    If arrayEntryValue(counter).ToString().Trim() = code.ToString().Trim() Then
                         arrayEntryFound(counter) = True
                         ' Example: Value "5" with D "Salary" gives "5  - Salary". A two-character
                         ' code such as "12" gets no padding, so the dash lines up for codes of up
@@ -141,11 +141,11 @@ Partial Public Class frmMasterFileSelect
                     ' so it is at least 5 characters long. Only a longer one, meaning one with a
                     ' description, is used. An unmatched slot falls back to the bare code.
                     If Format(tempArray(counter), "").Length > 5 Then
-                        leavecode = tempArray(counter)
+                        code = tempArray(counter)
                     Else
-                        leavecode = arrayEntryValue(counter).ToString().PadRight(2, " ")
+                        code = arrayEntryValue(counter).ToString().PadRight(2, " ")
                     End If
-                    AddTo(leavecode)
+                    AddTo(code)
                 End If
             End If
         Next
@@ -173,20 +173,20 @@ Partial Public Class frmMasterFileSelect
         End Select
 
         With qlstBxFrom
-            Dim leavecode As String = ""
+            Dim code As String = ""
             Dim counter As Integer
             Dim tempArray(CInt(arrayEntryValue.Length - 1)) As String
             For Each kvp As KeyValuePair(Of String, IMasterfileRetriever) In modGlobal._PayCodesDictionary
                 Dim paycode = CType(kvp.Value, M_PAY_CODE)
-                leavecode = paycode.No
+                code = paycode.No
                 ' Items.Add only works while qlstBxFrom has no DataSource; if one is still set,
                 ' this throws. Entries appear in dictionary enumeration order and are not sorted.
-                .Items.Add(leavecode.ToString().PadRight(2, " ") + " - " + CType(kvp.Value, M_PAY_CODE).Name())
+                .Items.Add(code.ToString().PadRight(2, " ") + " - " + CType(kvp.Value, M_PAY_CODE).Name())
                 For counter = 0 To CInt(arrayEntryValue.Length - 1)
                     If Trim(arrayEntryValue(counter)) <> "" Then
-                        If arrayEntryValue(counter).ToString().Trim() = leavecode.ToString().Trim() Then
+                        If arrayEntryValue(counter).ToString().Trim() = code.ToString().Trim() Then
                             arrayEntryFound(counter) = True
-                            tempArray(counter) = leavecode.ToString().PadRight(2, " ") + " - " + CType(kvp.Value, M_PAY_CODE).Name()
+                            tempArray(counter) = code.ToString().PadRight(2, " ") + " - " + CType(kvp.Value, M_PAY_CODE).Name()
                             Exit For
                         End If
                     End If
@@ -198,11 +198,11 @@ Partial Public Class frmMasterFileSelect
                     If booUseOnlyExistingCodes = True And arrayEntryFound(counter) = False Then
                     Else
                         If Format(tempArray(counter), "").Length > 5 Then
-                            leavecode = tempArray(counter)
+                            code = tempArray(counter)
                         Else
-                            leavecode = arrayEntryValue(counter).ToString().PadRight(2, " ")
+                            code = arrayEntryValue(counter).ToString().PadRight(2, " ")
                         End If
-                        AddTo(leavecode)
+                        AddTo(code)
                     End If
                 End If
             Next
@@ -232,29 +232,29 @@ Partial Public Class frmMasterFileSelect
         End Select
 
         With qlstBxFrom
-            Dim leavecode As String = ""
+            Dim code As String = ""
             Dim counter As Integer
-            Dim leavevalue As Integer
-            Dim davecodevalue As Integer
+            Dim entryValue As Integer
+            Dim codeValue As Integer
 
             Dim tempArray(CInt(arrayEntryValue.Length - 1)) As String
             For Each kvp As KeyValuePair(Of String, IMasterfileRetriever) In modGlobal._RetirementSystemDictionary
                 Dim ret_sys = CType(kvp.Value, M_RET_SYSTEM)
 
-                leavecode = ret_sys.MrsCode.ToString
+                code = ret_sys.MrsCode.ToString
                 ' Codes are compared as integers, so an entry "07" matches MrsCode 7. TryParse
                 ' leaves 0 when it fails, and entries that parse to 0 never match. So non-numeric
                 ' or zero entries can only come back as bare codes.
-                Integer.TryParse(leavecode, davecodevalue)
-                .Items.Add(leavecode.ToString().PadRight(2, " ") + " - " + CType(kvp.Value, M_RET_SYSTEM).MrsName())
+                Integer.TryParse(code, codeValue)
+                .Items.Add(code.ToString().PadRight(2, " ") + " - " + CType(kvp.Value, M_RET_SYSTEM).MrsName())
                 For counter = 0 To CInt(arrayEntryValue.Length - 1)
                     ' A failed parse leaves 0, which the next test rejects, so a slot left over
                     ' from an earlier pass never matches.
-                    Integer.TryParse(arrayEntryValue(counter), leavevalue)
-                    If leavevalue > 0 Then
-                        If leavevalue = davecodevalue Then
+                    Integer.TryParse(arrayEntryValue(counter), entryValue)
+                    If entryValue > 0 Then
+                        If entryValue = codeValue Then
                             arrayEntryFound(counter) = True
-                            tempArray(counter) = leavecode.ToString().PadRight(2, " ") + " - " + CType(kvp.Value, M_RET_SYSTEM).MrsName()
+                            tempArray(counter) = code.ToString().PadRight(2, " ") + " - " + CType(kvp.Value, M_RET_SYSTEM).MrsName()
                             Exit For
                         End If
                     End If
@@ -266,11 +266,11 @@ Partial Public Class frmMasterFileSelect
                     If booUseOnlyExistingCodes = True And arrayEntryFound(counter) = False Then
                     Else
                         If Format(tempArray(counter), "").Length > 5 Then
-                            leavecode = tempArray(counter)
+                            code = tempArray(counter)
                         Else
-                            leavecode = arrayEntryValue(counter).ToString().PadRight(2, " ")
+                            code = arrayEntryValue(counter).ToString().PadRight(2, " ")
                         End If
-                        AddTo(leavecode)
+                        AddTo(code)
                     End If
                 End If
             Next
