@@ -109,13 +109,13 @@ Partial Public Class frmMasterFileSelect
         Dim counter As Integer
         ' tempArray mirrors arrayEntryValue slot by slot. arrayEntryFound is indexed by the same
         ' counter, so it must be at least as long as arrayEntryValue.
-        Dim tempArray(CInt(arrayEntryValue.Length - 1)) As String
+        Dim tempArray(arrayEntryValue.Length - 1) As String
 
         For Each ldrow As DataRow In Me.CurrDataTable.Rows
             code = ldrow.Item("Value")
-            For counter = 0 To CInt(arrayEntryValue.Length - 1)
+            For counter = 0 To arrayEntryValue.Length - 1
                 If Trim(arrayEntryValue(counter)) <> "" Then
-                    If arrayEntryValue(counter).ToString().Trim() = code.ToString().Trim() Then
+                    If arrayEntryValue(counter).Trim() = code.Trim() Then
                         arrayEntryFound(counter) = True
                         ' Example: Value "5" with D "Salary" gives "5  - Salary". A two-character
                         ' code such as "12" gets no padding, so the dash lines up for codes of up
@@ -133,7 +133,7 @@ Partial Public Class frmMasterFileSelect
         ' Rebuilds the chosen slots in arrayEntryValue order, not table order, so earlier codes
         ' keep their positions. Blank entries are skipped. With booUseOnlyExistingCodes set, codes
         ' missing from the table are left out; otherwise they come back as the bare padded code.
-        For counter = 0 To CInt(arrayEntryValue.Length - 1)
+        For counter = 0 To arrayEntryValue.Length - 1
             If Trim(Format(arrayEntryValue(counter), "")) <> "" Then
                 If booUseOnlyExistingCodes = True And arrayEntryFound(counter) = False Then
                 Else
@@ -143,7 +143,7 @@ Partial Public Class frmMasterFileSelect
                     If Format(tempArray(counter), "").Length > 5 Then
                         code = tempArray(counter)
                     Else
-                        code = arrayEntryValue(counter).ToString().PadRight(2, " ")
+                        code = arrayEntryValue(counter).PadRight(2, " ")
                     End If
                     AddTo(code)
                 End If
@@ -175,32 +175,32 @@ Partial Public Class frmMasterFileSelect
         With qlstBxFrom
             Dim code As String = ""
             Dim counter As Integer
-            Dim tempArray(CInt(arrayEntryValue.Length - 1)) As String
+            Dim tempArray(arrayEntryValue.Length - 1) As String
             For Each kvp As KeyValuePair(Of String, IMasterfileRetriever) In modGlobal._PayCodesDictionary
                 Dim paycode = CType(kvp.Value, M_PAY_CODE)
                 code = paycode.No
                 ' Items.Add only works while qlstBxFrom has no DataSource; if one is still set,
                 ' this throws. Entries appear in dictionary enumeration order and are not sorted.
-                .Items.Add(code.ToString().PadRight(2, " ") + " - " + CType(kvp.Value, M_PAY_CODE).Name())
-                For counter = 0 To CInt(arrayEntryValue.Length - 1)
+                .Items.Add(code.PadRight(2, " ") + " - " + CType(kvp.Value, M_PAY_CODE).Name())
+                For counter = 0 To arrayEntryValue.Length - 1
                     If Trim(arrayEntryValue(counter)) <> "" Then
-                        If arrayEntryValue(counter).ToString().Trim() = code.ToString().Trim() Then
+                        If arrayEntryValue(counter).Trim() = code.Trim() Then
                             arrayEntryFound(counter) = True
-                            tempArray(counter) = code.ToString().PadRight(2, " ") + " - " + CType(kvp.Value, M_PAY_CODE).Name()
+                            tempArray(counter) = code.PadRight(2, " ") + " - " + CType(kvp.Value, M_PAY_CODE).Name()
                             Exit For
                         End If
                     End If
                 Next
             Next
 
-            For counter = 0 To CInt(arrayEntryValue.Length - 1)
+            For counter = 0 To arrayEntryValue.Length - 1
                 If Trim(Format(arrayEntryValue(counter), "")) <> "" Then
                     If booUseOnlyExistingCodes = True And arrayEntryFound(counter) = False Then
                     Else
                         If Format(tempArray(counter), "").Length > 5 Then
                             code = tempArray(counter)
                         Else
-                            code = arrayEntryValue(counter).ToString().PadRight(2, " ")
+                            code = arrayEntryValue(counter).PadRight(2, " ")
                         End If
                         AddTo(code)
                     End If
@@ -237,7 +237,7 @@ Partial Public Class frmMasterFileSelect
             Dim entryValue As Integer
             Dim codeValue As Integer
 
-            Dim tempArray(CInt(arrayEntryValue.Length - 1)) As String
+            Dim tempArray(arrayEntryValue.Length - 1) As String
             For Each kvp As KeyValuePair(Of String, IMasterfileRetriever) In modGlobal._RetirementSystemDictionary
                 Dim ret_sys = CType(kvp.Value, M_RET_SYSTEM)
 
@@ -246,29 +246,29 @@ Partial Public Class frmMasterFileSelect
                 ' leaves 0 when it fails, and entries that parse to 0 never match. So non-numeric
                 ' or zero entries can only come back as bare codes.
                 Integer.TryParse(code, codeValue)
-                .Items.Add(code.ToString().PadRight(2, " ") + " - " + CType(kvp.Value, M_RET_SYSTEM).MrsName())
-                For counter = 0 To CInt(arrayEntryValue.Length - 1)
+                .Items.Add(code.PadRight(2, " ") + " - " + CType(kvp.Value, M_RET_SYSTEM).MrsName())
+                For counter = 0 To arrayEntryValue.Length - 1
                     ' A failed parse leaves 0, which the next test rejects, so a slot left over
                     ' from an earlier pass never matches.
                     Integer.TryParse(arrayEntryValue(counter), entryValue)
                     If entryValue > 0 Then
                         If entryValue = codeValue Then
                             arrayEntryFound(counter) = True
-                            tempArray(counter) = code.ToString().PadRight(2, " ") + " - " + CType(kvp.Value, M_RET_SYSTEM).MrsName()
+                            tempArray(counter) = code.PadRight(2, " ") + " - " + CType(kvp.Value, M_RET_SYSTEM).MrsName()
                             Exit For
                         End If
                     End If
                 Next
             Next
 
-            For counter = 0 To CInt(arrayEntryValue.Length - 1)
+            For counter = 0 To arrayEntryValue.Length - 1
                 If Trim(Format(arrayEntryValue(counter), "")) <> "" Then
                     If booUseOnlyExistingCodes = True And arrayEntryFound(counter) = False Then
                     Else
                         If Format(tempArray(counter), "").Length > 5 Then
                             code = tempArray(counter)
                         Else
-                            code = arrayEntryValue(counter).ToString().PadRight(2, " ")
+                            code = arrayEntryValue(counter).PadRight(2, " ")
                         End If
                         AddTo(code)
                     End If
