@@ -67,12 +67,12 @@ Public Class TabOrderSorter
             fControls = New ArrayList()
         End If
 
-        For Each thb As Control In container.Controls
-            If thb.Controls.Count = 0 Then
-                fControls.Add(thb)
+        For Each ctrl As Control In container.Controls
+            If ctrl.Controls.Count = 0 Then
+                fControls.Add(ctrl)
             Else
-                fControls.Add(thb)
-                getAllControlsOnContainer(thb, False)
+                fControls.Add(ctrl)
+                getAllControlsOnContainer(ctrl, False)
 
             End If
         Next
