@@ -139,10 +139,10 @@ Public Class HRJobLauncher
 
                ' Break the job into lines of 72 (MPE) or 128 characters
                ' to display it to the user
-               Dim count As Integer
-               If __MPE Then count = 72 Else count = 128
+               Dim recordLength As Integer
+               If __MPE Then recordLength = 72 Else recordLength = 128
                Dim theTempReports() As String = EntryPoint._SCB.Records
-               _JobScriptLines = SplitRecords(theTempReports, count)
+               _JobScriptLines = SplitRecords(theTempReports, recordLength)
                _LineCount = _JobScriptLines.Length
                _IsProcessing = False
 
