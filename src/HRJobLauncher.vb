@@ -141,8 +141,7 @@ Public Class HRJobLauncher
                ' to display it to the user
                Dim recordLength As Integer
                If __MPE Then recordLength = 72 Else recordLength = 128
-               Dim theTempReports() As String = EntryPoint._SCB.Records
-               _JobScriptLines = SplitRecords(theTempReports, recordLength)
+               _JobScriptLines = SplitRecords(EntryPoint._SCB.Records, recordLength)
                _LineCount = _JobScriptLines.Length
                _IsProcessing = False
 
