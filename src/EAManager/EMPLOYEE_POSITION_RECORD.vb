@@ -1201,19 +1201,19 @@ Public Class EMPLOYEE_POSITION_RECORD
         Get
             ' With no bonus array loaded, the total is zero rather than an error.
             If _EOBBonusCodes Is Nothing Then Return 0.0
-            Dim tb As Double = 0.0
+            Dim total As Double = 0.0
             For i As Integer = 0 To _EOBBonusCodes.Length - 1
                 ' An entry counts only when both its code and its Amount are non-blank. The value
                 ' added is PayrollAmount. For example, entries (code "A", Amount "100"), (blank
                 ' code, Amount "50") and (code "B", blank Amount) contribute only the first
                 ' entry's PayrollAmount.
                 If _EOBBonusCodes(i).BonusCode.Trim <> String.Empty AndAlso _EOBBonusCodes(i).Amount.Trim <> String.Empty Then
-                    tb = tb + StringToDouble(_EOBBonusCodes(i).PayrollAmount)
+                    total = total + StringToDouble(_EOBBonusCodes(i).PayrollAmount)
                 End If
             Next
             ' The total is recomputed on every read. The stored field only holds the last result,
             ' so it is never a source of truth.
-            _TotalBonus = tb
+            _TotalBonus = total
             Return _TotalBonus
         End Get
     End Property
@@ -1222,15 +1222,15 @@ Public Class EMPLOYEE_POSITION_RECORD
         Get
             ' With no bonus array loaded, the projection total is zero.
             If _EOBBonusCodes Is Nothing Then Return 0.0
-            Dim tb As Double = 0.0
+            Dim total As Double = 0.0
             For i As Integer = 0 To _EOBBonusCodes.Length - 1
                 ' Here the same field is both tested for blank and summed. Entries with a blank
                 ' code or blank Projection add nothing.
                 If _EOBBonusCodes(i).BonusCode.Trim <> String.Empty AndAlso _EOBBonusCodes(i).Projection.Trim <> String.Empty Then
-                    tb = tb + StringToDouble(_EOBBonusCodes(i).Projection)
+                    total = total + StringToDouble(_EOBBonusCodes(i).Projection)
                 End If
             Next
-            _TotalBonusProjection = tb
+            _TotalBonusProjection = total
             Return _TotalBonusProjection
         End Get
     End Property
