@@ -586,16 +586,16 @@ Public Class OP09CIManager
                     .FirstName = str.Substring(99, 36)
                     .MiddleName = str.Substring(135, 36)
                     .Suffix = str.Substring(171, 20)
-                    Dim x As Integer = 0
+                    Dim ssnValue As Integer = 0
                     ' Reading through an integer drops spaces and restores leading zeros: "
                     ' 12345678" becomes "012345678". Blank or non-numeric text becomes
                     ' "000000000".
-                    Int32.TryParse(Trim(str.Substring(191, 10)), x)
-                    .ACA_SSN = x.ToString.PadLeft(9, "0"c)
+                    Int32.TryParse(Trim(str.Substring(191, 10)), ssnValue)
+                    .ACA_SSN = ssnValue.ToString.PadLeft(9, "0"c)
                     .ACA_DOB = getDateFromCCYYMMDDString(str.Substring(201, 8))
                     Dim frmPos As Integer = 209
-                    For tCTr As Integer = 0 To 11
-                        .MonthFlags(tCTr) = str.Substring(frmPos, 1)
+                    For monthIndex As Integer = 0 To 11
+                        .MonthFlags(monthIndex) = str.Substring(frmPos, 1)
                         frmPos += 1
                     Next
                 Catch ex As Exception
