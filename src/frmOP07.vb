@@ -14,14 +14,14 @@ Public Class frmOP07
         End Try
     End Sub
 
-    Private Sub frmRQInspect_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub frmOP07_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         DisplayStatus(String.Empty)
     End Sub
     ''' <summary>
-    ''' Despite its name, this runs on MouseMove, so any pointer movement over the form clears the
+    ''' This runs on MouseMove, so any pointer movement over the form clears the
     ''' status message.
     ''' </summary>
-    Private Sub frmRQInspect_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub frmOP07_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         DisplayStatus(String.Empty)
     End Sub
 
