@@ -218,7 +218,7 @@ Public Class ucSalarySchedule
         Next i
     End Sub
 
-    Private Sub ucPayCode_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucSalarySchedule_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' If the icon cannot be loaded the button is left as designed.
             btnPayCodeSelections.Image = GetTELTANORIcon("icoPROPS16").ToBitmap

@@ -200,7 +200,7 @@ Public Class ucTerminationReason
         Next
     End Sub
 
-    Private Sub ucPayCode_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucTerminationReason_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' If the icon cannot be loaded, the error is swallowed and the button keeps its
             ' designer look.

@@ -211,7 +211,7 @@ Public Class ucWorkLocation
         Next
     End Sub
 
-    Private Sub ucPayCode_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucWorkLocation_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             btnPayCodeSelections.Image = TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap()
             ' The text is blanked so only the icon shows; if the icon cannot be loaded the button
