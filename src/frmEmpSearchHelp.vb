@@ -3,7 +3,7 @@ Imports TELTANORSystem.TELTANORNetBase
 
 Public Class frmEmpSearchHelp
 
-    Private Sub frmDatePicker2Help_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmEmpSearchHelp_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Icon = TELTANORGlobal.GetTELTANORIcon("icoCONTACT24")
         Try
             WebBrowser1.DocumentText = HelpHTML
@@ -39,7 +39,7 @@ Public Class frmEmpSearchHelp
         End Set
     End Property
 
-    Private Sub frmDatePicker2Help_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmEmpSearchHelp_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         If e.KeyCode = Keys.F12 _
             OrElse e.KeyCode = Keys.Escape _
