@@ -61,7 +61,7 @@ Public Class frmPrevNames
         InitializeComponent()
         ' The status strip manager does not exist yet here, so the setter's status-strip call
         ' fails quietly. With _InitialLoad still False, the setter runs EnableDisableFields.
-        ' Form1_Load sets the strips up again for this mode.
+        ' frmPrevNames_Load sets the strips up again for this mode.
         Me.Mode = formMode
         Me._CurrentEmployee = CurrEmp
         Me._CurrentDistrict = CurrDistrict
@@ -69,7 +69,7 @@ Public Class frmPrevNames
 
 #End Region
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPrevNames_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Statements to execute on form loading
         SetupIcons()
         LoadSettings()
