@@ -112,13 +112,13 @@ Public Class frmMFClassCode
         ' From here on a district change reloads the grid.
         _InitalLoad = False
     End Sub
-    Private Sub frmRQInspect_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub frmMFClassCode_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         DisplayStatus("")
     End Sub
     ''' <summary>
     ''' Handles MouseMove, so the status message clears whenever the pointer moves over the form.
     ''' </summary>
-    Private Sub frmRQInspect_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub frmMFClassCode_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         DisplayStatus("")
     End Sub
     Private Sub cboDistricts_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboDistricts.SelectedIndexChanged
