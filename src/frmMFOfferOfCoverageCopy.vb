@@ -90,16 +90,16 @@ Public Class frmMFOfferOfCoverageCopy
         End Try
     End Sub
 
-    Private Sub frmRQInspect_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub frmMFOfferOfCoverageCopy_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         'Clear status bar
         DisplayStatus("")
     End Sub
 
     ''' <summary>
-    ''' Despite its name, this handles MouseMove. Any pointer movement over the form's own surface
+    ''' This handles MouseMove. Any pointer movement over the form's own surface
     ''' clears the status message, including the success message written by SaveData.
     ''' </summary>
-    Private Sub frmRQInspect_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub frmMFOfferOfCoverageCopy_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         'Clear status bar
         DisplayStatus("")
     End Sub
