@@ -51,7 +51,7 @@ Public Class frmPrevNames
     ''' <summary>
     ''' Bound to MouseMove, so the status text is cleared on every mouse movement over the form.
     ''' </summary>
-    Sub frmPrevNames_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Sub frmPrevNames_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         Call SetFormDisplayStatus(Me, "")
     End Sub
 #Region "Class Constructors"
