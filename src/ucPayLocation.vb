@@ -207,7 +207,7 @@ Public Class ucPayLocation
 
     End Sub
 
-    Private Sub ucPayCode_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucPayLocation_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Try
             btnPayCodeSelections.Image = TELTANORSystem.TELTANORNetBase.TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap
             btnPayCodeSelections.Text = ""
