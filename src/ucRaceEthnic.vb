@@ -198,7 +198,7 @@ Public Class ucRaceEthnic
         Next
     End Sub
 
-    Private Sub ucPayCode_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucRaceEthnic_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' If the icon cannot be loaded, the button keeps its default appearance.
             Me.btnPayCodeSelections.Image = TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap
