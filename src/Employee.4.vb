@@ -369,9 +369,9 @@ Partial Public Class Employee
                     .RaceEthnicOperator = IIf(String.IsNullOrEmpty(cOP), SearchOperator.EQ, SearchOPStringToInteger(cOP))
 
                     ' Chars 913 - 932
-                    Dim raceCodes = SplitStringIntoFixedSizeStringArray(theString.Substring(913, 2 * 10), 2)
-                    For i As Integer = 0 To raceCodes.Length - 1
-                        .RaceEthnicCodes(i) = raceCodes(i)
+                    Dim raceEthnicCodes = SplitStringIntoFixedSizeStringArray(theString.Substring(913, 2 * 10), 2)
+                    For i As Integer = 0 To raceEthnicCodes.Length - 1
+                        .RaceEthnicCodes(i) = raceEthnicCodes(i)
                     Next
 
                     ' Chars 933 - 934
@@ -379,10 +379,10 @@ Partial Public Class Employee
                     .RaceOperator = IIf(String.IsNullOrEmpty(cOP), SearchOperator.EQ, SearchOPStringToInteger(cOP))
 
                     ' Chars 935 - 964
-                    Dim raceCodes2 = SplitStringIntoFixedSizeStringArray(theString.Substring(935, 3 * 10), 3)
+                    Dim raceCodes = SplitStringIntoFixedSizeStringArray(theString.Substring(935, 3 * 10), 3)
                     ' Race codes are three characters wide, so 30 characters are cut at width 3.
-                    For i As Integer = 0 To raceCodes2.Length - 1
-                        .RaceCodes(i) = raceCodes2(i)
+                    For i As Integer = 0 To raceCodes.Length - 1
+                        .RaceCodes(i) = raceCodes(i)
                     Next
 
                     ' Char 965 - 966
