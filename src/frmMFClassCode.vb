@@ -752,13 +752,13 @@ Public Class frmMFClassCode
                             _holdClassCodeData.ClassCode = CodeRow("ClassCode", DataRowVersion.Original).ToString
                             _holdClassCodeData.UpdateMode = GlobalServerCalls.ClassCodeData.CCUpdateMode.Delete
 
-                            Dim temp As New TELTANORSystem.Databases.PERPAY.TXI_M_ACA_CLASS_CODE
-                            temp.AcaClDiNo = _holdClassCodeData.District
-                            temp.AcaClClassCode = CodeRow("ClassCode", DataRowVersion.Original).ToString
-                            temp.AcaClName = CodeRow("Name", DataRowVersion.Original).ToString.Trim
-                            temp.AcaClAbbr = CodeRow("Abbrev", DataRowVersion.Original).ToString.Trim
+                            Dim classCodeRecord As New TELTANORSystem.Databases.PERPAY.TXI_M_ACA_CLASS_CODE
+                            classCodeRecord.AcaClDiNo = _holdClassCodeData.District
+                            classCodeRecord.AcaClClassCode = CodeRow("ClassCode", DataRowVersion.Original).ToString
+                            classCodeRecord.AcaClName = CodeRow("Name", DataRowVersion.Original).ToString.Trim
+                            classCodeRecord.AcaClAbbr = CodeRow("Abbrev", DataRowVersion.Original).ToString.Trim
 
-                            _holdClassCodeData.RecordToUpdate = temp
+                            _holdClassCodeData.RecordToUpdate = classCodeRecord
 
                             ' Stops at the first call the server rejects and shows its DBError.
                             ' Returning False keeps the form open and skips the refresh, so the
@@ -779,13 +779,13 @@ Public Class frmMFClassCode
                             _holdClassCodeData.ClassCode = CodeRow("ClassCode", DataRowVersion.Original).ToString
                             _holdClassCodeData.UpdateMode = GlobalServerCalls.ClassCodeData.CCUpdateMode.Update
 
-                            Dim temp As New TELTANORSystem.Databases.PERPAY.TXI_M_ACA_CLASS_CODE
-                            temp.AcaClDiNo = _holdClassCodeData.District
-                            temp.AcaClClassCode = CodeRow("ClassCode", DataRowVersion.Original).ToString
-                            temp.AcaClName = CodeRow("Name", DataRowVersion.Current).ToString.Trim
-                            temp.AcaClAbbr = CodeRow("Abbrev", DataRowVersion.Current).ToString.Trim
+                            Dim classCodeRecord As New TELTANORSystem.Databases.PERPAY.TXI_M_ACA_CLASS_CODE
+                            classCodeRecord.AcaClDiNo = _holdClassCodeData.District
+                            classCodeRecord.AcaClClassCode = CodeRow("ClassCode", DataRowVersion.Original).ToString
+                            classCodeRecord.AcaClName = CodeRow("Name", DataRowVersion.Current).ToString.Trim
+                            classCodeRecord.AcaClAbbr = CodeRow("Abbrev", DataRowVersion.Current).ToString.Trim
 
-                            _holdClassCodeData.RecordToUpdate = temp
+                            _holdClassCodeData.RecordToUpdate = classCodeRecord
 
                             If GlobalServerCalls.UpdateClassCodeMasterfile(_holdClassCodeData) = False Then
                                 MsgBox(_holdClassCodeData.DBError)
@@ -802,13 +802,13 @@ Public Class frmMFClassCode
                             _holdClassCodeData.ClassCode = CodeRow("ClassCode", DataRowVersion.Current).ToString
                             _holdClassCodeData.UpdateMode = GlobalServerCalls.ClassCodeData.CCUpdateMode.Add
 
-                            Dim temp As New TELTANORSystem.Databases.PERPAY.TXI_M_ACA_CLASS_CODE
-                            temp.AcaClDiNo = _holdClassCodeData.District
-                            temp.AcaClClassCode = CodeRow("ClassCode", DataRowVersion.Current).ToString
-                            temp.AcaClName = CodeRow("Name", DataRowVersion.Current).ToString.Trim
-                            temp.AcaClAbbr = CodeRow("Abbrev", DataRowVersion.Current).ToString.Trim
+                            Dim classCodeRecord As New TELTANORSystem.Databases.PERPAY.TXI_M_ACA_CLASS_CODE
+                            classCodeRecord.AcaClDiNo = _holdClassCodeData.District
+                            classCodeRecord.AcaClClassCode = CodeRow("ClassCode", DataRowVersion.Current).ToString
+                            classCodeRecord.AcaClName = CodeRow("Name", DataRowVersion.Current).ToString.Trim
+                            classCodeRecord.AcaClAbbr = CodeRow("Abbrev", DataRowVersion.Current).ToString.Trim
 
-                            _holdClassCodeData.RecordToUpdate = temp
+                            _holdClassCodeData.RecordToUpdate = classCodeRecord
 
                             If GlobalServerCalls.UpdateClassCodeMasterfile(_holdClassCodeData) = False Then
                                 MsgBox(_holdClassCodeData.DBError)
