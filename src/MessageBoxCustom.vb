@@ -71,16 +71,16 @@ Friend Class MessageBoxCustom
         Me.Retry.Text = RetryButtonText
         Me.Ignore.Text = IgnoreButtonText
 
-        Dim tmp As Integer
+        Dim requiredWidth As Integer
 
         Select Case buttons
             Case MessageBoxButtons.AbortRetryIgnore
                 ' The form grows to the buttons' total width plus 100 px but is never narrowed
                 ' here. Buttons are right-aligned 30 px in from the outer right edge with 10 px
                 ' between them.
-                tmp = Me.Abort.Width + Me.Retry.Width + Me.Ignore.Width + 100
-                If tmp > Me.Width Then
-                    Me.Width = tmp
+                requiredWidth = Me.Abort.Width + Me.Retry.Width + Me.Ignore.Width + 100
+                If requiredWidth > Me.Width Then
+                    Me.Width = requiredWidth
                 End If
                 Me.Ignore.Left = Me.Width - Me.Ignore.Width - 30
                 Me.Retry.Left = Me.Ignore.Left - Me.Retry.Width - 10
@@ -103,9 +103,9 @@ Friend Class MessageBoxCustom
                 ' No CancelButton here, so Escape does not close the dialog.
                 Me.CancelButton = Nothing
             Case MessageBoxButtons.OK
-                tmp = Me.OK.Width + 100
-                If tmp > Me.Width Then
-                    Me.Width = tmp
+                requiredWidth = Me.OK.Width + 100
+                If requiredWidth > Me.Width Then
+                    Me.Width = requiredWidth
                 End If
                 Me.OK.Left = Me.Width - Me.OK.Width - 30
                 Me.OK.Visible = True
@@ -113,9 +113,9 @@ Friend Class MessageBoxCustom
                 ' With a single OK button, Escape also returns OK.
                 Me.CancelButton = Me.OK
             Case MessageBoxButtons.OKCancel
-                tmp = Me.OK.Width + Me.Cancel.Width + 100
-                If tmp > Me.Width Then
-                    Me.Width = tmp
+                requiredWidth = Me.OK.Width + Me.Cancel.Width + 100
+                If requiredWidth > Me.Width Then
+                    Me.Width = requiredWidth
                 End If
                 Me.Cancel.Left = Me.Width - Me.Cancel.Width - 30
                 Me.OK.Left = Me.Cancel.Left - Me.OK.Width - 10
@@ -132,9 +132,9 @@ Friend Class MessageBoxCustom
                 End Select
                 Me.CancelButton = Me.Cancel
             Case MessageBoxButtons.RetryCancel
-                tmp = Me.Retry.Width + Me.Cancel.Width + 100
-                If tmp > Me.Width Then
-                    Me.Width = tmp
+                requiredWidth = Me.Retry.Width + Me.Cancel.Width + 100
+                If requiredWidth > Me.Width Then
+                    Me.Width = requiredWidth
                 End If
                 Me.Cancel.Left = Me.Width - Me.Cancel.Width - 30
                 ' The gap between Retry and Cancel is 30 px, not the 10 px used by the other
@@ -152,9 +152,9 @@ Friend Class MessageBoxCustom
                 End Select
                 Me.CancelButton = Me.Cancel
             Case MessageBoxButtons.YesNoCancel
-                tmp = Me.Yes.Width + Me.No.Width + Me.Cancel.Width + 100
-                If tmp > Me.Width Then
-                    Me.Width = tmp
+                requiredWidth = Me.Yes.Width + Me.No.Width + Me.Cancel.Width + 100
+                If requiredWidth > Me.Width Then
+                    Me.Width = requiredWidth
                 End If
                 Me.Cancel.Left = Me.Width - Me.Cancel.Width - 30
                 Me.No.Left = Me.Cancel.Left - Me.No.Width - 10
@@ -174,9 +174,9 @@ Friend Class MessageBoxCustom
                 End Select
                 Me.CancelButton = Me.Cancel
             Case MessageBoxButtons.YesNo
-                tmp = Me.Yes.Width + Me.No.Width + 100
-                If tmp > Me.Width Then
-                    Me.Width = tmp
+                requiredWidth = Me.Yes.Width + Me.No.Width + 100
+                If requiredWidth > Me.Width Then
+                    Me.Width = requiredWidth
                 End If
                 Me.No.Left = Me.Width - Me.No.Width - 30
                 Me.Yes.Left = Me.No.Left - Me.Yes.Width - 10
@@ -210,12 +210,12 @@ Friend Class MessageBoxCustom
             sz = g.MeasureString(Label1.Text, Label1.Font).ToSize
         End Using
         Dim h As Integer = sz.Height
-        tmp = sz.Width + Label1.Padding.Horizontal
-        If tmp > Label1.Width Then
+        requiredWidth = sz.Width + Label1.Padding.Horizontal
+        If requiredWidth > Label1.Width Then
             ' Wrap estimate taken from the single-line width. Example: text 500 px plus padding 0
             ' in a 200 px label gives Ceiling(2.5) = 3 lines. With a 15 px line, h = 45 +
             ' Padding.Vertical + 5.
-            Dim numberOfLines As Integer = Math.Ceiling(tmp / Label1.Width)
+            Dim numberOfLines As Integer = Math.Ceiling(requiredWidth / Label1.Width)
             h = h * numberOfLines
             h = h + (Label1.Padding.Vertical + 5)
         End If
