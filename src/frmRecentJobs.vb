@@ -121,11 +121,11 @@ Public Class frmRecentJobs
                     If TeltanorGridNET1.Columns.Count > i Then
                         If IsNumeric(tP(i)) Then
                             With Me.TeltanorGridNET1.Columns(i)
-                                Dim iTemp As Int32 = .Width
-                                ' If parsing fails, iTemp still holds the current width, so the
+                                Dim newWidth As Int32 = .Width
+                                ' If parsing fails, newWidth still holds the current width, so the
                                 ' width is left unchanged.
-                                Integer.TryParse(tP(i), iTemp)
-                                .Width = iTemp
+                                Integer.TryParse(tP(i), newWidth)
+                                .Width = newWidth
                             End With
                         End If
                     End If
@@ -140,9 +140,9 @@ Public Class frmRecentJobs
                             ' Display positions outside 0 to ColumnCount-1 are skipped.
                             If CInt(tP(i)) >= 0 AndAlso CInt(tP(i)) < TeltanorGridNET1.Columns.Count Then
                                 With TeltanorGridNET1.Columns(i)
-                                    Dim itemp As Int32 = .DisplayIndex
-                                    Integer.TryParse(tP(i), itemp)
-                                    .DisplayIndex = itemp
+                                    Dim newDisplayIndex As Int32 = .DisplayIndex
+                                    Integer.TryParse(tP(i), newDisplayIndex)
+                                    .DisplayIndex = newDisplayIndex
                                 End With
                             End If
                         End If
