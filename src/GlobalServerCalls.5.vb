@@ -355,19 +355,19 @@ Partial Public NotInheritable Class GlobalServerCalls
         Public ReadOnly Property EditMode() As DATA_FORM_MODE
             Get
                 If Editable = False Then
-                    Return CType(DATA_FORM_MODE.NONE, DATA_FORM_MODE)
+                    Return DATA_FORM_MODE.NONE
                 Else
                     If IsValueAssigned() Then
                         If Access = EIDAccess.ChangeOnly OrElse Access = EIDAccess.AssignAndChange Then
-                            Return CType(DATA_FORM_MODE.CHANGE_MODE, DATA_FORM_MODE)
+                            Return DATA_FORM_MODE.CHANGE_MODE
                         Else
-                            Return CType(DATA_FORM_MODE.NONE, DATA_FORM_MODE)
+                            Return DATA_FORM_MODE.NONE
                         End If
                     Else
                         If Access = EIDAccess.AssignOnly OrElse Access = EIDAccess.AssignAndChange Then
-                            Return CType(DATA_FORM_MODE.ADD_MODE, DATA_FORM_MODE)
+                            Return DATA_FORM_MODE.ADD_MODE
                         Else
-                            Return CType(DATA_FORM_MODE.NONE, DATA_FORM_MODE)
+                            Return DATA_FORM_MODE.NONE
                         End If
                     End If
                 End If
