@@ -331,12 +331,12 @@ Friend NotInheritable Class ApplicationSettingsManager
         End Sub
         Public ReadOnly Property CurrSettings() As ApplicationSettings
             Get
-                Return CType(Me._currSettings, ApplicationSettings)
+                Return Me._currSettings
             End Get
         End Property
         Public ReadOnly Property LastSettings() As ApplicationSettings
             Get
-                Return CType(Me._lastSettings, ApplicationSettings)
+                Return Me._lastSettings
             End Get
         End Property
         Public ReadOnly Property UserSettings() As Dictionary(Of String, ApplicationSettings)
