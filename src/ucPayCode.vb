@@ -134,7 +134,7 @@ Public Class ucPayCode
                 If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     values(idx - 1) = FormatNumericTextBox(obj)
                 Else
-                    values(idx - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(obj.Text, CType(CurrCodeDef.Length, Integer), " "c, True)
+                    values(idx - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(obj.Text, CurrCodeDef.Length, " "c, True)
                 End If
             End If
         Next
@@ -197,7 +197,7 @@ Public Class ucPayCode
                 If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     s(inx - 1) = FormatNumericTextBox(obj)
                 Else
-                    s(inx - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(obj.Text, CType(CurrCodeDef.Length, Integer), " "c, True)
+                    s(inx - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(obj.Text, CurrCodeDef.Length, " "c, True)
                 End If
             End If
         Next
