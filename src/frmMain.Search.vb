@@ -114,7 +114,7 @@ Partial Class frmMain
         spec.Value = value
         spec.TermFlag = If(chkTerminated.Checked, Employee.EMP_TERM_FLAG.Both, Employee.EMP_TERM_FLAG.ActiveOnly)
         spec.SearchCoverage = Employee.EMP_SEARCH_COVERAGE.Employees
-        spec.FiscalYear = CStr(TELTANORClass.UserYear)
+        spec.FiscalYear = TELTANORClass.UserYear
         InvokeSearch(Me, spec)
     End Sub
 
