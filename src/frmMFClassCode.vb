@@ -73,7 +73,7 @@ Public Class frmMFClassCode
             QSSXDSProxy.UpdateSettings()
             ' The grid layout is saved under the same key that FormatMainGrid loads it with.
             SaveCustomSettings.SaveGridSettings(grdMain, True, True, False, "frmMFClassCodeGrid")
-            SaveCustomSettings.SaveFormSettings(CType(Me, Form), "")
+            SaveCustomSettings.SaveFormSettings(Me, "")
         Catch ex As Exception
         End Try
     End Sub
@@ -98,7 +98,7 @@ Public Class frmMFClassCode
 
         ' Made outside the Try so it exists even if the setup above fails. DisplayStatus depends
         ' on it.
-        _SSManager = New TELTANORStatusStripManager(CType(Me, Form))
+        _SSManager = New TELTANORStatusStripManager(Me)
         _SSManager.SetUpStatusStrips(True, True, True, False, False, False, True, True, True, TELTANORStatusStripMode.AllStrips, DATA_FORM_MODE.ModifyRecords)
 
         UpdateFormCaption()
@@ -108,7 +108,7 @@ Public Class frmMFClassCode
         ' Save for use later
         SavedImportAppendData = CBool(QSSXDSProxy.SettingValue("GENERAL", "ImportAppendData", "True"))
         SavedImportRemoveHeader = CBool(QSSXDSProxy.SettingValue("GENERAL", "ImportRemoveHeader", "True"))
-        SaveCustomSettings.LoadFormSettings(CType(Me, Form), 789, 539)
+        SaveCustomSettings.LoadFormSettings(Me, 789, 539)
         ' From here on a district change reloads the grid.
         _InitalLoad = False
     End Sub
@@ -342,7 +342,7 @@ Public Class frmMFClassCode
 
         Try
             Cursor = Cursors.WaitCursor
-            TELTANORFormPrinter.PrintForm(CType(Me, Form), True, True)
+            TELTANORFormPrinter.PrintForm(Me, True, True)
         Catch
         Finally
             Cursor = Cursors.Default
@@ -665,7 +665,7 @@ Public Class frmMFClassCode
             ' When minimized, only the entity description and year are shown. Resize calls this
             ' method, so the caption changes with the window state.
             If WindowState <> FormWindowState.Minimized Then
-                CoreRoutines.SetupFormCaption(CType(Me, Form), TitleDesc, DistCode, "TELTANOR/OASIS")
+                CoreRoutines.SetupFormCaption(Me, TitleDesc, DistCode, "TELTANOR/OASIS")
             Else
                 Me.Text = TitleDesc
             End If
