@@ -406,7 +406,7 @@ Partial Public Class Employee
                     .Append(s)
                     .Append(t)
 
-                    'Step 2, Added code to add "Additional" columns
+                    'Added code to add "Additional" columns
                     'NOTE: THIS PROBABLY WILL BE ADDED TO AMMEND 3B3 The TINS "New" Altered Code (We need to make sure their parameters file is altered to match so that when we parse the file we re-add the information. Else TINS will
                     'NOTE: be unable to parse the file!)
                     .Append(RFU)
