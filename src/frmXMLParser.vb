@@ -313,14 +313,14 @@ Public Class frmXMLParser
                 treeMain.Nodes.Item("TopNode").Nodes.Item(nodeKey).Tag = submissionId.Item("SubmissionID").ToString
 
                 Try
-                    Dim theFilter1 As String = "SubmissionID='" & submissionId.Item("SubmissionID").ToString & "' AND RecordID='' AND ErrorCode<>''"
-                    Dim foundRows1() As DataRow = ErrorData.Select(theFilter1)
-                    Dim subErrorText As String = "Submission Errors (" & foundRows1.Length & ")"
+                    Dim submissionErrorFilter As String = "SubmissionID='" & submissionId.Item("SubmissionID").ToString & "' AND RecordID='' AND ErrorCode<>''"
+                    Dim submissionErrorRows() As DataRow = ErrorData.Select(submissionErrorFilter)
+                    Dim subErrorText As String = "Submission Errors (" & submissionErrorRows.Length & ")"
                     treeMain.Nodes.Item("TopNode").Nodes.Item(nodeKey).Nodes.Add(subErrorText, subErrorText)
 
-                    Dim theFilter2 As String = "SubmissionID='" & submissionId.Item("SubmissionID").ToString & "' AND RecordID<>''"
-                    Dim foundRows2() As DataRow = ErrorData.Select(theFilter2)
-                    Dim subRecErrorText As String = "Form Errors (" & foundRows2.Length & ")"
+                    Dim formErrorFilter As String = "SubmissionID='" & submissionId.Item("SubmissionID").ToString & "' AND RecordID<>''"
+                    Dim formErrorRows() As DataRow = ErrorData.Select(formErrorFilter)
+                    Dim subRecErrorText As String = "Form Errors (" & formErrorRows.Length & ")"
                     treeMain.Nodes.Item("TopNode").Nodes.Item(nodeKey).Nodes.Add(subRecErrorText, subRecErrorText)
                 Catch ex As Exception
 
@@ -682,28 +682,28 @@ Public Class frmXMLParser
 
     Private Sub LoadDistrictData()
         Try
-            Dim style As System.Data.DataRow
+            Dim transInfoRow As System.Data.DataRow
             Dim newreceiptId As String
             Dim newreceiptSId As String
             ' Needs holdTransInfoData to be fetched. Both callers run only when _ShowDistrict is
             ' True, and every path that sets it True also fetches.
             For Each row As DataRow In holdTransInfoData.TranInfoTable.Rows
-                style = row
-                newreceiptId = style("AuthReceiptID").ToString.Trim
-                newreceiptSId = style("AuthReceiptSID").ToString.Trim
+                transInfoRow = row
+                newreceiptId = transInfoRow("AuthReceiptID").ToString.Trim
+                newreceiptSId = transInfoRow("AuthReceiptSID").ToString.Trim
 
                 ' Builds the hyphenated form that is searched for within the file's receipt IDs.
                 ' For example, "AB12345678" becomes "AB-12345678".
-                Dim newreceiptId2 As String = Mid(newreceiptId, 1, 2) & "-" & Mid(newreceiptId, 3, 8)
+                Dim hyphenatedReceiptId As String = Mid(newreceiptId, 1, 2) & "-" & Mid(newreceiptId, 3, 8)
                 ' Padded to three characters to match the SubmissionID stored by the parser.
-                Dim newreceiptSId2 As String = newreceiptSId.PadLeft(3, "0"c)
+                Dim paddedReceiptSId As String = newreceiptSId.PadLeft(3, "0"c)
                 ' The receipt ID only has to contain the text (Like with % on both sides), while
                 ' the submission ID must match exactly. A later transmission record matching the
                 ' same rows overwrites their district, and unmatched rows keep a blank district.
-                Dim holdArray() As DataRow = ErrorData.Select("ReceiptID Like '%" & newreceiptId2 & "%' AND SubmissionID = '" & newreceiptSId2 & "'")
+                Dim holdArray() As DataRow = ErrorData.Select("ReceiptID Like '%" & hyphenatedReceiptId & "%' AND SubmissionID = '" & paddedReceiptSId & "'")
                 Dim I As Integer
                 For I = 0 To holdArray.Length - 1
-                    holdArray(I).Item("District") = style("District").ToString.Trim
+                    holdArray(I).Item("District") = transInfoRow("District").ToString.Trim
                 Next
             Next
             ErrorData.AcceptChanges()
