@@ -88,8 +88,8 @@ Partial Public Class frmOP09
         Try
             ' Errors are swallowed here so a failure while saving settings can never stop the form
             ' from closing.
-            SaveCustomSettings.SaveFormSettings(Me, "") 'Bug 2512 save form size, position
-            SaveCustomSettings.SaveGridSettings(grdMain, True, True, False, "frmOP09grid2") 'Bug 2512 
+            SaveCustomSettings.SaveFormSettings(Me, "") 'save form size, position
+            SaveCustomSettings.SaveGridSettings(grdMain, True, True, False, "frmOP09grid2")
 
         Catch ex As Exception
             '    'Do not set an error trap here dude!
@@ -217,11 +217,11 @@ Partial Public Class frmOP09
                         ctl.DisplayZeroWhenEmpty = False
                         ctl.DisplayDollarSign = False
                         ctl.DisplayCommas = False
-                        ctl.MoneyPrecision = 2 'Bug 2069
+                        ctl.MoneyPrecision = 2
                         ' 999999999.99 is 9 digits, a point and 2 decimals, which is exactly the
                         ' 12-character MaxLength below.
                         ctl.MaxAmount = 999999999.99
-                        ctl.MaxLength = 12 'Bug 2069
+                        ctl.MaxLength = 12
 
                     Case 5
                         Dim ctl As TELTANORSystem.GUI.Controls.TELTANORMoneyTextBoxEditingControl = TryCast(e.Control, TELTANORSystem.GUI.Controls.TELTANORMoneyTextBoxEditingControl)
@@ -230,11 +230,11 @@ Partial Public Class frmOP09
                         ctl.DisplayZeroWhenEmpty = False
                         ctl.DisplayDollarSign = False
                         ctl.DisplayCommas = False
-                        ctl.MoneyPrecision = 4 'Bug 2255
+                        ctl.MoneyPrecision = 4
                         ' Column 5 keeps 4 decimals: 9999999.9999 is 7 digits, a point and 4
                         ' decimals, also 12 characters.
-                        ctl.MaxAmount = 9999999.9999 'bug 2255
-                        ctl.MaxLength = 12 'Bug 2255 and Bug 2505
+                        ctl.MaxAmount = 9999999.9999
+                        ctl.MaxLength = 12
 
                     Case 8
                         Dim ctl As TELTANORSystem.GUI.Controls.TELTANORTextBox = TryCast(e.Control, TELTANORSystem.GUI.Controls.TELTANORTextBox)
@@ -355,7 +355,7 @@ Partial Public Class frmOP09
                 Else
                     .CurrentLastName = currInfo.RecordData.LastName.Trim
                 End If
-                .Launch(Me, CurrReferenceLinkNode, Employee.FromStructure(_CurrentEmployee)) 'Bug 1702
+                .Launch(Me, CurrReferenceLinkNode, Employee.FromStructure(_CurrentEmployee))
             End With
 
         Catch ex As Exception
