@@ -474,7 +474,7 @@ Public Class frmOP08
         End Try
     End Sub
 
-    Private Sub frmOP10_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+    Private Sub frmOP08_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         Try
             UpdateFormCaption()
         Catch ex As Exception

@@ -73,14 +73,14 @@ Partial Public Class frmOP09
         End Try
 
     End Sub
-    Private Sub frmRQInspect_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub frmOP09_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         DisplayStatus("")
     End Sub
     ''' <summary>
     ''' This runs on every mouse move over the form, not on clicks, so any status text clears as
     ''' soon as the pointer moves.
     ''' </summary>
-    Private Sub frmRQInspect_MouseClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub frmOP09_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         DisplayStatus("")
     End Sub
 

@@ -42,7 +42,7 @@ Partial Public Class frmOP12
     ''' <summary>
     ''' Changing the district reformats the grid. This is skipped while the form is loading.
     ''' </summary>
-    Private Sub qcbDistricts_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboDistricts.SelectedIndexChanged
+    Private Sub cboDistricts_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboDistricts.SelectedIndexChanged
         If Not _FormLoading Then
             If Not Me.Cursor = Cursors.WaitCursor Then
                 Try

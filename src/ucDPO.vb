@@ -251,7 +251,7 @@ Public Class ucDPO
         Next
     End Sub
 
-    Private Sub ucPayCode_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ucDPO_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             btnPayCodeSelections.Image = TELTANORSystem.TELTANORNetBase.TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap
             ' Text is cleared so only the icon shows. If the icon lookup fails the error is

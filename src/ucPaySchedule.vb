@@ -199,7 +199,7 @@ Public Class ucPaySchedule
     End Sub
 
 
-    Private Sub ucPayCode_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucPaySchedule_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' If the icon cannot be loaded the error is swallowed and the button shows neither
             ' image nor text.

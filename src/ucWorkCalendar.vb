@@ -206,7 +206,7 @@ Public Class ucWorkCalendar
 
     End Sub
 
-    Private Sub ucPayCode_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub ucWorkCalendar_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             btnPayCodeSelections.Image = TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap
             btnPayCodeSelections.Text = ""
