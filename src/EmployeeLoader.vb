@@ -1215,7 +1215,7 @@ Friend NotInheritable Class EmployeeLoader
         Dim top As Integer = 0
         Dim xinnc As Integer = 15
         Dim yinnc As Integer = 15
-        Dim twtForm As Form = Nothing
+        Dim lastForm As Form = Nothing
         Dim dataFormWidth As Integer
         Dim dataFormHeight As Integer
 
@@ -1229,7 +1229,7 @@ Friend NotInheritable Class EmployeeLoader
                 idf.Top = top
                 dataFormWidth = idf.Width
                 dataFormHeight = idf.Height
-                twtForm = idf
+                lastForm = idf
             Next
             ' The fit test uses the size of the last form placed.
             If (left + 3 * xinnc + dataFormWidth) <= Screen.PrimaryScreen.WorkingArea.Width Then
@@ -1245,7 +1245,7 @@ Friend NotInheritable Class EmployeeLoader
         Next kvp
 
         ' The last arranged form is activated so it ends on top.
-        If twtForm IsNot Nothing Then twtForm.Activate()
+        If lastForm IsNot Nothing Then lastForm.Activate()
     End Sub
 
     ''' <summary>
