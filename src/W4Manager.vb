@@ -2116,9 +2116,9 @@ continuechecking:
         Else
             ' A new W4 asks for the SMF row with ret system "00", a blank pending code and the
             ' new-W4 flag set.
-            Dim False_00 = "00"  '// Default record for new W4s.
+            Dim newW4SysCode = "00"  '// Default record for new W4s.
             Dim space2 = Space(2)
-            Dim parms2 As New SMF_REQUEST_BUFFER(theDI0SSN, False_00, space2, True)
+            Dim parms2 As New SMF_REQUEST_BUFFER(theDI0SSN, newW4SysCode, space2, True)
             retVal.SMFInfo = GetSMFRecord(SearchSocket, parms2, Nothing)
             retVal.IsNewW4 = True
         End If
