@@ -86,20 +86,20 @@ Public Class ucDPO
             If value <= 0 OrElse value > 10 Then
                 _Count = 10
             End If
-            Dim AIM As String
+            Dim ctlName As String
             For i As Integer = 1 To _Count
-                AIM = "qtbCode" & i.ToString
-                If Controls.ContainsKey(AIM) Then
-                    CType(Controls(AIM), TELTANORTextBox).Visible = True
+                ctlName = "qtbCode" & i.ToString
+                If Controls.ContainsKey(ctlName) Then
+                    CType(Controls(ctlName), TELTANORTextBox).Visible = True
                 End If
             Next
             ' All ten are already visible, so there is nothing to hide.
             If _Count = 10 Then Exit Property
             ' Boxes past Count are hidden, not cleared, so they keep their text.
             For i As Integer = _Count + 1 To 10
-                AIM = "qtbCode" & i.ToString
-                If Controls.ContainsKey(AIM) Then
-                    CType(Controls(AIM), TELTANORTextBox).Visible = False
+                ctlName = "qtbCode" & i.ToString
+                If Controls.ContainsKey(ctlName) Then
+                    CType(Controls(ctlName), TELTANORTextBox).Visible = False
                 End If
             Next
         End Set
