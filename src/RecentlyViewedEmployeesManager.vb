@@ -214,22 +214,22 @@ Public Class RecentlyViewedEmployeesManager
         End While
 
         Dim tempArray(newQueue.Count - 1) As Employee
-        Dim tpt As Integer = 0
+        Dim idx As Integer = 0
 
         For Each de As KeyValuePair(Of String, Employee) In newQueue
             _SubQueue.Enqueue(de.Value)
-            tempArray(tpt) = de.Value
-            tpt += 1
+            tempArray(idx) = de.Value
+            idx += 1
         Next
 
         RecentlyViewedEmployees.Clear()
 
         Try
-            tpt = newQueue.Count - 1
+            idx = newQueue.Count - 1
 
-            Do While tpt >= 0
-                RecentlyViewedEmployees.Push(tempArray(tpt))
-                tpt -= 1
+            Do While idx >= 0
+                RecentlyViewedEmployees.Push(tempArray(idx))
+                idx -= 1
             Loop
         Catch ex As Exception
         End Try
