@@ -114,15 +114,15 @@ Partial Public Class frmOP12
                     For Each e In EmployeeLoader.EmployeePoolArray
                         NewEmpIndex += 1
                         .AddRow()
-                        Dim LE As String = TELTANORSystem.TELTANORNetBase.TELTANORClass.UserDiNo
+                        Dim strDistrict As String = TELTANORSystem.TELTANORNetBase.TELTANORClass.UserDiNo
                         ' With "ALL" selected, rows take the user's own district. Otherwise the
                         ' selected district is used, padded to three digits, e.g. "7" becomes
                         ' "007".
                         If Not cboDistricts.SelectedValue.ToString.ToUpper.Trim = "ALL" Then
-                            LE = cboDistricts.SelectedValue.ToString.PadLeft(3, "0")
+                            strDistrict = cboDistricts.SelectedValue.ToString.PadLeft(3, "0")
                         End If
                         ' The value is padded again because UserDiNo is not padded above.
-                        .SetCellValue(1, NewEmpIndex, LE.PadLeft(3, "0"))
+                        .SetCellValue(1, NewEmpIndex, strDistrict.PadLeft(3, "0"))
                         .SetCellValue(2, NewEmpIndex, e.SSN)
                         ' Months and plan start are padded to two digits, e.g. "3" becomes "03".
                         .SetCellValue(3, NewEmpIndex, s.PlanStart.PadLeft(2, "0"))
