@@ -131,14 +131,14 @@ Partial Public Class frmOP12
             rdoWide.Checked = True
         End If
 
-        Dim str15 As String = TELTANORSystem.TELTANORNetBase.QSSXDSProxy.SettingValue("GENERAL",
+        Dim strBox15 As String = TELTANORSystem.TELTANORNetBase.QSSXDSProxy.SettingValue("GENERAL",
                                         "frmOP12Box15",
                                         "V")
-        If str15 = "B" Then
+        If strBox15 = "B" Then
             rdoNumeric.Checked = False
             rdoBT1Column.Checked = True
             rdoBT2Column.Checked = False
-        ElseIf str15 = "F" Then
+        ElseIf strBox15 = "F" Then
             rdoNumeric.Checked = False
             rdoBT1Column.Checked = False
             rdoBT2Column.Checked = True
