@@ -184,7 +184,7 @@ Partial Public Class frmOP09
             Select Case grdMain.GetCurrentColumn()
                 ' Only edits in columns 1 to 8 count as changes. EnableDisableFields still runs in
                 ' Finally for every column.
-                Case 1, 2, 3, 4, 5, 6, 7, 8
+                Case COfferOfCoverage, CSafeHarbor, CAmount, CBenefitTable, CBenefitTableFTE, CMVCFlag, CMonthFlag, CMonthZip
                     IsDirty = True
             End Select
         Catch ex As Exception
@@ -198,19 +198,19 @@ Partial Public Class frmOP09
             'If a text box, set it up
             If e.Control.GetType Is GetType(TELTANORSystem.GUI.Controls.TELTANORTextBoxEditingControl) OrElse TypeOf e.Control Is TELTANORSystem.GUI.Controls.TELTANORMoneyTextBoxEditingControl Then
                 Select Case grdMain.GetCurrentColumn()
-                    Case 1, 2
+                    Case COfferOfCoverage, CSafeHarbor
                         Dim ctl As TELTANORSystem.GUI.Controls.TELTANORTextBox = TryCast(e.Control, TELTANORSystem.GUI.Controls.TELTANORTextBox)
                         If ctl Is Nothing Then Exit Sub
                         ctl.ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.AlphaNumeric
                         ' Columns 1 and 2 take at most 2 letters or digits.
                         ctl.MaxLength = 2
-                    Case 4
+                    Case CBenefitTable
                         Dim ctl As TELTANORSystem.GUI.Controls.TELTANORTextBox = TryCast(e.Control, TELTANORSystem.GUI.Controls.TELTANORTextBox)
                         If ctl Is Nothing Then Exit Sub
                         ctl.ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.AlphaNumeric
                         ctl.MaxLength = 6
 
-                    Case 3    'Money Amount
+                    Case CAmount    'Money Amount
                         Dim ctl As TELTANORSystem.GUI.Controls.TELTANORMoneyTextBoxEditingControl = TryCast(e.Control, TELTANORSystem.GUI.Controls.TELTANORMoneyTextBoxEditingControl)
                         If ctl Is Nothing Then Exit Sub
                         ctl.AllowNegativeNumbers = False
@@ -223,7 +223,7 @@ Partial Public Class frmOP09
                         ctl.MaxAmount = 999999999.99
                         ctl.MaxLength = 12
 
-                    Case 5
+                    Case CBenefitTableFTE
                         Dim ctl As TELTANORSystem.GUI.Controls.TELTANORMoneyTextBoxEditingControl = TryCast(e.Control, TELTANORSystem.GUI.Controls.TELTANORMoneyTextBoxEditingControl)
                         If ctl Is Nothing Then Exit Sub
                         ctl.AllowNegativeNumbers = False
@@ -236,7 +236,7 @@ Partial Public Class frmOP09
                         ctl.MaxAmount = 9999999.9999
                         ctl.MaxLength = 12
 
-                    Case 8
+                    Case CMonthZip
                         Dim ctl As TELTANORSystem.GUI.Controls.TELTANORTextBox = TryCast(e.Control, TELTANORSystem.GUI.Controls.TELTANORTextBox)
                         If ctl Is Nothing Then Exit Sub
                         ctl.ContentSpec = TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.Numeric
@@ -262,11 +262,11 @@ Partial Public Class frmOP09
             ' written back into the cell.
             grdMain.EndEdit()
             Select Case e.ColumnIndex
-                Case 3 ' Money field
+                Case CAmount ' Money field
                     Dim ctl As TELTANORSystem.GUI.Controls.TELTANORMoneyTextBoxEditingControl = CType(CType(sender, TELTANORSystem.GUI.Controls.TELTANORGridNET).EditingControl, TELTANORSystem.GUI.Controls.TELTANORMoneyTextBoxEditingControl)
                     grdMain.SetCellValue(e.ColumnIndex, e.RowIndex, ctl.FormattedValue)
 
-                Case 5 'Money field
+                Case CBenefitTableFTE 'Money field
                     Dim ctl As TELTANORSystem.GUI.Controls.TELTANORMoneyTextBoxEditingControl = CType(CType(sender, TELTANORSystem.GUI.Controls.TELTANORGridNET).EditingControl, TELTANORSystem.GUI.Controls.TELTANORMoneyTextBoxEditingControl)
                     ' Precision is set again here so that the value written back always has 4
                     ' decimals.
