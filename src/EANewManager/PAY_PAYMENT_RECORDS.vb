@@ -73,12 +73,12 @@ Namespace EANewManager
 
         Public Function GetData(ByVal DISSNKey As String, ByVal FY As String, ByVal ExcludeLumpRate As Boolean) As Boolean
             ' ExcludeLumpRate is sent as "Y" or "N".
-            Dim ResetBuffer = New PAY_PAYMENT_RECORDS_REQUEST_BUFFER(DISSNKey, FY, IIf(ExcludeLumpRate = True, "Y", "N").ToString)
+            Dim reqBuffer = New PAY_PAYMENT_RECORDS_REQUEST_BUFFER(DISSNKey, FY, IIf(ExcludeLumpRate = True, "Y", "N").ToString)
 
             With _DM
                 Dim sc As New MESSAGE_COMMAND
                 sc.SearchSocket = _MySocketProxy
-                sc.RequestBuffer = ResetBuffer.ToString
+                sc.RequestBuffer = reqBuffer.ToString
                 sc.MessageCommand = "04"
                 sc.MessageOption = "48"
                 sc.RecordSize = PAY_PAYMENT_RECORD.BUFFERSIZE
