@@ -149,19 +149,19 @@ Namespace EANewManager
 
                 Dim countGlobal As Integer = 0
                 Dim countDistrict As Integer = 0
-                Dim _county As String = ""
+                Dim entryDistrict As String = ""
                 _PP02PXDATA_GLOBAL = Nothing
                 _PP02PXDATA_DISTRICT = Nothing
 
                 For ctr As Integer = 0 To _PP02PXDATA.Length - 1
                     ' Chars 5-6 of each entry are a district code, and "00" marks a global
                     ' setting. Entries for other districts go into neither array.
-                    _county = _PP02PXDATA(ctr).Substring(5, 2)
-                    If _county = "00" Then
+                    entryDistrict = _PP02PXDATA(ctr).Substring(5, 2)
+                    If entryDistrict = "00" Then
                         ReDim Preserve _PP02PXDATA_GLOBAL(countGlobal)
                         _PP02PXDATA_GLOBAL(countGlobal) = _PP02PXDATA(ctr)
                         countGlobal += 1
-                    ElseIf _county = _district Then
+                    ElseIf entryDistrict = _district Then
                         ReDim Preserve _PP02PXDATA_DISTRICT(countDistrict)
                         _PP02PXDATA_DISTRICT(countDistrict) = _PP02PXDATA(ctr)
                         countDistrict += 1
@@ -320,7 +320,7 @@ Namespace EANewManager
             Return rule
         End Function
 
-        Private Sub SetFieldPriority(ByVal _fieldName As String, ByVal ParamArray _payType() As String)
+        Private Sub SetFieldPriority(ByVal _fieldName As String, ByVal ParamArray _priorities() As String)
             ' An empty table gets no priority tokens.
             If Not _dsPRDataset Is Nothing AndAlso Not _dsPRDataset.Tables(0) Is Nothing AndAlso _dsPRDataset.Tables(0).Rows.Count <> 0 Then
                 Dim _field As String
@@ -337,14 +337,14 @@ Namespace EANewManager
                             ' Blank values get " ~N~ ", where N is the number of priorities, so
                             ' they sort after every listed value. For example, with 3 pay types a
                             ' blank becomes " ~3~ ".
-                            _pToken = " ~" & _payType.Length.ToString & "~ "
+                            _pToken = " ~" & _priorities.Length.ToString & "~ "
                             _field = _pToken
                             _bModify = True
                         Else
                             _pIndex = -1
 
-                            For j As Integer = 0 To _payType.Length - 1
-                                If _field.Trim = _payType(j).Trim Then
+                            For j As Integer = 0 To _priorities.Length - 1
+                                If _field.Trim = _priorities(j).Trim Then
                                     _pIndex = j
                                     Exit For
                                 End If
@@ -355,7 +355,7 @@ Namespace EANewManager
                                 ' priority list. For example, "ABCD" at index 1 becomes "
                                 ' ~1~ABCD". The unprefixed original is kept after the token so it
                                 ' can be stripped again later.
-                                _pToken = " ~" & _pIndex.ToString.PadLeft(_payType.Length.ToString.Length, "0"c) & "~"
+                                _pToken = " ~" & _pIndex.ToString.PadLeft(_priorities.Length.ToString.Length, "0"c) & "~"
                                 _field = _pToken & _field
                                 _bModify = True
                             End If
@@ -377,7 +377,7 @@ Namespace EANewManager
 
                     Dim tmpPayment As PAY_PAYMENT_RECORD
                     Dim PayPayment_Type As Type = GetType(PAY_PAYMENT_RECORD)
-                    Dim PayType As Object
+                    Dim propValue As Object
 
                     For rowCtr As Integer = 0 To SortedDataRowArray.Length - 1
                         tmpPayment = New PAY_PAYMENT_RECORD
@@ -385,9 +385,9 @@ Namespace EANewManager
                         For ctr As Integer = 0 To _propInfo.Length - 1
                             ' Row values are read by column index. This relies on the columns
                             ' having been created in _propInfo order in the constructor.
-                            PayType = SortedDataRowArray(rowCtr)(ctr)
+                            propValue = SortedDataRowArray(rowCtr)(ctr)
                             If _propInfo(ctr).Name.ToUpper = "PAYTYPE" Or _propInfo(ctr).Name.ToUpper = "PAYSCHEDULE" Then
-                                Dim field As String = PayType.ToString
+                                Dim field As String = propValue.ToString
                                 Dim _pToken As String = String.Empty
 
                                 ' A token of the form " ~digits~" is looked for and removed.
@@ -396,11 +396,11 @@ Namespace EANewManager
                                 Dim m As Match = Regex.Match(field, " ~\d+~")
                                 If m.Success Then
                                     _pToken = m.Value
-                                    PayType = field.Replace(_pToken, String.Empty)
+                                    propValue = field.Replace(_pToken, String.Empty)
                                 End If
                             End If
 
-                            PayPayment_Type.InvokeMember(_propInfo(ctr).Name, BindingFlags.SetProperty, Nothing, tmpPayment, New Object() {PayType})
+                            PayPayment_Type.InvokeMember(_propInfo(ctr).Name, BindingFlags.SetProperty, Nothing, tmpPayment, New Object() {propValue})
                         Next
 
                         Add(tmpPayment)
@@ -412,11 +412,11 @@ Namespace EANewManager
         Private Sub InsertDatatableRow(ByRef _PayPayment As PAY_PAYMENT_RECORD)
             Dim PayPayment_Type As Type = GetType(PAY_PAYMENT_RECORD)
             Dim dr As DataRow = _dsPRDataset.Tables(0).NewRow()
-            Dim PayType As Object
+            Dim propValue As Object
 
             For ctr As Integer = 0 To _propInfo.Length - 1
-                PayType = PayPayment_Type.InvokeMember(_propInfo(ctr).Name, BindingFlags.GetProperty, Nothing, _PayPayment, Nothing)
-                dr(_propInfo(ctr).Name) = PayType
+                propValue = PayPayment_Type.InvokeMember(_propInfo(ctr).Name, BindingFlags.GetProperty, Nothing, _PayPayment, Nothing)
+                dr(_propInfo(ctr).Name) = propValue
             Next
 
             _dsPRDataset.Tables(0).Rows.Add(dr)
