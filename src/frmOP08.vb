@@ -73,10 +73,10 @@ Public Class frmOP08
             DisplayStatus("Synchronizing masterfiles for first time run, please wait...")
             Dim theDist As New DISTRICT
             Dim distCtr As Integer = 0
-            For Each objguy As KeyValuePair(Of String, IMasterfileRetriever) In _DistrictsDictionary
+            For Each kvp As KeyValuePair(Of String, IMasterfileRetriever) In _DistrictsDictionary
                 ' This implicit cast from IMasterfileRetriever to DISTRICT throws on any other
                 ' type, which ends the loop.
-                theDist = objguy.Value
+                theDist = kvp.Value
                 If _DistrictsArray Is Nothing Then
                     ReDim Preserve _DistrictsArray(distCtr)
                     _DistrictsArray(distCtr) = theDist
