@@ -521,7 +521,7 @@ Partial Public Class frmOP12
       ' --- unique key (the personnel id) as it has duplicates sometimes; or it might not exist
       ' --- for few hundred employees; or we might be at the beginning of the year and have no data
       ' --- in the database...
-      Dim Res As Boolean = False
+      Dim hasRowError As Boolean = False
       ' A False result means the whole upload failed. DBError is then shown, and the flags and row
       ' statuses are left as they were.
       If GlobalServerCalls.UpdateUploadData(RetData) Then
@@ -555,7 +555,7 @@ Partial Public Class frmOP12
                   Else
                      Me.grdMain.SetCellValue(0, R, DRs(0)("ErrorMessages").ToString)
                      ' One failed row is enough to keep the saved and verified flags unchanged.
-                     Res = True
+                     hasRowError = True
                   End If
                End If
             Next
@@ -573,7 +573,7 @@ Partial Public Class frmOP12
 
       ' Reached only after the server accepted the upload. Saved is set and verified is cleared
       ' only when every matched row reported success.
-      If Res = False Then
+      If hasRowError = False Then
          Ret = True
          Me._booDataVerified = False
          Me._booDataSaved = True
