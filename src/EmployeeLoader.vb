@@ -85,23 +85,23 @@ Friend NotInheritable Class EmployeeLoader
         ' Returns the first palette colour not assigned to any displayed employee. When every
         ' colour is taken, no match is found and the default Color.Empty is returned. EmpColorMode
         ' picks the palette.
-        Dim test As System.Drawing.Color
+        Dim freeColor As System.Drawing.Color
         If EmpColorMode = modGlobal.ColorMode.WindowsColors Then
             For Each uc As System.Drawing.Color In modGlobal._HatchColors
                 If Not _HatchColorDictionary.ContainsValue(uc) Then
-                    test = uc
+                    freeColor = uc
                     Exit For
                 End If
             Next
         Else
             For Each uc As System.Drawing.Color In modGlobal._Hatch16Colors
                 If Not _HatchColorDictionary.ContainsValue(uc) Then
-                    test = uc
+                    freeColor = uc
                     Exit For
                 End If
             Next
         End If
-        Return test
+        Return freeColor
     End Function
 
     ''' <summary>
