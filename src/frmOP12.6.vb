@@ -77,15 +77,15 @@ Partial Public Class frmOP12
                                 Case "EmpID"
                                     'Insert the EmpId
                                     Try
-                                        Dim str3 As String = grdMain.GetCellValue(intColCounter, icount).ToString
+                                        Dim strEmpID As String = grdMain.GetCellValue(intColCounter, icount).ToString
                                         ' Dashes are removed first. The trimmed length then picks
                                         ' the padding: "123-45" becomes "12345", then "012345".
                                         ' "12-3456-78" becomes "12345678", then "012345678".
-                                        str3 = str3.Replace("-", "")
-                                        If str3.Trim.Length < 7 Then
-                                            .EmpID = str3.PadLeft(6, "0")
+                                        strEmpID = strEmpID.Replace("-", "")
+                                        If strEmpID.Trim.Length < 7 Then
+                                            .EmpID = strEmpID.PadLeft(6, "0")
                                         Else
-                                            .EmpID = str3.PadLeft(9, "0")
+                                            .EmpID = strEmpID.PadLeft(9, "0")
                                         End If
                                     Catch ex As Exception
 
