@@ -248,10 +248,9 @@ Public Class dlgCopyEmployeesFromListToGrid
             DisplayStatus("There was a problem is resolving selected employee(s)")
             Return
         End If
-        Dim addToGrid As Boolean = Me.chkAddToGrid.Checked
         ' Results are set before Close so they are in place when ShowDialog returns OK.
         Me.SelectedEmployees = aryEmpsResult
-        Me.SelectedAddToGrid = addToGrid
+        Me.SelectedAddToGrid = Me.chkAddToGrid.Checked
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
