@@ -113,11 +113,11 @@ Public Class frmMFSafeHarbor
     ''' <summary>
     ''' Any key press or mouse move clears the status message.
     ''' </summary>
-    Private Sub frmRQInspect_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub frmMFSafeHarbor_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         DisplayStatus("")
     End Sub
 
-    Private Sub frmRQInspect_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub frmMFSafeHarbor_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         DisplayStatus("")
     End Sub
 
