@@ -189,7 +189,7 @@ Public Class ucEthnicCode
         Next
     End Sub
 
-    Private Sub ucPayCode_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ucEthnicCode_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             Me.btnPayCodeSelections.Image = TELTANORSystem.TELTANORNetBase.TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap
             Me.btnPayCodeSelections.Text = ""

@@ -199,7 +199,7 @@ Public Class ucJobCategory
     ''' <summary>
     ''' If the icon fails to load, the button is left without an image and nothing else fails.
     ''' </summary>
-    Private Sub ucPayCode_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub ucJobCategory_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
             Me.btnPayCodeSelections.Image = TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap
             Me.btnPayCodeSelections.Text = ""

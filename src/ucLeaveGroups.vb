@@ -191,7 +191,7 @@ Public Class ucLeaveGroups
 
 #End Region
 #Region "Initialization"
-    Private Sub ucPayCode_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
+    Private Sub ucLeaveGroups_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
 
         Try
             Me.btnPayCodeSelections.Image = TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap

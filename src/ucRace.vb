@@ -209,7 +209,7 @@ Public Class ucRace
 
     End Sub
 
-    Private Sub ucPayCode_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucRace_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' If the icon fails to load, the button is left without an image.
         Try
             btnPayCodeSelections.Image = TELTANORSystem.TELTANORNetBase.TELTANORGlobal.GetTELTANORIcon("icoPROPS16").ToBitmap()

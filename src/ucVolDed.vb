@@ -374,7 +374,7 @@ Public Class ucVolDed
 
     End Sub
 
-    Private Sub ucPayCode_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucVolDed_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
             btnPayCodeSelections.Image = GetTELTANORIcon("icoPROPS16").ToBitmap()
