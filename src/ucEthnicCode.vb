@@ -67,7 +67,7 @@ Public Class ucEthnicCode
                     _Count = 10
             End Select
             On Error Resume Next
-            If CInt(value) <= 0 OrElse CInt(value) > 10 Then _Count = 10
+            If value <= 0 OrElse value > 10 Then _Count = 10
 
             For i As Integer = 1 To _Count
                 Dim strKey As String = "qtbCode" & i.ToString
@@ -232,7 +232,7 @@ Public Class ucEthnicCode
                     Dim currtextbox As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls(strKey), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                     currtextbox.TextAlign = CInt(IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, HorizontalAlignment.Left, HorizontalAlignment.Right))
                     currtextbox.ContentSpec = CInt(IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.qssNone, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.qssNone))
-                    currtextbox.MaxLength = CInt(def.Length)
+                    currtextbox.MaxLength = def.Length
                 End If
             Next
         Catch ex As Exception
