@@ -325,8 +325,8 @@ Public Class ucRace
             Dim rangeStartLeft As Integer = startLeft + codeWidth
             Dim rangeStartTop As Integer = 7
             Dim rangeCodeWidth As Integer = 2 * codeWidth + 22
-            Dim c1 As String = "qtbCode"
-            Dim c2 As String = "lblRange_"
+            Dim boxPrefix As String = "qtbCode"
+            Dim labelPrefix As String = "lblRange_"
 
             Select Case selType
                 Case frmEmployeeAdvancedSearchEx.MasterfileCodeSelectionType.Range
@@ -334,7 +334,7 @@ Public Class ucRace
                     ' cases the fixed size replaces any width set by Count.
                     Me.Size = rangeSize
                     For i As Integer = 2 To Count
-                        Dim ctl As TELTANORTextBox = DirectCast(Me.Controls(c1 & i.ToString), TELTANORTextBox)
+                        Dim ctl As TELTANORTextBox = DirectCast(Me.Controls(boxPrefix & i.ToString), TELTANORTextBox)
 
                         ' The Controls string indexer returns Nothing for a missing name, so the
                         ' loop stops at the first box that is not found.
@@ -348,7 +348,7 @@ Public Class ucRace
                             ctl.Location = New System.Drawing.Point(startLeft + (CInt(i / 2) - 1) * rangeCodeWidth + singlecodeWidth, startTop)
 
                             Dim lblID As Integer = CInt(i / 2)
-                            Dim lblName As String = c2 & lblID.ToString
+                            Dim lblName As String = labelPrefix & lblID.ToString
                             Dim lbl As Label = Nothing
                             ' Dash labels are created once, named lblRange_ plus the pair number,
                             ' and reused on later switches rather than added again.
@@ -382,7 +382,7 @@ Public Class ucRace
                     Next
                 Case Else
                     For i As Integer = 2 To Count
-                        Dim ctl As TELTANORTextBox = DirectCast(Me.Controls(c1 & i.ToString), TELTANORTextBox)
+                        Dim ctl As TELTANORTextBox = DirectCast(Me.Controls(boxPrefix & i.ToString), TELTANORTextBox)
 
                         If ctl Is Nothing Then Exit For
 
@@ -390,7 +390,7 @@ Public Class ucRace
                         ctl.Location = New System.Drawing.Point(startLeft + ((i - 1) * (codeWidth + offset)), startTop)
                         If i Mod 2 = 0 Then
                             Dim lblID As Integer = CInt(i / 2)
-                            Dim lblName As String = c2 & lblID.ToString
+                            Dim lblName As String = labelPrefix & lblID.ToString
                             ' Dash labels are hidden here, not removed, so range mode can show
                             ' them again.
                             If Me.Controls.ContainsKey(lblName) Then
