@@ -137,9 +137,9 @@ Public Class ucVolDed
                 lblEmployer.Text = "       Ded-Num :"
             End If
 
-            ' With the designer label at 22 and width 91, A is 117. Boxes of width 30 then sit at
+            ' With the designer label at 22 and width 91, firstBoxLeft is 117. Boxes of width 30 then sit at
             ' 117, 156, 195 and so on, which matches the designer layout.
-            Dim A As Integer = lblEmployer.Left + lblEmployer.Width + 4
+            Dim firstBoxLeft As Integer = lblEmployer.Left + lblEmployer.Width + 4
 
             For i As Integer = 1 To 10
                 Dim txtName As String = "qtbCode" & i.ToString
@@ -150,7 +150,7 @@ Public Class ucVolDed
                     Dim txt As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls(txtName), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                     Dim txt2 As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls(txt2Name), TELTANORSystem.GUI.Controls.TELTANORTextBox)
 
-                    txt.Left = A + (i - 1) * (txt.Width + 9)
+                    txt.Left = firstBoxLeft + (i - 1) * (txt.Width + 9)
                     ' Box i + 10 sits under box i, so the second row lines up by column. This
                     ' undoes any range layout, so set the caption before Range.
                     txt2.Left = txt.Left
