@@ -204,11 +204,11 @@ Public Class HotkeyManager
             Dim theDictValue As Generic.KeyValuePair(Of Object, KeyCombination) = theDictEnum.Current
 
 
-            Dim item As New System.Windows.Forms.ToolStripMenuItem(theDictValue.Key.ToString, Nothing, theMenuHandler, CType(theDictValue.Value.KeyValue, System.Windows.Forms.Keys))
+            Dim item As New System.Windows.Forms.ToolStripMenuItem(theDictValue.Key.ToString, Nothing, theMenuHandler, theDictValue.Value.KeyValue)
             item.Tag = theDictValue.Value.Tag
             item.Text = CType(item.Tag, LinkNode).Text
             ' Mono's ToolStripMenuItem constructor drops the shortcut argument: set it again before the item is added.
-            item.ShortcutKeys = CType(theDictValue.Value.KeyValue, System.Windows.Forms.Keys)
+            item.ShortcutKeys = theDictValue.Value.KeyValue
 
             CType(_HotKeyToolStripItem, System.Windows.Forms.ToolStripMenuItem).DropDownItems.Add(item)
 
@@ -394,7 +394,7 @@ Public Class HotkeyManager
       Dim SomeKeys() As Keys = {Keys.A, Keys.C, Keys.P, Keys.V, Keys.X, Keys.Z}
       For i = 0 To SomeKeys.Length - 1
          Dim theKey As Keys
-         theKey = CType((SomeKeys(i) Or Keys.Control), Keys)
+         theKey = SomeKeys(i) Or Keys.Control
          ReDim Preserve WindowsKeys(i)
          WindowsKeys(i) = theKey
       Next
