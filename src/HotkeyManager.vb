@@ -338,10 +338,10 @@ Public Class HotkeyManager
 
 
    Private Shared Function getAllMenuItemsOnForm(ByVal theForm As Form) As ArrayList
-      Dim theArray5 As ArrayList = getAllControlsOnForm(theForm)
+      Dim theControls As ArrayList = getAllControlsOnForm(theForm)
       Dim theArray As New ArrayList
 
-      For Each C As Control In theArray5
+      For Each C As Control In theControls
          If C.GetType Is GetType(MenuStrip) Then
             theArray.AddRange(GetAllMenuItemsOnMenuStrip(CType(C, MenuStrip), True))
          End If
