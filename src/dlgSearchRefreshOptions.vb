@@ -79,9 +79,9 @@ Public Class dlgSearchRefreshOptions
             End If
             ' TryParse leaves 0 when the text is empty or not a number, so 0 is saved; the count
             ' is saved whatever mode is chosen.
-            Dim temp As Integer = 0
-            Integer.TryParse(txtUpto.Text, temp)
-            EmployeeSearchManager.EmployeeSearchFieldsInfo.GlobalEmployeeSearchFieldsInfo.EmployeeSearchRefreshSettings.RefreshUpto = temp
+            Dim refreshUpto As Integer = 0
+            Integer.TryParse(txtUpto.Text, refreshUpto)
+            EmployeeSearchManager.EmployeeSearchFieldsInfo.GlobalEmployeeSearchFieldsInfo.EmployeeSearchRefreshSettings.RefreshUpto = refreshUpto
         Catch ex As Exception
         End Try
     End Sub
