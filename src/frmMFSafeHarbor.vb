@@ -428,14 +428,14 @@ Public Class frmMFSafeHarbor
         Try
 
             Dim d As New TELTANORSystem.Databases.PERPAY.DISTRICT
-            Dim dataBaseName As String = TELTANORSystem.TELTANORNetBase.TELTANORClass.UserDiNo
-            If _DistrictsDictionary.ContainsKey(dataBaseName) Then
-                d = _DistrictsDictionary(dataBaseName)
+            Dim districtTitle As String = TELTANORSystem.TELTANORNetBase.TELTANORClass.UserDiNo
+            If _DistrictsDictionary.ContainsKey(districtTitle) Then
+                d = _DistrictsDictionary(districtTitle)
             End If
             ' The district name is appended only when one is found. Otherwise the caption shows
             ' the bare number.
             If d.Name IsNot Nothing Then
-                dataBaseName &= " - " + d.Name
+                districtTitle &= " - " + d.Name
             End If
 
             ' When the form is minimized, the caption is only this name plus the year text. Resize
@@ -443,7 +443,7 @@ Public Class frmMFSafeHarbor
             Dim formatedName As String = Trim(CurrReferenceLinkNode.Description) & _GlobalYearAccess
 
             If Me.WindowState <> FormWindowState.Minimized Then
-                TELTANORNetBase.CoreRoutines.SetupFormCaption(Me, formatedName, dataBaseName, "TELTANOR/OASIS")
+                TELTANORNetBase.CoreRoutines.SetupFormCaption(Me, formatedName, districtTitle, "TELTANOR/OASIS")
             Else
                 Me.Text = formatedName
             End If
