@@ -409,11 +409,11 @@ Partial Public Class frmOP05Maint
 
         If (Me.CurrMode <> TELTANOREnumerations.DATA_FORM_MODE.ADD_NEW_MODE) Then
 
-            Dim temp As String = Trim(info.AuditID)
-            If (String.IsNullOrEmpty(temp)) Then
-                temp = STR_NULL_ID
+            Dim auditIDText As String = Trim(info.AuditID)
+            If (String.IsNullOrEmpty(auditIDText)) Then
+                auditIDText = STR_NULL_ID
             End If
-            Me.lblAuditID.Text = temp
+            Me.lblAuditID.Text = auditIDText
 
             ' AuditDate is read as a CCYYMMDD number. A zero date shows the question-mark
             ' placeholder.
