@@ -182,7 +182,7 @@ Partial Public Class frmOP11
         Dim dv As DataView = Nothing
         ' This keeps rows for the chosen district plus rows whose dist is two spaces, which apply
         ' to every district. For example, with "05" it keeps dist '05' and dist '  '.
-        Dim str As String = "dist = '" & theDistrict & "' OR dist = '  '"
+        Dim rowFilter As String = "dist = '" & theDistrict & "' OR dist = '  '"
 
         Dim str2 As String = "dist = '" & theDistrict & "' OR dist = '  ' OR dist = '" & "00" & "'"
 
@@ -196,7 +196,7 @@ Partial Public Class frmOP11
         End If
         'Employee Type
         dv = New DataView(DTR.Emptypedt)
-        dv.RowFilter = str
+        dv.RowFilter = rowFilter
         Try
             ' ToTable gives a new table. If it throws, the previous Emptypecdt stays in use.
             Emptypecdt = dv.ToTable()
@@ -204,7 +204,7 @@ Partial Public Class frmOP11
         End Try
         'Bargaining Unit
         dv = New DataView(DTR.Bargunitdt)
-        dv.RowFilter = str
+        dv.RowFilter = rowFilter
         Try
             Bargunitcdt = dv.ToTable()
         Catch ex As Exception
