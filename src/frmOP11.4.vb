@@ -196,9 +196,9 @@ Partial Public Class frmOP11
 
                 ' These replace the arrays made in the constructor, and ToString reads indices 0
                 ' to 9, so each must hold at least ten entries.
-                .BargUnit = CType(ucBargainingUnit.GetValues(True), String())
-                .EmpType = CType(ucEmpType.GetValues(True), String())
-                .PayCode = CType(ucPayCode.GetValues(True), String())
+                .BargUnit = ucBargainingUnit.GetValues(True)
+                .EmpType = ucEmpType.GetValues(True)
+                .PayCode = ucPayCode.GetValues(True)
                 If (cmbEmployeeList.SelectedValue IsNot Nothing AndAlso _
                         (cmbEmployeeList.SelectedValue.ToString <> String.Empty)) Then
                     'Need to add extra character "L:" in front of alphanumeric list name
