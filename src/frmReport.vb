@@ -130,7 +130,7 @@ Public Class frmReport
 
         strTitleText = strTitle
         strProductName = "TELTANOR/OASIS"
-        strYearDist = "Year: " & CStr(TELTANORClass.UserYear) & " Dist: " & CStr(TELTANORClass.UserDiNo) & " - " & RTrim(TELTANORClass.UserDiName)
+        strYearDist = "Year: " & TELTANORClass.UserYear & " Dist: " & TELTANORClass.UserDiNo & " - " & RTrim(TELTANORClass.UserDiName)
         ' Pads the caption toward 120 characters, with half the slack on each side. For example,
         ' lengths 6 + 14 + 40 leave (120 - 60) \ 2 = 30 spaces per gap. If the parts exceed 120,
         ' the count is negative and the loop adds no spacing.
