@@ -287,12 +287,12 @@ Public Class frmReport
 
         ' Starting them as pcl100/rut split
         Dim menu As String = "03"
-        Dim numm As String = "01"
+        Dim menuOption As String = "01"
 
         Select Case _ReportSelection
             Case "pcl100"
                 menu = "03"
-                numm = "01"
+                menuOption = "01"
         End Select
         ' Retrieve info from server
         ' All new code uses this SCB and associated Socket
@@ -318,7 +318,7 @@ Public Class frmReport
 
         DisplayMsg("Sending Request ...")
         __LastLinkNodeText = strDesc : __LastJobTime = Now
-        socProxy.SendCommand(New ServerCommandInfo(socProxy.TaskInfo, menu, numm, _
+        socProxy.SendCommand(New ServerCommandInfo(socProxy.TaskInfo, menu, menuOption, _
                 "00", "Y", MenuEntry))
 
 
@@ -451,7 +451,7 @@ Public Class frmReport
     ''' entered".
     ''' </summary>
     Private Function InvalidFiles(ByRef FileGrid As TELTANORGridNET) As Boolean
-        Dim boo As Boolean = False
+        Dim isInvalid As Boolean = False
         Dim i, j As Integer
         Dim intFileCount As Integer = 0
         Dim file As String
@@ -495,7 +495,7 @@ Public Class frmReport
         If intFileCount = 0 Then
             DisplayMsg("At least one file must be entered")
             FileGrid.Focus()
-            boo = True
+            isInvalid = True
         Else
 
             With _TaskInformation
@@ -529,9 +529,9 @@ Public Class frmReport
                 Application.DoEvents()
             End While
 
-            boo = booFilesInvalid
+            isInvalid = booFilesInvalid
         End If
-        Return boo
+        Return isInvalid
     End Function
 
 
