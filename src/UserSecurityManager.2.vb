@@ -1106,7 +1106,7 @@ NextLoop:
                     ' The ALE table on the main form must hold the same 2-digit district and
                     ' year values for this lookup to find a row.
                     If ALErow.Length = 0 Then Return False          '' if the record is not found. don't treat it as locked
-                    Dim TheRow As DataRow = CType(ALErow(0), DataRow)
+                    Dim TheRow As DataRow = ALErow(0)
                     ' Higher levels mean more privilege. For example, a user level of 5
                     ' unlocks a screen at ALE level 3 but not one at level 5. A non-numeric
                     ' ALE level throws and is treated as unlocked.
