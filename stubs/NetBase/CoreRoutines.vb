@@ -38,9 +38,9 @@ Namespace TELTANORSystem.TELTANORNetBase
 
         ' The data mode as the status strip's mode panel shows it.
         Public Function ModeString(mode As ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE) As String
-            Select Case CInt(mode)
-                Case 1 : Return "Add"
-                Case 2 : Return "Change"
+            Select Case mode
+                Case ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE.Add : Return "Add"
+                Case ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE.Change : Return "Change"
                 Case Else : Return "View"
             End Select
         End Function
