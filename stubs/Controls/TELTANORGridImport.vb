@@ -123,7 +123,7 @@ Namespace TELTANORSystem.GUI.Controls
             Dim firstLine As Integer = If(ImportRemoveHeader, 2, 1)
 
             Dim sep As Char = DetectDelimiter(lines)
-            If sep = ChrW(0) AndAlso _impCount > 1 Then
+            If sep = ControlChars.NullChar AndAlso _impCount > 1 Then
                 MessageBox.Show("The file is not delimited (tab, comma, pipe or semicolon); " & _impCount & " columns are expected:" & vbCrLf & ColumnList(), "Import", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return False
             End If
@@ -131,7 +131,7 @@ Namespace TELTANORSystem.GUI.Controls
             Dim errors As New List(Of String), bad As Integer
             For n As Integer = 0 To lines.Count - 1
                 If lines(n).Trim() = "" Then Continue For
-                Dim f As String() = If(sep = ChrW(0), {lines(n)}, SplitDelimited(lines(n), sep))
+                Dim f As String() = If(sep = ControlChars.NullChar, {lines(n)}, SplitDelimited(lines(n), sep))
                 Dim rowErrors As List(Of String) = CheckRow(f)
                 If rowErrors.Count > 0 Then
                     bad += 1
@@ -194,7 +194,7 @@ Namespace TELTANORSystem.GUI.Controls
             For Each c As Char In {ControlChars.Tab, ","c, "|"c, ";"c}
                 If first.IndexOf(c) >= 0 Then Return c
             Next
-            Return ChrW(0)
+            Return ControlChars.NullChar
         End Function
 
         ' Splits a delimited line; fields may be in double quotes ("" inside stands for ").

@@ -286,7 +286,7 @@ Namespace TELTANORSystem.GUI.Controls
         Private Shared Function OutField(v As Object, sep As String) As String
             Dim s As String = If(v Is Nothing OrElse IsDBNull(v), "", v.ToString())
             If sep = vbTab Then Return s.Replace(vbTab, " ").Replace(vbCr, " ").Replace(vbLf, " ")
-            If s.IndexOfAny({","c, """"c, ChrW(13), ChrW(10)}) >= 0 Then Return """" & s.Replace("""", """""") & """"
+            If s.IndexOfAny({","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then Return """" & s.Replace("""", """""") & """"
             Return s
         End Function
     End Class

@@ -156,7 +156,7 @@ Namespace TELTANORSystem.GUI.Controls
         Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
             MyBase.OnKeyPress(e)
             If e.Handled OrElse Char.IsControl(e.KeyChar) Then
-                If e.KeyChar = ChrW(8) Then _typed = True
+                If e.KeyChar = ControlChars.Back Then _typed = True
                 Return
             End If
             e.Handled = True
