@@ -31,7 +31,7 @@ Public Class SearchTests
     End Function
 
     <Fact>
-    Public Sub Job1_SearchesFindExactlyTheMatchingEmployees()
+    Public Sub SearchesFindExactlyTheMatchingEmployees()
         OnUi(Sub()
                  ResetMain()
                  Assert.Equal({"ADAMS, MARY L"}, Search(0, "ad"))
@@ -65,7 +65,7 @@ Public Class SearchTests
     End Sub
 
     <Fact>
-    Public Sub Job2_PickingSetsTheEmployeeAndCumulativeModeAddsToTheList()
+    Public Sub PickingSetsTheEmployeeAndCumulativeModeAddsToTheList()
         OnUi(Sub()
                  ResetMain()
                  Search(0, "BAKER")
@@ -82,7 +82,7 @@ Public Class SearchTests
     End Sub
 
     <Fact>
-    Public Sub Job3_SaveClearLoadAndDeleteASavedSearch()
+    Public Sub SaveClearLoadAndDeleteASavedSearch()
         OnUi(Sub()
                  Dim f = Advanced()
                  f.ucRetSys.SetValues({"02"})
@@ -109,7 +109,7 @@ Public Class SearchTests
     End Sub
 
     <Fact>
-    Public Sub Job4_TabChangeFocusSortByNameAndCodeAndPickCodesIntoTheSearch()
+    Public Sub TabChangeFocusSortByNameAndCodeAndPickCodesIntoTheSearch()
         OnUi(Sub()
                  ResetMain()
                  Dim f = Advanced()
@@ -131,7 +131,7 @@ Public Class SearchTests
     End Sub
 
     <Fact>
-    Public Sub Job5_CopyEmployeesFromAListAndTheGridImportStatus()
+    Public Sub CopyEmployeesFromAListAndTheGridImportStatus()
         OnUi(Sub()
                  ResetMain()
                  Dim recent = MainForm.RecentlyViewedEmployeesListMgr, size As Integer = recent.SubQueueSize
@@ -162,7 +162,7 @@ Public Class SearchTests
     End Sub
 
     <Fact>
-    Public Sub Job6_SearchHelpAndPreviousNames()
+    Public Sub SearchHelpAndPreviousNames()
         OnUi(Sub()
                  ResetMain()
                  Dim help As String = Nothing
