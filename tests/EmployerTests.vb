@@ -140,8 +140,7 @@ Public Class EmployerTests
                  f.tsmPrintScreen.PerformClick()
                  Assert.Contains(Directory.GetFiles(Path.GetTempPath(), "frmOP06-*.png"), Function(p) File.GetLastWriteTime(p) >= since)
                  f.tsmShowStatus.PerformClick()
-                 Dim st = Application.OpenForms.Cast(Of Form)().Single(Function(x) x.Text = "Client server activity")
-                 st.Close()
+                 Application.OpenForms.Cast(Of Form)().Single(Function(x) x.Text = "Client server activity").Close()
                  f.Close()
              End Sub)
     End Sub
