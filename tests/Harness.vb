@@ -71,8 +71,8 @@ Public Module Harness
     Private Sub AnswerMessageBoxes(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.Visible AndAlso f.Modal AndAlso (f.GetType().Name = "MessageBoxForm" OrElse TypeOf f Is Global.FenvaZo.MessageBoxCustom) Then
-                Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                Messages.Add(If(text IsNot Nothing, CStr(text.GetValue(f)), String.Join(" ", f.Controls.Find("Label1", True).Select(Function(c) c.Text))))
+                Dim textField = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Messages.Add(If(textField IsNot Nothing, CStr(textField.GetValue(f)), String.Join(" ", f.Controls.Find("Label1", True).Select(Function(c) c.Text))))
                 f.DialogResult = Answer
             End If
         Next
