@@ -104,21 +104,19 @@ Public Class EA_RECORD_UPDATE_REQUEST_BUFFER
                 theSB.Append(GetFixedLengthString(FormatNumericString(.TotalBonusProjection, "######0.00"), 10, Space(1), False))
                 theSB.Append(GetFixedLengthString(.BenefitMask, 64, Space(1), True))
 
-                Dim bourceList As String = ""
-                Dim bourceListArr As String = ""
-                Dim emptyBourceCnt As Integer = 20
+                Dim blankBonusSlots As String = ""
+                Dim emptyBonusSlotCnt As Integer = 20
                 ' Same 20-slot rule as the projection request: Nothing or more than 20 codes gives
                 ' 20 blank slots.
                 If Not .EOBBonusCodes Is Nothing AndAlso .EOBBonusCodes.Length <= 20 Then
-                    emptyBourceCnt = 20 - .EOBBonusCodes.Length
+                    emptyBonusSlotCnt = 20 - .EOBBonusCodes.Length
                     For i As Integer = 0 To .EOBBonusCodes.Length - 1
-                        bourceList = .EOBBonusCodes(i).ToString()
-                        theSB.Append(bourceList)
+                        theSB.Append(.EOBBonusCodes(i).ToString())
                     Next
                 End If
-                bourceListArr = Space(emptyBourceCnt * EMPLOYEE_BONUS_CODE.BUFFERSIZE)
+                blankBonusSlots = Space(emptyBonusSlotCnt * EMPLOYEE_BONUS_CODE.BUFFERSIZE)
 
-                If bourceListArr <> String.Empty Then theSB.Append(bourceListArr)
+                If blankBonusSlots <> String.Empty Then theSB.Append(blankBonusSlots)
 
                 If Not isZeroDate(StringToDate(.SeniorityDate)) Then
                     theSB.Append(GetFixedLengthString(Format(StringToDate(.SeniorityDate), "MMddyy"), 6, CChar(" "), True))
