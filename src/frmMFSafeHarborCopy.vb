@@ -57,17 +57,17 @@ Public Class frmMFSafeHarborCopy
         End Try
     End Sub
 
-    Private Sub frmRQInspect_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub frmMFSafeHarborCopy_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         'Keyboard action to form's KeyPress event
         DisplayStatus("")
 
     End Sub
 
     ''' <summary>
-    ''' Despite its name, this handles MouseMove, so the status message clears whenever the pointer
+    ''' This handles MouseMove, so the status message clears whenever the pointer
     ''' moves over the form.
     ''' </summary>
-    Private Sub frmRQInspect_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
+    Private Sub frmMFSafeHarborCopy_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
         Handles Me.MouseMove
         DisplayStatus("")
     End Sub

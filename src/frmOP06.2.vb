@@ -19,7 +19,7 @@ Partial Public Class frmOP06
         End Try
 
     End Sub
-    Private Sub frmRQInspect_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub frmOP06_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         DisplayStatus("")
     End Sub
 
@@ -27,7 +27,7 @@ Partial Public Class frmOP06
     ''' This handler runs on mouse movement, so any pointer motion over the form clears the status
     ''' text.
     ''' </summary>
-    Private Sub frmRQInspect_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub frmOP06_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         DisplayStatus("")
     End Sub
     Private Sub frmOP06_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

@@ -190,7 +190,7 @@ Public Class frmOP09CI
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub frmOP05_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Resize
+    Private Sub frmOP09CI_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Resize
         Try
             ' Runs on every resize so that minimizing and restoring switch between the short and
             ' full caption.

@@ -222,7 +222,7 @@ Public Class ucBargainingUnit
         s = result
     End Sub
 
-    Private Sub ucPayCode_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucBargainingUnit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' If the icon lookup fails, the error is swallowed and the button stays with no image
             ' and no text.

@@ -172,7 +172,7 @@ Public Class ucEmpTypes
         Next
     End Sub
 
-    Private Sub ucPayCode_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucEmpTypes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             btnPayCodeSelections.Image = GetTELTANORIcon("icoPROPS16").ToBitmap
             btnPayCodeSelections.Text = ""

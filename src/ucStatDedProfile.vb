@@ -214,7 +214,7 @@ Public Class ucStatDedProfile
         Next
     End Sub
 
-    Private Sub ucPayCode_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucStatDedProfile_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' If the icon can't be loaded, the button stays without an image and the error is
             ' swallowed.
