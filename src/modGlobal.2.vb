@@ -27,7 +27,6 @@ Partial Module modGlobal
     ''' changing to employees off of the subs.
     ''' </param>
     ''' <returns>True / False</returns>
-    ''' <remarks>Written to help make DR 53899 more efficient.</remarks>
     Friend Function IsDistrictAllowed(theDistNo As String, includeIfSubsDist As Boolean,
                                       includeIfSubsInspectAccessOn As Boolean) As Boolean
 

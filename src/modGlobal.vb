@@ -220,7 +220,7 @@ Partial Module modGlobal
     ''' </summary>
     Friend ClearSettingsOnExit As Boolean
 
-    'Protect-8588, OASIS-2390: Grab global settings for MainForm TreeView HotKeys from the database:
+    'Grab global settings for MainForm TreeView HotKeys from the database:
     Friend SettingsMainFormTreeHotKeys As String
     ''' <summary>
     ''' Setting strings without an initialiser are Nothing, not empty, until loaded. Code
@@ -231,12 +231,12 @@ Partial Module modGlobal
     Friend SettingsSelectedNodes As String
     Friend SettingsShowFavourites As Boolean
     Friend SettingsFavouriteNodes As String
-    Friend SettingsMacroNodes As String 'OASIS-2549, OASIS-2550
-    Friend SettingsMacroMembers As String 'OASIS-2551, OASIS-2545, OASIS-2546
+    Friend SettingsMacroNodes As String
+    Friend SettingsMacroMembers As String
     Friend SettingsMaxEmployeesLimit As String
 
-    Friend SettingsMaxEmployees As String 'Protect-10601
-    'OASIS-2549: "Tree view, macros and favorites": Set up fast access to global settings:
+    Friend SettingsMaxEmployees As String
+    '"Tree view, macros and favorites": Set up fast access to global settings:
     Friend SettingsHatchColors As String
     Friend SettingsHatch16Colors As String
     Friend SettingsHatchForeColors As String
@@ -244,15 +244,15 @@ Partial Module modGlobal
     Friend SettingsSearchGridAlternatingColor As String
     Friend SettingsGridHighlightBackColor As String
     Friend SettingsGridHighlightForeColor As String
-    Friend SettingsPYHDATEStartDate As String 'Protect-10449
-    Friend SettingsPYHDATEEndDate As String 'Protect-10449
-    Friend SettingsEmployeeColorMode As String 'Protect-8268
+    Friend SettingsPYHDATEStartDate As String
+    Friend SettingsPYHDATEEndDate As String
+    Friend SettingsEmployeeColorMode As String
 
     ''' <summary>
     ''' Each line declares the name and value for one saved search. The X set below is a
     ''' separate group of ten.
     ''' </summary>
-    Friend SettingsAdvancedSearch1Name As String, SettingsAdvancedSearch1Value As String 'Protect-10405
+    Friend SettingsAdvancedSearch1Name As String, SettingsAdvancedSearch1Value As String
     Friend SettingsAdvancedSearch2Name As String, SettingsAdvancedSearch2Value As String
     Friend SettingsAdvancedSearch3Name As String, SettingsAdvancedSearch3Value As String
     Friend SettingsAdvancedSearch4Name As String, SettingsAdvancedSearch4Value As String
@@ -263,7 +263,7 @@ Partial Module modGlobal
     Friend SettingsAdvancedSearch9Name As String, SettingsAdvancedSearch9Value As String
     Friend SettingsAdvancedSearch10Name As String, SettingsAdvancedSearch10Value As String
 
-    Friend SettingsAdvancedSearch1XName As String, SettingsAdvancedSearch1XValue As String 'Protect-10445
+    Friend SettingsAdvancedSearch1XName As String, SettingsAdvancedSearch1XValue As String
     Friend SettingsAdvancedSearch2XName As String, SettingsAdvancedSearch2XValue As String
     Friend SettingsAdvancedSearch3XName As String, SettingsAdvancedSearch3XValue As String
     Friend SettingsAdvancedSearch4XName As String, SettingsAdvancedSearch4XValue As String
@@ -274,7 +274,7 @@ Partial Module modGlobal
     Friend SettingsAdvancedSearch9XName As String, SettingsAdvancedSearch9XValue As String
     Friend SettingsAdvancedSearch10XName As String, SettingsAdvancedSearch10XValue As String
 
-    'Protect-1243: Define all the variables to save MainForm's location, size, and treeview width as well as column widths:
+    'Define all the variables to save MainForm's location, size, and treeview width as well as column widths:
     Friend SettingsMainFormLocSize As String
     Friend SettingsMainFormTreeWidth As String
     Friend SettingsMainFormGridColNameWidth As String
@@ -286,16 +286,16 @@ Partial Module modGlobal
     Friend SettingsMainFormGridColRCWidth As String
     Friend SettingsMainFormGridColLGWidth As String
 
-    'OASIS-2550: Macros > Member admin > Invoke > Terminationmessages > Deactivate selected employees from the grid:
+    'Macros > Member admin > Invoke > Terminationmessages > Deactivate selected employees from the grid:
     Friend SettingsMainFormGridColTerminatedWidth As String
     Friend SettingsMainFormGridColWorkPhoneWidth As String
 
-    'Protect-5852: Define treeview back/fore colors and font:
+    'Define treeview back/fore colors and font:
     Friend SettingsTreeBackColor As Color
     Friend SettingsTreeForeColor As Color
     Friend SettingsTreeBold As Boolean
 
-    'Protect-8488 Define the form/column layout variables to save for frmRecentJobs:
+    'Define the form/column layout variables to save for frmRecentJobs:
     Friend SettingsRecentJobsFormLocSize As String
     Friend SettingsRecentJobsFormColWidths As String
     Friend SettingsRecentJobsFormColPositions As String
@@ -309,7 +309,7 @@ Partial Module modGlobal
     Friend SettingsQuikPeekDimensionsDictionary As New Dictionary(Of String, String)
     Friend SettingsQuikPeekDataFormMappingDictionary As New Dictionary(Of String, String)
 
-    'Protect-9802: Define settings related to the "recently viewed employees":
+    'Define settings related to the "recently viewed employees":
     Friend _RecentlyViewedEmployeesMgr As New RecentlyViewedEmployeesManager
     Friend SettingsNumberOfRecentlyViewedEmployees As String
     Friend SettingsSaveEmployeeHistoryList As String
@@ -321,7 +321,7 @@ Partial Module modGlobal
     Friend SettingsRecentlyViewedEmployeesManagerSavedBytesCount As String
     Friend SettingsAutoHighlightRequiredFields As Boolean
 
-    'Protect-10000: Deprecate "Employee search toolbar":
+    'Deprecate "Employee search toolbar":
     Friend SettingsAddToGrid As Boolean 'added 9/2/2015 to hold the global [AddToGrid] setting
     Friend SettingsSortChronologically As Boolean 'added 9/2/2015 to hold the global [SortChronologically] setting
     ''' <summary>
@@ -332,7 +332,6 @@ Partial Module modGlobal
 
     Friend SettingsFocusOnSearchPanel As Boolean
 
-    'Protect-10586
     Friend SettingsEmployeeSearchFieldsInfoSavedBytesCount As String
 
     ''' <summary>
