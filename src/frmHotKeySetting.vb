@@ -114,7 +114,7 @@ Public Class frmHotKeySetting
 
         Dim HKC As KeyCombination = New KeyCombination(theHotKeyCode, _HKM.ValidKeys, Nothing)
         ' otherKey stays Keys.None when nothing is selected. ValidateHotKey tests this value.
-        HKC.OtherKey = CType(otherKey, Keys)
+        HKC.OtherKey = otherKey
         Return HKC
 
     End Function

@@ -12,7 +12,7 @@ Partial Module modGlobal
     ''' that reads the reply consistent with that wording. The CrLf splits the message over two
     ''' lines.
     ''' </summary>
-    Public Const __C_SAVE_CHANGES_MSG As String = "This data has been changed." & CStr(ControlChars.CrLf) & "Do you wish to stay here so you can save your changes?"
+    Public Const __C_SAVE_CHANGES_MSG As String = "This data has been changed." & ControlChars.CrLf & "Do you wish to stay here so you can save your changes?"
 
     ''' <summary>
     ''' Equals Date's default value, so any Date field left without an initialiser, such as

@@ -142,7 +142,7 @@ Public Class ucStatDedProfile
                     s(i - 1) = modGlobal.FormatNumericTextBox(ctrl)
                 Else
                     ' Text codes are brought to the defined code length using spaces.
-                    s(i - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(CType(ctrl, TELTANORSystem.GUI.Controls.TELTANORTextBox).Text, CurrCodeDef.Length, " "c, True)
+                    s(i - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(ctrl.Text, CurrCodeDef.Length, " "c, True)
                 End If
             End If
         Next
@@ -187,7 +187,7 @@ Public Class ucStatDedProfile
                 Dim qtb As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls.Item(ctrlname), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                 qtb.Text = s(i)
                 If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
-                    FormatNumericTextBox(CType(qtb, TELTANORSystem.GUI.Controls.TELTANORTextBox))
+                    FormatNumericTextBox(qtb)
                 End If
             End If
         Next
@@ -206,9 +206,9 @@ Public Class ucStatDedProfile
             If Me.Controls.ContainsKey(ctrlname) Then
                 Dim ctrl As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls.Item(ctrlname), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                 If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
-                    s(i - 1) = modGlobal.FormatNumericTextBox(CType(ctrl, TELTANORSystem.GUI.Controls.TELTANORTextBox))
+                    s(i - 1) = modGlobal.FormatNumericTextBox(ctrl)
                 Else
-                    s(i - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(CType(ctrl, TELTANORSystem.GUI.Controls.TELTANORTextBox).Text, CurrCodeDef.Length, " "c, True)
+                    s(i - 1) = TELTANORSystem.TELTANORNetBase.CoreRoutines.GetFixedLengthString(ctrl.Text, CurrCodeDef.Length, " "c, True)
                 End If
             End If
         Next
