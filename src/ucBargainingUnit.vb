@@ -91,7 +91,7 @@ Public Class ucBargainingUnit
         On Error Resume Next
         Dim resdates(0 To Count - 1) As String
 
-        For cntr As Integer = CInt(1) To CInt(10)
+        For cntr As Integer = 1 To 10
             Dim ikey As String = "qtbCode" & cntr.ToString
             If Me.Controls.ContainsKey(ikey) Then
                 Dim ictrl As TELTANORSystem.GUI.Controls.TELTANORTextBox
@@ -112,7 +112,7 @@ Public Class ucBargainingUnit
         End If
 
         Try
-            For cntr As Integer = CInt(1) To values.Length
+            For cntr As Integer = 1 To values.Length
                 ' "qtbCode10"
                 Dim ikey As String = "qtbCode" & cntr.ToString
                 If Me.Controls.ContainsKey(ikey) Then
@@ -272,7 +272,7 @@ Public Class ucBargainingUnit
 
     Private Sub EnforceDataDefinition(ByVal def As frmEmployeeAdvancedSearchEx.MasterfileCodeDef)
         Try
-            For cntr As Integer = 1 To CInt(10)
+            For cntr As Integer = 1 To 10
                 Dim ikey As String = "qtbCode" & cntr.ToString
                 If Me.Controls.ContainsKey(ikey) Then
                     Dim ictrl As TELTANORSystem.GUI.Controls.TELTANORTextBox
