@@ -51,8 +51,8 @@ Public Class ucEmpTypes
             For i As Integer = 1 To _Count
                 Dim ControlName As String = "qtbCode" & i.ToString
                 If Me.Controls.ContainsKey(ControlName) Then
-                    Dim temp As TELTANORTextBox = Me.Controls.Item(ControlName)
-                    temp.Visible = True
+                    Dim codeBox As TELTANORTextBox = Me.Controls.Item(ControlName)
+                    codeBox.Visible = True
                 End If
             Next
             If _Count = 10 Then Exit Property
@@ -61,8 +61,8 @@ Public Class ucEmpTypes
             For i As Integer = _Count + 1 To 10
                 Dim ControlName As String = "qtbCode" & i.ToString
                 If Me.Controls.ContainsKey(ControlName) Then
-                    Dim temp As TELTANORTextBox = Me.Controls.Item(ControlName)
-                    temp.Visible = False
+                    Dim codeBox As TELTANORTextBox = Me.Controls.Item(ControlName)
+                    codeBox.Visible = False
                 End If
             Next
         End Set
@@ -75,8 +75,8 @@ Public Class ucEmpTypes
         For i As Integer = 1 To 10
             Dim ControlName As String = "qtbCode" & i.ToString
             If Me.Controls.ContainsKey(ControlName) Then
-                Dim temp2 As TELTANORTextBox = Me.Controls.Item(ControlName)
-                temp2.Clear()
+                Dim codeBox As TELTANORTextBox = Me.Controls.Item(ControlName)
+                codeBox.Clear()
             End If
         Next
     End Sub
@@ -91,9 +91,9 @@ Public Class ucEmpTypes
                 For i As Integer = 1 To values.Length
                     Dim ControlName As String = "qtbCode" & i.ToString
                     If Me.Controls.ContainsKey(ControlName) Then
-                        Dim temp As TELTANORTextBox = Me.Controls.Item(ControlName)
-                        temp.Text = values(i - 1)
-                        If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then FormatNumericTextBox(temp)
+                        Dim codeBox As TELTANORTextBox = Me.Controls.Item(ControlName)
+                        codeBox.Text = values(i - 1)
+                        If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then FormatNumericTextBox(codeBox)
                     End If
                 Next
             Catch ex As Exception
@@ -109,11 +109,11 @@ Public Class ucEmpTypes
         For i As Integer = 1 To Me.Count
             Dim ControlName As String = "qtbCode" & i.ToString
             If Me.Controls.ContainsKey(ControlName) Then
-                Dim temp As TELTANORTextBox = Me.Controls.Item(ControlName)
+                Dim codeBox As TELTANORTextBox = Me.Controls.Item(ControlName)
                 If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
-                    retvalue(i - 1) = FormatNumericTextBox(temp)
+                    retvalue(i - 1) = FormatNumericTextBox(codeBox)
                 Else
-                    retvalue(i - 1) = GetFixedLengthString(temp.Text, Me.CurrCodeDef.Length, " "c, True)
+                    retvalue(i - 1) = GetFixedLengthString(codeBox.Text, Me.CurrCodeDef.Length, " "c, True)
                 End If
             End If
         Next
@@ -144,9 +144,9 @@ Public Class ucEmpTypes
         For i As Integer = 0 To s.Length - 1
             Dim ControlName As String = "qtbCode" & (i + 1).ToString
             If Me.Controls.ContainsKey(ControlName) Then
-                Dim temp As TELTANORTextBox = Me.Controls.Item(ControlName)
-                temp.Text = s(i)
-                If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then FormatNumericTextBox(temp)
+                Dim codeBox As TELTANORTextBox = Me.Controls.Item(ControlName)
+                codeBox.Text = s(i)
+                If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then FormatNumericTextBox(codeBox)
             End If
         Next
         ' This is raised even if some box assignment failed, because errors are resumed past.
@@ -162,11 +162,11 @@ Public Class ucEmpTypes
         For i As Integer = 1 To Me.Count
             Dim ControlName As String = "qtbCode" & i.ToString
             If Me.Controls.ContainsKey(ControlName) Then
-                Dim temp As TELTANORTextBox = Me.Controls.Item(ControlName)
+                Dim codeBox As TELTANORTextBox = Me.Controls.Item(ControlName)
                 If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
-                    s(i - 1) = FormatNumericTextBox(temp)
+                    s(i - 1) = FormatNumericTextBox(codeBox)
                 Else
-                    s(i - 1) = GetFixedLengthString(temp.Text, Me.CurrCodeDef.Length, " "c, True)
+                    s(i - 1) = GetFixedLengthString(codeBox.Text, Me.CurrCodeDef.Length, " "c, True)
                 End If
             End If
         Next
@@ -223,14 +223,14 @@ Public Class ucEmpTypes
             For i As Integer = 1 To 10
                 Dim ControlName As String = "qtbCode" & i.ToString
                 If Me.Controls.ContainsKey(ControlName) Then
-                    Dim temp As TELTANORTextBox = Me.Controls.Item(ControlName)
-                    temp.TextAlign = IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, _
+                    Dim codeBox As TELTANORTextBox = Me.Controls.Item(ControlName)
+                    codeBox.TextAlign = IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, _
                                               HorizontalAlignment.Left, HorizontalAlignment.Right)
-                    temp.ContentSpec = IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, _
+                    codeBox.ContentSpec = IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, _
                                               TELTANOREnumerations.TELTANORTextSpec.Normal, TELTANOREnumerations.TELTANORTextSpec.Normal)
                     ' This applies to all ten boxes, hidden ones included. Setting MaxLength does
                     ' not trim text that is already in a box.
-                    temp.MaxLength = def.Length
+                    codeBox.MaxLength = def.Length
                 End If
             Next
         Catch ex As Exception
@@ -242,8 +242,8 @@ Public Class ucEmpTypes
         For i As Integer = 1 To Me.Count
             Dim ControlName As String = "qtbCode" & i.ToString
             If Me.Controls.ContainsKey(ControlName) Then
-                Dim temp As TELTANORTextBox = Me.Controls.Item(ControlName)
-                FormatNumericTextBox(temp)
+                Dim codeBox As TELTANORTextBox = Me.Controls.Item(ControlName)
+                FormatNumericTextBox(codeBox)
             End If
         Next
     End Sub
@@ -297,8 +297,8 @@ Public Class ucEmpTypes
                 For i As Integer = 2 To 10
                     ' The string indexer returns Nothing for a missing name, so the loop stops at
                     ' the first box that is not found.
-                    Dim temp As TELTANORTextBox = Me.Controls(TELTANORTextBoxname & i.ToString)
-                    If temp Is Nothing Then
+                    Dim codeBox As TELTANORTextBox = Me.Controls(TELTANORTextBoxname & i.ToString)
+                    If codeBox Is Nothing Then
                         Exit For
                     Else
 
@@ -306,7 +306,7 @@ Public Class ucEmpTypes
                             ' Even boxes end a pair and sit 39 past the pair start, leaving room
                             ' for a dash. With RangeStepper = 78, box 2 lands at 156 and box 10 at
                             ' 468, so box 10 ends at 496, inside the 524 width.
-                            temp.Location = New Point(FirstTextBoxLeftLoc + ((CInt(i / 2) - 1) * RangeStepper + StartTextBoxSize), TextBoxTopPos)
+                            codeBox.Location = New Point(FirstTextBoxLeftLoc + ((CInt(i / 2) - 1) * RangeStepper + StartTextBoxSize), TextBoxTopPos)
                             Dim labelnumber As Integer = CInt(i / 2)
                             Dim labelname As String = lblRangename & labelnumber.ToString
                             Dim templb As Label = Nothing
@@ -334,20 +334,20 @@ Public Class ucEmpTypes
                         Else
                             ' Odd boxes start each pair at 117 + 78 per pair, so box 3 is at 195
                             ' and box 9 at 429. Here (i - 1) is even, so the division is exact.
-                            temp.Location = New Point(FirstTextBoxLeftLoc + CInt((i - 1) / 2) * RangeStepper, TextBoxTopPos)
+                            codeBox.Location = New Point(FirstTextBoxLeftLoc + CInt((i - 1) / 2) * RangeStepper, TextBoxTopPos)
                         End If
-                        temp.BringToFront()
+                        codeBox.BringToFront()
                     End If
                 Next
             Else
                 For i As Integer = 2 To 10
-                    Dim temp As TELTANORTextBox = Me.Controls(TELTANORTextBoxname & i.ToString)
-                    If temp Is Nothing Then
+                    Dim codeBox As TELTANORTextBox = Me.Controls(TELTANORTextBoxname & i.ToString)
+                    If codeBox Is Nothing Then
                         Exit For
                     Else
                         ' The single-code layout steps 37 from 117, which matches the designer
                         ' positions (box 10 at 450).
-                        temp.Location = New Point(FirstTextBoxLeftLoc + (i - 1) * NormStepper, TextBoxTopPos)
+                        codeBox.Location = New Point(FirstTextBoxLeftLoc + (i - 1) * NormStepper, TextBoxTopPos)
                         If i Mod 2 = 0 Then
                             Dim labelnumber As Integer = CInt(i / 2)
                             Dim labelname As String = lblRangename & labelnumber.ToString
