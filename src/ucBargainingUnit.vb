@@ -333,20 +333,20 @@ Public Class ucBargainingUnit
         Try
             Dim orgSize As New Drawing.Size(409, 26)
             Dim newSize As New Drawing.Size(454, 26)
-            Dim objw As Integer = 21
-            Dim offsl As Integer = objw + 9
-            Dim offsl1 As Integer = offsl + 2
-            Dim xstatic As Integer = 117
-            Dim ystatic As Integer = 3
-            Dim lblwidth As Integer = xstatic + objw
-            Dim lbly As Integer = 7
-            ' Range layout pairs the boxes as from-to: bscnt is 64, one pair's step. Odd box n
+            Dim textBoxWidth As Integer = 21
+            Dim textBoxSpacingSingle As Integer = textBoxWidth + 9
+            Dim textBoxSpacingMulti As Integer = textBoxSpacingSingle + 2
+            Dim leftStartPos As Integer = 117
+            Dim textBoxTop As Integer = 3
+            Dim rightStartPos As Integer = leftStartPos + textBoxWidth
+            Dim labelTop As Integer = 7
+            ' Range layout pairs the boxes as from-to: groupSpacing is 64, one pair's step. Odd box n
             ' sits at 117 + ((n-1)/2)*64 (box 3 at 181) and even box n at 117 + (n/2-1)*64 + 32
             ' (box 2 at 149). Box 10 ends at 426, inside the 454 width.
-            Dim bscnt As Integer = (2 * objw) + 22
+            Dim groupSpacing As Integer = (2 * textBoxWidth) + 22
 
-            Dim objp As String = "qtbCode"
-            Dim lblp As String = "lblRange_"
+            Dim controlPrefixQTextBox As String = "qtbCode"
+            Dim controlPrefixRangeLabel As String = "lblRange_"
 
             Dim show As Boolean = (selType = frmEmployeeAdvancedSearchEx.MasterfileCodeSelectionType.Range)
 
@@ -356,55 +356,55 @@ Public Class ucBargainingUnit
                 ' Box 1 never moves, so only boxes 2 to 10 are repositioned. A missing name gives
                 ' Nothing from the Controls indexer and ends the loop.
                 For loopcnt As Integer = 2 To 10
-                    Dim obj As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls(objp & loopcnt.ToString), TELTANORSystem.GUI.Controls.TELTANORTextBox)
+                    Dim obj As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls(controlPrefixQTextBox & loopcnt.ToString), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                     If obj Is Nothing Then Exit For
                     If (loopcnt Mod 2) = 0 Then
-                        obj.Location = New System.Drawing.Point(xstatic + (((CInt(loopcnt / 2) - 1) * bscnt) + offsl1), ystatic)
+                        obj.Location = New System.Drawing.Point(leftStartPos + (((CInt(loopcnt / 2) - 1) * groupSpacing) + textBoxSpacingMulti), textBoxTop)
 
                         'rangelabel
-                        Dim ncntr As Integer = loopcnt / 2
-                        Dim lbl As String = lblp & ncntr.ToString
-                        Dim rlbl As Windows.Forms.Label = Nothing
-                        If Me.Controls.ContainsKey(lbl) Then
-                            rlbl = CType(Me.Controls(lbl), Windows.Forms.Label)
-                            rlbl.Visible = show
-                            rlbl.BringToFront()
+                        Dim labelNumber As Integer = loopcnt / 2
+                        Dim labelName As String = controlPrefixRangeLabel & labelNumber.ToString
+                        Dim lbl As Windows.Forms.Label = Nothing
+                        If Me.Controls.ContainsKey(labelName) Then
+                            lbl = CType(Me.Controls(labelName), Windows.Forms.Label)
+                            lbl.Visible = show
+                            lbl.BringToFront()
                         Else
                             ' Range dashes are created once, named lblRange_1 to lblRange_5, and
                             ' copy the hidden designer lblRange's text and font. Later calls reuse
                             ' them, and list mode only hides them.
-                            rlbl = New Windows.Forms.Label
-                            rlbl.Name = lbl
-                            rlbl.Text = Me.lblRange.Text
-                            rlbl.Font = Me.lblRange.Font
-                            Me.Controls.Add(rlbl)
-                            With rlbl
+                            lbl = New Windows.Forms.Label
+                            lbl.Name = labelName
+                            lbl.Text = Me.lblRange.Text
+                            lbl.Font = Me.lblRange.Font
+                            Me.Controls.Add(lbl)
+                            With lbl
                                 ' Dash k sits at 138 + (k-1)*64, y 7. Dash 1 is at 138, between
                                 ' box 1 (117 to 138) and box 2 (149).
-                                .Location = New System.Drawing.Point((lblwidth + ((ncntr - 1) * bscnt)), lbly)
+                                .Location = New System.Drawing.Point((rightStartPos + ((labelNumber - 1) * groupSpacing)), labelTop)
                                 .Visible = show
                                 .BringToFront()
                             End With
                         End If
                     Else
-                        obj.Location = New System.Drawing.Point(xstatic + (CInt((loopcnt - 1) / 2) * bscnt), ystatic)
+                        obj.Location = New System.Drawing.Point(leftStartPos + (CInt((loopcnt - 1) / 2) * groupSpacing), textBoxTop)
                     End If
                     obj.BringToFront()
                 Next
             Else
                 For loopcnt As Integer = 2 To 10
-                    Dim obj As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls(objp & loopcnt.ToString), TELTANORSystem.GUI.Controls.TELTANORTextBox)
+                    Dim obj As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls(controlPrefixQTextBox & loopcnt.ToString), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                     If obj Is Nothing Then Exit For
                     ' List layout is 117 + (n-1)*30, which matches the designer positions (box 2
                     ' at 147, box 10 at 387).
-                    obj.Location = New System.Drawing.Point(xstatic + ((loopcnt - 1) * offsl), ystatic)
+                    obj.Location = New System.Drawing.Point(leftStartPos + ((loopcnt - 1) * textBoxSpacingSingle), textBoxTop)
                     If (loopcnt Mod 2) = 0 Then
-                        Dim ncntr As Integer = loopcnt / 2
-                        Dim lbl As String = lblp & ncntr.ToString
-                        If Me.Controls.ContainsKey(lbl) Then
-                            Dim rlbl As Windows.Forms.Label
-                            rlbl = CType(Me.Controls(lbl), Windows.Forms.Label)
-                            rlbl.Visible = show
+                        Dim labelNumber As Integer = loopcnt / 2
+                        Dim labelName As String = controlPrefixRangeLabel & labelNumber.ToString
+                        If Me.Controls.ContainsKey(labelName) Then
+                            Dim lbl As Windows.Forms.Label
+                            lbl = CType(Me.Controls(labelName), Windows.Forms.Label)
+                            lbl.Visible = show
                         End If
                     End If
                 Next
