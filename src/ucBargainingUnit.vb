@@ -118,10 +118,7 @@ Public Class ucBargainingUnit
                 If Me.Controls.ContainsKey(ikey) Then
                     Dim ictrl As TELTANORSystem.GUI.Controls.TELTANORTextBox
                     ictrl = CType(Me.Controls.Item(ikey), TELTANORSystem.GUI.Controls.TELTANORTextBox)
-                    Dim fval As String
-                    fval = values(cntr - 1)
-
-                    ictrl.Text = fval
+                    ictrl.Text = values(cntr - 1)
                     If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                         Call FormatNumericTextBox(ictrl)
                     End If
