@@ -126,10 +126,10 @@ Namespace EAManager
         ''' first row is blank.
         ''' </summary>
         Public Shared Function GetAssignments(ByVal DISSN As String, ByVal FY As String) As EMPLOYEE_ASSIGNMENT_RECORD()
-            Dim theAttributeBuf As New EMPLOYEE_ASSIGNMENT_REQUEST_BUFFER(DISSN, FY)
+            Dim theRequestBuf As New EMPLOYEE_ASSIGNMENT_REQUEST_BUFFER(DISSN, FY)
             Dim theCommand As New DataManager.MESSAGE_COMMAND
             theCommand.SearchSocket = EntryPoint._MySocketProxy
-            theCommand.RequestBuffer = theAttributeBuf.ToString
+            theCommand.RequestBuffer = theRequestBuf.ToString
             theCommand.MessageCommand = "11"
             theCommand.MessageOption = "12"
             theCommand.RecordSize = BUFFERSIZE
@@ -137,7 +137,7 @@ Namespace EAManager
             ' _DM is shared by every call and holds whatever command was set on it last, so the
             ' command is set right before executing.
             _DM.SetServerCommand(theCommand)
-            Dim theAttributes As EMPLOYEE_ASSIGNMENT_RECORD() = Nothing
+            Dim theAssignments As EMPLOYEE_ASSIGNMENT_RECORD() = Nothing
             Dim theBuffer As String() = Nothing
             If _DM.ExecuteQueryCommand(theBuffer) Then
                 If Not theBuffer Is Nothing AndAlso theBuffer.Length > 0 Then
@@ -145,17 +145,17 @@ Namespace EAManager
                         ' The array gets one slot per reply row. Only the first row is checked for
                         ' blanks, so a later short row still yields a record holding default
                         ' values.
-                        ReDim theAttributes(UBound(theBuffer))
+                        ReDim theAssignments(UBound(theBuffer))
                         Dim i As Integer = 0
                         For Each buf As String In theBuffer
-                            theAttributes(i) = New EMPLOYEE_ASSIGNMENT_RECORD(buf)
+                            theAssignments(i) = New EMPLOYEE_ASSIGNMENT_RECORD(buf)
                             i += 1
                         Next
                     End If
                 End If
             End If
 
-            Return theAttributes
+            Return theAssignments
         End Function
 
         ''' <summary>
@@ -163,31 +163,31 @@ Namespace EAManager
         ''' uses option 27. The reply is parsed with the same 99-character layout.
         ''' </summary>
         Public Shared Function GetAssignmentsStd(ByVal DISSN As String, ByVal FY As String) As EMPLOYEE_ASSIGNMENT_RECORD()
-            Dim theAttributeBuf As New EMPLOYEE_ASSIGNMENT_REQUEST_BUFFER_STD(DISSN, FY)
+            Dim theRequestBuf As New EMPLOYEE_ASSIGNMENT_REQUEST_BUFFER_STD(DISSN, FY)
             Dim theCommand As New DataManager.MESSAGE_COMMAND
             theCommand.SearchSocket = EntryPoint._MySocketProxy
-            theCommand.RequestBuffer = theAttributeBuf.ToString
+            theCommand.RequestBuffer = theRequestBuf.ToString
             theCommand.MessageCommand = "11"
             theCommand.MessageOption = "27"
             theCommand.RecordSize = BUFFERSIZE
             Dim tmpAssignment As New EMPLOYEE_ASSIGNMENT_RECORD()
             _DM.SetServerCommand(theCommand)
-            Dim theAttributes As EMPLOYEE_ASSIGNMENT_RECORD() = Nothing
+            Dim theAssignments As EMPLOYEE_ASSIGNMENT_RECORD() = Nothing
             Dim theBuffer As String() = Nothing
             If _DM.ExecuteQueryCommand(theBuffer) Then
                 If Not theBuffer Is Nothing AndAlso theBuffer.Length > 0 Then
                     If Not String.IsNullOrEmpty(Trim(theBuffer(0))) Then
-                        ReDim theAttributes(UBound(theBuffer))
+                        ReDim theAssignments(UBound(theBuffer))
                         Dim i As Integer = 0
                         For Each buf As String In theBuffer
-                            theAttributes(i) = New EMPLOYEE_ASSIGNMENT_RECORD(buf)
+                            theAssignments(i) = New EMPLOYEE_ASSIGNMENT_RECORD(buf)
                             i += 1
                         Next
                     End If
                 End If
             End If
 
-            Return theAttributes
+            Return theAssignments
         End Function
 
         Public Property PositionNumber() As String
