@@ -507,12 +507,12 @@ Public Class EmployeeSearchManager
 
         Private Shared Sub Serialize()
             Dim fs As System.IO.FileStream = Nothing
-            Dim saveFolder As String = Nothing
+            Dim savePath As String = Nothing
             Try
                 SerializationFolder = TELTANORPathDataQCCUser & "\Data\"
-                saveFolder = SerializationFolder & SaveName & ".sfi"
+                savePath = SerializationFolder & SaveName & ".sfi"
                 System.IO.Directory.CreateDirectory(SerializationFolder)
-                fs = System.IO.File.Create(saveFolder & ".tmp")
+                fs = System.IO.File.Create(savePath & ".tmp")
             Catch ex As Exception
                 Return
             End Try
@@ -525,8 +525,8 @@ Public Class EmployeeSearchManager
                 fs.Close()
             End Try
             Try
-                If System.IO.File.Exists(saveFolder) Then System.IO.File.Replace(saveFolder & ".tmp", saveFolder, Nothing) Else System.IO.File.Move(saveFolder & ".tmp", saveFolder)
-                System.IO.File.Encrypt(saveFolder)
+                If System.IO.File.Exists(savePath) Then System.IO.File.Replace(savePath & ".tmp", savePath, Nothing) Else System.IO.File.Move(savePath & ".tmp", savePath)
+                System.IO.File.Encrypt(savePath)
             Catch ex As Exception
             End Try
         End Sub
@@ -534,12 +534,12 @@ Public Class EmployeeSearchManager
         Private Shared Function Deserialize() As EmployeeSearchFieldsInfo
             SerializationFolder = TELTANORPathDataQCCUser & "\Data\"
 
-            Dim boName = SerializationFolder & SaveName & ".sfi"
+            Dim savePath = SerializationFolder & SaveName & ".sfi"
             Dim loadFilestream As System.IO.FileStream = Nothing
             Dim rVal As EmployeeSearchFieldsInfo = Nothing
-            If (System.IO.File.Exists(boName)) Then
+            If (System.IO.File.Exists(savePath)) Then
                 Try
-                    loadFilestream = New System.IO.FileStream(boName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
+                    loadFilestream = New System.IO.FileStream(savePath, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
                 Catch ex As Exception
                     Return New EmployeeSearchFieldsInfo
                 End Try
@@ -695,10 +695,10 @@ Public Class EmployeeSearchManager
                 Return rVal
             Else
                 SerializationFolder = TELTANORPathDataQCCUser & "\Data\"
-                Dim boName As String = SerializationFolder & SaveName & ".sfi"
+                Dim savePath As String = SerializationFolder & SaveName & ".sfi"
 
                 Try
-                    loadFileStream = New System.IO.FileStream(boName, System.IO.FileMode.Create)
+                    loadFileStream = New System.IO.FileStream(savePath, System.IO.FileMode.Create)
                 Catch ex As Exception
                     Return rVal
                 End Try
@@ -711,7 +711,7 @@ Public Class EmployeeSearchManager
                 End Try
 
                 Try
-                    System.IO.File.Decrypt(boName)
+                    System.IO.File.Decrypt(savePath)
                 Catch ex As Exception
                 Finally
                     loadFileStream.Close()
@@ -720,7 +720,7 @@ Public Class EmployeeSearchManager
                 rVal = Deserialize()
 
                 Try
-                    System.IO.File.Delete(boName)
+                    System.IO.File.Delete(savePath)
                 Catch ex As Exception
                 End Try
 
@@ -1139,9 +1139,9 @@ InvalidResponse:
                     Dim fs As System.IO.FileStream
                     Dim savedObject As String = Nothing
                     SerializationFolder = TELTANORPathDataQCCUser & "\Data\"
-                    Dim boName As String = SerializationFolder & SaveName & ".sfi"
+                    Dim savePath As String = SerializationFolder & SaveName & ".sfi"
                     Try
-                        fs = New System.IO.FileStream(boName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                        fs = New System.IO.FileStream(savePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
                     Catch ex As Exception
                         Return
                     End Try
@@ -1153,7 +1153,7 @@ InvalidResponse:
 
                     Try
                         fs.Close()
-                        System.IO.File.Delete(boName)
+                        System.IO.File.Delete(savePath)
                     Catch ex As Exception
                     End Try
 
