@@ -156,8 +156,7 @@ Public Class EmployeeSearchManager
         End Function
 
         Public Shared Function Parse(str As String) As EmployeeSearchFieldDef
-            Dim rVal = New EmployeeSearchFieldDef(str)
-            Return rVal
+            Return New EmployeeSearchFieldDef(str)
         End Function
 
         Public Shared Function FormatValue(str As String, fieldDef As EmployeeSearchFieldDef, leftPadNumbers As Boolean) As String
