@@ -146,7 +146,7 @@ Public Class frmHotKeySetting
 
         ' Alt alone with no key gets its own message here, before the general modifier and key
         ' checks below.
-        If Not hk.IsControl AndAlso Not hk.IsShift AndAlso hk.IsAlt AndAlso hk.OtherKey = CType(0, Keys) Then
+        If Not hk.IsControl AndAlso Not hk.IsShift AndAlso hk.IsAlt AndAlso hk.OtherKey = Keys.None Then
             Msg = "Please make a selection"
             MsgBox(Msg, MsgBoxStyle.Critical, "Invalid Hotkey Selection")
             Exit Function
@@ -158,7 +158,7 @@ Public Class frmHotKeySetting
             Exit Function
         End If
 
-        If hk.OtherKey = CType(0, Keys) Then
+        If hk.OtherKey = Keys.None Then
             Msg = "At least one key other than the modifier keys must be selected."
             MsgBox(Msg, MsgBoxStyle.Critical, "Invalid Hotkey Selection")
             Exit Function
