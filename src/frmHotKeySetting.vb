@@ -93,23 +93,23 @@ Public Class frmHotKeySetting
     End Function
 
     Private Function getSelectedHotKey() As KeyCombination
-        Dim CtrlKey As Keys = Keys.None
+        Dim theModifiers As Keys = Keys.None
         Dim otherKey As Keys = Keys.None
         Dim theHotKeyCode As Integer
 
         'first get the modifer
-        If chkCtrl.Checked Then CtrlKey = Keys.Control
-        If chkShift.Checked Then CtrlKey = CtrlKey Or Keys.Shift
-        If chkAlt.Checked Then CtrlKey = CtrlKey Or Keys.Alt
+        If chkCtrl.Checked Then theModifiers = Keys.Control
+        If chkShift.Checked Then theModifiers = theModifiers Or Keys.Shift
+        If chkAlt.Checked Then theModifiers = theModifiers Or Keys.Alt
 
         'get the hotkey
         If cmbKeys.SelectedIndex >= 0 Then
             otherKey = _HKM.ValidKeys(cmbKeys.SelectedIndex)
             ' Modifier and key flags combine by Or, for example Ctrl+D1 gives 131072 Or 49 =
             ' 131121.
-            theHotKeyCode = CtrlKey Or otherKey
+            theHotKeyCode = theModifiers Or otherKey
         Else
-            theHotKeyCode = CtrlKey Or Keys.None
+            theHotKeyCode = theModifiers Or Keys.None
         End If
 
         Dim HKC As KeyCombination = New KeyCombination(theHotKeyCode, _HKM.ValidKeys, Nothing)
