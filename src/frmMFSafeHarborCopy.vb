@@ -236,11 +236,11 @@ Public Class frmMFSafeHarborCopy
                 ' Single quotes are doubled so the code can sit inside a DataView filter string.
                 ' For example, O'K becomes SafeHarbor = 'O''K'.
                 strFilter = "SafeHarbor = '" + Replace(safeHarborCode, "'", "''") + "'"
-                Dim mast As New DataView(copyToInfo.MasterfileData, strFilter, "SafeHarbor", DataViewRowState.CurrentRows)
+                Dim nextYearRows As New DataView(copyToInfo.MasterfileData, strFilter, "SafeHarbor", DataViewRowState.CurrentRows)
                 ' A code already present in the next year gets the check icon and CanChange "N".
                 ' Otherwise it gets the delete icon and "Y", the value VerifyData requires before
                 ' copying.
-                If mast.Count <> 0 Then
+                If nextYearRows.Count <> 0 Then
                     grdMain.SetCellValue(CToFY, intRow, TELTANORGlobal.GetTELTANORIcon("icoCHECKSINGLE24"))
                     grdMain.SetCellValue(CCanChange, intRow, "N")
                 Else
