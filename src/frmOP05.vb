@@ -140,18 +140,18 @@ Public Class frmOP05
             ' The empty district stands in when the dictionary has no entry for the user's
             ' district; its name is then appended only if it is not Nothing.
             Dim currDistrict As New PERPAY.DISTRICT(Nothing)
-            Dim npiEntityName As String
+            Dim currentDist As String
             Dim formName As String
 
-            npiEntityName = TELTANORClass.UserDiNo
-            If _DistrictsDictionary.ContainsKey(npiEntityName) Then
-                With _DistrictsDictionary(npiEntityName)
-                    currDistrict = CType(.Item(npiEntityName), PERPAY.DISTRICT)
+            currentDist = TELTANORClass.UserDiNo
+            If _DistrictsDictionary.ContainsKey(currentDist) Then
+                With _DistrictsDictionary(currentDist)
+                    currDistrict = CType(.Item(currentDist), PERPAY.DISTRICT)
                 End With
             End If
 
             If currDistrict.Name IsNot Nothing Then
-                npiEntityName += " - " & currDistrict.Name
+                currentDist += " - " & currDistrict.Name
             End If
 
             ' The year text follows the trimmed description with no separator between them.
@@ -159,7 +159,7 @@ Public Class frmOP05
 
             ' While minimized the caption is just the form name, without the district.
             If WindowState <> FormWindowState.Minimized Then
-                SetupFormCaption(Me, formName, npiEntityName)
+                SetupFormCaption(Me, formName, currentDist)
             Else
                 Me.Text = formName
             End If
