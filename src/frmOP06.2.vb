@@ -263,8 +263,8 @@ Partial Public Class frmOP06
             Me.Cursor = Cursors.WaitCursor
             ' The dialog is modal, so the wait cursor stays and this button is blocked until the
             ' dialog closes.
-            Using x As New frmOP06AllDist
-                x.ShowDialog()
+            Using allDistrictsForm As New frmOP06AllDist
+                allDistrictsForm.ShowDialog()
             End Using
         Catch ex As Exception
 
