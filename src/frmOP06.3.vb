@@ -316,33 +316,33 @@ Partial Public Class frmOP06
     Private Sub LoadComboBoxes()
 
         'Employee Plan Default Combo Box
-        Dim dtblService As New DataTable("")
+        Dim dtblPlanDefault As New DataTable("")
 
         Try
-            dtblService.Clear()
-            dtblService.Columns.Add("Value", Type.GetType("System.String"))
-            dtblService.Columns.Add("Description", Type.GetType("System.String"))
+            dtblPlanDefault.Clear()
+            dtblPlanDefault.Columns.Add("Value", Type.GetType("System.String"))
+            dtblPlanDefault.Columns.Add("Description", Type.GetType("System.String"))
         Catch ex As Exception
 
         End Try
 
         Try
-            Dim iRow As DataRow = dtblService.NewRow
+            Dim iRow As DataRow = dtblPlanDefault.NewRow
             iRow.Item("Value") = 0
             iRow.Item("Description") = "Use if Employee Plan Start is Zero"
-            dtblService.Rows.Add(iRow)
+            dtblPlanDefault.Rows.Add(iRow)
 
-            iRow = dtblService.NewRow
+            iRow = dtblPlanDefault.NewRow
             iRow.Item("Value") = 1
             iRow.Item("Description") = "Use regardless of Employee Plan Start"
-            dtblService.Rows.Add(iRow)
+            dtblPlanDefault.Rows.Add(iRow)
 
         Catch ex As Exception
 
         End Try
 
         Try
-            cboPlanDefault.DataSource = dtblService
+            cboPlanDefault.DataSource = dtblPlanDefault
             cboPlanDefault.DisplayMember = "Description"
             cboPlanDefault.ValueMember = "Value"
         Catch ex As Exception
