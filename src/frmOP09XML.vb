@@ -143,8 +143,8 @@ Public Class frmOP09XML
             _emp.EMReceipt = Space(10)
             ' The receipt is rebuilt as a fixed 10-char field, each part space-padded, e.g. "AB"
             ' and "1234" give "AB1234    ".
-            Mid(_emp.EMReceipt, 1, 2) = txtReceiptID1.Text.ToString.PadRight(2, " "c)
-            Mid(_emp.EMReceipt, 3, 8) = txtReceiptID2.Text.ToString.PadRight(8, " "c)
+            Mid(_emp.EMReceipt, 1, 2) = txtReceiptID1.Text.PadRight(2, " "c)
+            Mid(_emp.EMReceipt, 3, 8) = txtReceiptID2.Text.PadRight(8, " "c)
             'set the record id:
             Try
                 _emp.EMRID = CInt(txtRecordID.Text)
