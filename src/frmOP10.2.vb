@@ -237,8 +237,7 @@ Partial Public Class frmOP10
 
     Private Sub InitDistDependentControlArray()
         ' Pay code is not in this list, so choosing ALL leaves it enabled.
-        Dim cs As Control() = {Me.ucBargainingUnit, ucEmpType}
-        ControlsRepresentingDistDepedentFiles = cs
+        ControlsRepresentingDistDepedentFiles = New Control() {Me.ucBargainingUnit, ucEmpType}
     End Sub
 
     Private Sub EnableDisableDistDependentControlSelection(ByVal enable As Boolean)

@@ -358,8 +358,7 @@ Partial Public Class frmOP10
             ' If the district is not in _DistrictsDictionary, the caption shows only the district
             ' number.
             If _DistrictsDictionary.ContainsKey(lcl_key) Then
-                Dim mf As IMasterfileRetriever = _DistrictsDictionary.Item(lcl_key)
-                _dist = CType(mf, PERPAY.DISTRICT)
+                _dist = CType(_DistrictsDictionary.Item(lcl_key), PERPAY.DISTRICT)
             End If
 
             If _dist.Name IsNot Nothing Then
