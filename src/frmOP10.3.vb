@@ -350,11 +350,11 @@ Partial Public Class frmOP10
     Private Sub UpdateFormCaption()
         Try
             Dim _dist As New PERPAY.DISTRICT(Nothing)
-            Dim _format As String = TELTANORClass.UserDiNo
+            Dim currentDist As String = TELTANORClass.UserDiNo
             Dim lcl_key As String = String.Empty
             Dim _caption As String
 
-            lcl_key = _format
+            lcl_key = currentDist
             ' If the district is not in _DistrictsDictionary, the caption shows only the district
             ' number.
             If _DistrictsDictionary.ContainsKey(lcl_key) Then
@@ -362,7 +362,7 @@ Partial Public Class frmOP10
             End If
 
             If _dist.Name IsNot Nothing Then
-                _format &= " - " & _dist.Name
+                currentDist &= " - " & _dist.Name
             End If
 
             'Site that contains the form name and the user's current year:
@@ -370,7 +370,7 @@ Partial Public Class frmOP10
 
             'System name (i.e. HP / TELTANOR Admin module / Quantum Speed...) name and user name
             If Me.WindowState <> FormWindowState.Minimized Then                     'do not show if minimized to avoid display problems
-                TELTANORNetBase.CoreRoutines.SetupFormCaption(Me, _caption, _format, "TELTANOR/OASIS")
+                TELTANORNetBase.CoreRoutines.SetupFormCaption(Me, _caption, currentDist, "TELTANOR/OASIS")
             Else
                 Me.Text = _caption
             End If
