@@ -398,10 +398,10 @@ Partial Public Class frmOP10
                 If Not ValidateClassRange(FromBox, ToBox, TypeBox) Then Return False
             Next
 
-            Dim tmpSSNText As String = String.Empty
+            Dim tmpSSN As String = String.Empty
             For lIndex As Integer = 1 To 20
-                tmpSSNText = "qtxtSSN" + CStr(lIndex)
-                Dim SSNBox As TELTANORSystem.GUI.Controls.TELTANORTextBox = DirectCast(GroupBox1.Controls.Item(tmpSSNText), TELTANORSystem.GUI.Controls.TELTANORTextBox)
+                tmpSSN = "qtxtSSN" + CStr(lIndex)
+                Dim SSNBox As TELTANORSystem.GUI.Controls.TELTANORTextBox = DirectCast(GroupBox1.Controls.Item(tmpSSN), TELTANORSystem.GUI.Controls.TELTANORTextBox)
                 If Not CheckACASSN(SSNBox) Then Return False
             Next lIndex
 
