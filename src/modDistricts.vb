@@ -125,7 +125,7 @@ Public Module modDistricts
     ''' Reentry guard: while a lookup runs, another call gets an empty record rather than rebuilding
     ''' dctDistrict. Every path resets it before returning.
     ''' </summary>
-    Dim _blnActions As Boolean
+    Dim _blnLookupRunning As Boolean
     Public Function GetDistrict(ByVal Di As String, ByVal Yr As String) As GLDSYS.DISTRICT
         '_______________________________________________________________________________
         '
@@ -146,10 +146,10 @@ Public Module modDistricts
         ' Blank input returns an empty record without touching the cache or the guard.
         If Trim(Di) = "" OrElse Trim(Yr) = "" Then
             Return New GLDSYS.DISTRICT
-        ElseIf _blnActions Then
+        ElseIf _blnLookupRunning Then
             Return New GLDSYS.DISTRICT
         End If
-        _blnActions = True
+        _blnLookupRunning = True
         tblResultRecord = New GLDSYS.DISTRICT
         Try
             ' dctDistrict is rebuilt from the full district list on every lookup. For duplicate No
@@ -164,7 +164,7 @@ Public Module modDistricts
             Next
             If dctDistrict.ContainsKey(strUniqueKey) Then
                 tblResultRecord = CType(dctDistrict(strUniqueKey), GLDSYS.DISTRICT)
-                _blnActions = False
+                _blnLookupRunning = False
                 Return tblResultRecord
             End If
 
@@ -182,7 +182,7 @@ Public Module modDistricts
         Catch ex As Exception
 
         End Try
-        _blnActions = False
+        _blnLookupRunning = False
         Return tblResultRecord
     End Function
 End Module
