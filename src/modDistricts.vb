@@ -138,7 +138,7 @@ Public Module modDistricts
 
         Dim tblResultRecord As GLDSYS.DISTRICT
         Dim stDistrict As String
-        Dim DictionaryEntry As System.Collections.Generic.KeyValuePair(Of String, TELTANORSystem.TELTANORNetBase.IMasterfileRetriever)
+        Dim districtEntry As System.Collections.Generic.KeyValuePair(Of String, TELTANORSystem.TELTANORNetBase.IMasterfileRetriever)
         Dim strUniqueKey As String
         ' The key is Di followed directly by Yr, e.g. "0123" and "07" give "012307". It must match
         ' the No & YrNo keys built below.
@@ -155,11 +155,11 @@ Public Module modDistricts
             ' dctDistrict is rebuilt from the full district list on every lookup. For duplicate No
             ' & YrNo keys, the first entry wins.
             dctDistrict = New Dictionary(Of String, IMasterfileRetriever)
-            For Each DictionaryEntry In _GLDSYSDistrictsDictionary
-                stDistrict = CType(DictionaryEntry.Value, GLDSYS.DISTRICT).No _
-                             & CType(DictionaryEntry.Value, GLDSYS.DISTRICT).YrNo
+            For Each districtEntry In _GLDSYSDistrictsDictionary
+                stDistrict = CType(districtEntry.Value, GLDSYS.DISTRICT).No _
+                             & CType(districtEntry.Value, GLDSYS.DISTRICT).YrNo
                 If dctDistrict.ContainsKey(stDistrict) = False Then
-                    dctDistrict.Add(stDistrict, DictionaryEntry.Value)
+                    dctDistrict.Add(stDistrict, districtEntry.Value)
                 End If
             Next
             If dctDistrict.ContainsKey(strUniqueKey) Then
