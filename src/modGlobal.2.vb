@@ -65,23 +65,23 @@ Partial Module modGlobal
             '' See if you have access to the district in the enquiry string.
             If districtNumber = 0 Then Return False
 
-            Dim retVal2 As Boolean = False
+            Dim isAllowed As Boolean = False
             Try
                 ' The CHGDIS string holds one character per district, and district N reads
                 ' position N. For example, district 3 reads the third character. A district past
                 ' the end of the string throws and returns False.
-                retVal2 = HPYesNoToBoolean(theHPYesNoString.Substring(districtNumber - 1, 1))
+                isAllowed = HPYesNoToBoolean(theHPYesNoString.Substring(districtNumber - 1, 1))
                 '' Does the employee pool include subs and allow subs
                 '' to changed district?
-                If Not retVal2 Then
+                If Not isAllowed Then
                     If includeIfSubsDist Then
                         If SubstituteEmployeeManager.IsSubpoolDistrict(theDistNo) Then
-                            retVal2 = True
+                            isAllowed = True
                         End If
                     Else
                         If includeIfSubsInspectAccessOn Then
                             If SubstituteEmployeeManager.IsSubpoolDistrict(theDistNo) Then
-                                retVal2 = True
+                                isAllowed = True
                             End If
                         End If
                     End If
@@ -89,7 +89,7 @@ Partial Module modGlobal
             Catch ex As Exception
                 Return False
             End Try
-            Return retVal2
+            Return isAllowed
         End If
     End Function
 
@@ -100,13 +100,13 @@ Partial Module modGlobal
             If byteArray Is Nothing Then
                 theString = New String(CChar(Space(1)), theLength)
             Else
-                Dim s1 As New System.Text.StringBuilder
+                Dim sb As New System.Text.StringBuilder
                 For Each b As Byte In byteArray
                     ' Chr maps bytes 128 to 255 through the system ANSI code page, so the text
                     ' depends on the machine's locale.
-                    s1.Append(Chr(b))
+                    sb.Append(Chr(b))
                 Next
-                theString = s1.ToString
+                theString = sb.ToString
             End If
             Return theString
         Catch ex As Exception
@@ -439,7 +439,7 @@ Partial Module modGlobal
             ' "09:30:15".
             Dim sValue As String
             Dim sPart As String
-            Dim skl As New SortedList(Of String, String)
+            Dim partValues As New SortedList(Of String, String)
 
             sValue = iTime.ToString
             sValue = sValue.PadLeft(8, "0"c)
@@ -459,13 +459,13 @@ Partial Module modGlobal
                 Return sReturnString
             End If
 
-            skl.Add("hh", Mid(sValue, 1, 2))
-            skl.Add("mm", Mid(sValue, 3, 2))
-            skl.Add("ss", Mid(sValue, 5, 2))
-            skl.Add("ms", Mid(sValue, 7, 2))
+            partValues.Add("hh", Mid(sValue, 1, 2))
+            partValues.Add("mm", Mid(sValue, 3, 2))
+            partValues.Add("ss", Mid(sValue, 5, 2))
+            partValues.Add("ms", Mid(sValue, 7, 2))
 
             For Each s As String In sTimeParts
-                sb.Append(skl(s))
+                sb.Append(partValues(s))
                 sb.Append(":"c)
             Next
             sReturnString = sb.ToString.TrimEnd(":"c)
