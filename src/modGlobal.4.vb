@@ -122,7 +122,7 @@ Partial Module modGlobal
         Dim returnValue As Boolean = False
         ' Three values count as "no date": 12/31/1899, the default Date, and the picker's
         ' ZERO_DATE.
-        If myDate = New DateTime(1899, 12, 31) OrElse _
+        If myDate = NULL_DATE_SERVER OrElse _
             myDate = Nothing OrElse _
             myDate = TELTANORDateTimePicker.ZERO_DATE Then
             returnValue = True
