@@ -331,8 +331,8 @@ Partial Module modGlobal
         Try
             ' The fiscal year is named by the year it ends in, so year 2024 starts on July 1 of
             ' 2023. If the conversion fails, the default Date value is returned.
-            Dim ye As Integer = CInt(getFullYear(year)) - 1
-            Beg = New Date(ye, 7, 1)
+            Dim beginYear As Integer = CInt(getFullYear(year)) - 1
+            Beg = New Date(beginYear, 7, 1)
         Catch ex As Exception
         End Try
 
@@ -567,16 +567,16 @@ Partial Module modGlobal
         Return False
     End Function
     Public Function FormatNumericTextBox(ByVal qtb As TELTANORTextBox) As String
-        Dim nmbrin As String
+        Dim trimmedText As String
         Dim maxDispLen As Integer
         Dim txtOut As String
 
         maxDispLen = qtb.MaxLength
-        nmbrin = Trim(qtb.Text)
-        If IsNumeric(nmbrin) Then
-            txtOut = CoreRoutines.GetFixedLengthString(nmbrin, maxDispLen, "0"c, False)
+        trimmedText = Trim(qtb.Text)
+        If IsNumeric(trimmedText) Then
+            txtOut = CoreRoutines.GetFixedLengthString(trimmedText, maxDispLen, "0"c, False)
         Else
-            txtOut = CoreRoutines.GetFixedLengthString(nmbrin, maxDispLen, Chr(32), True)
+            txtOut = CoreRoutines.GetFixedLengthString(trimmedText, maxDispLen, Chr(32), True)
         End If
         ' The box gets the trimmed text, while the caller gets the untrimmed string.
         qtb.Text = Trim(txtOut)
