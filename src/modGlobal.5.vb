@@ -48,13 +48,13 @@ Partial Module modGlobal
                     ' middle-aligned header. Left-aligned columns and columns with no header text
                     ' are left as they are.
                     If oCol.DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight OrElse oCol.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight OrElse oCol.DefaultCellStyle.Alignment = DataGridViewContentAlignment.TopRight Then
-                        Dim skinny As DataGridViewCellStyle = oCol.HeaderCell.Style
-                        skinny.Alignment = DataGridViewContentAlignment.MiddleRight
-                        qg.Columns(oCol.Name).HeaderCell.Style = skinny
+                        Dim headerStyle As DataGridViewCellStyle = oCol.HeaderCell.Style
+                        headerStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                        qg.Columns(oCol.Name).HeaderCell.Style = headerStyle
                     ElseIf oCol.DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter OrElse oCol.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter OrElse oCol.DefaultCellStyle.Alignment = DataGridViewContentAlignment.TopCenter Then
-                        Dim skinny As DataGridViewCellStyle = oCol.HeaderCell.Style
-                        skinny.Alignment = DataGridViewContentAlignment.MiddleCenter
-                        qg.Columns(oCol.Name).HeaderCell.Style = skinny
+                        Dim headerStyle As DataGridViewCellStyle = oCol.HeaderCell.Style
+                        headerStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+                        qg.Columns(oCol.Name).HeaderCell.Style = headerStyle
                     End If
                 End If
             Next
