@@ -496,20 +496,20 @@ Partial Module modGlobal
 
             If Refresh Then
                 Dim parms As New M_RCA_PSEUDOCODESearchParms
-                Dim rescuras As M_RCA_PSEUDOCODE()
-                rescuras = GetM_RCA_PSEUDOCODEs(EntryPoint._MySocketProxy, parms)
+                Dim pseudocodes As M_RCA_PSEUDOCODE()
+                pseudocodes = GetM_RCA_PSEUDOCODEs(EntryPoint._MySocketProxy, parms)
 
                 _RCAPseudocodeDic = New SortedDictionary(Of String, M_RCA_PSEUDOCODE)
                 ' On an empty result the dictionary is left empty and the routine returns early,
                 ' leaving the table with just the blank row and without AcceptChanges.
-                If rescuras Is Nothing OrElse rescuras.Length = 0 OrElse rescuras(0).MrpSeqNo Is Nothing Then
+                If pseudocodes Is Nothing OrElse pseudocodes.Length = 0 OrElse pseudocodes(0).MrpSeqNo Is Nothing Then
                     Exit Sub
                 Else
                     ' A padded key that repeats makes Add throw, which ends this loop; entries
                     ' after the duplicate are not added.
                     Try
 
-                        For Each rcap As M_RCA_PSEUDOCODE In rescuras
+                        For Each rcap As M_RCA_PSEUDOCODE In pseudocodes
                             key = GetFixedLengthString(Trim(rcap.MrpPseudoCode), 6, " "c, True)
                             _RCAPseudocodeDic.Add(key, rcap)
                         Next
