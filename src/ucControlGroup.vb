@@ -115,8 +115,7 @@ Public Class ucControlGroup
                 strName = "qtbCode" & i.ToString
                 If Me.Controls.ContainsKey(strName) Then
                     Dim qtb As TELTANORTextBox = CType(Me.Controls(strName), TELTANORTextBox)
-                    Dim s As String = values(i - 1)
-                    qtb.Text = s
+                    qtb.Text = values(i - 1)
                     If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then FormatNumericTextBox(qtb)
                 End If
             Next
@@ -188,8 +187,7 @@ qtbCode1.KeyPress, qtbCode2.KeyPress, qtbCode3.KeyPress, qtbCode4.KeyPress, qtbC
             strName = "qtbCode" & (i + 1).ToString
             If Me.Controls.ContainsKey(strName) Then
                 Dim qtb As TELTANORTextBox = CType(Me.Controls(strName), TELTANORTextBox)
-                Dim s1 As String = s(i)
-                qtb.Text = s1
+                qtb.Text = s(i)
                 If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then FormatNumericTextBox(qtb)
             End If
         Next
