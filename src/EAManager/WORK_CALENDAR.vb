@@ -74,10 +74,10 @@ Namespace EAManager
         ''' </summary>
         Public Function GetDataFromDB(ByVal District As String, ByVal FY As String) As WORK_CALENDAR_RECORD()
             Initialize()
-            Dim theAttributeBuf As New WORK_CALENDAR_REQUEST_BUFFER(District, FY)
+            Dim theRequestBuf As New WORK_CALENDAR_REQUEST_BUFFER(District, FY)
             Dim theCommand As New DataManager.MESSAGE_COMMAND
             theCommand.SearchSocket = EntryPoint._MySocketProxy
-            theCommand.RequestBuffer = theAttributeBuf.ToString
+            theCommand.RequestBuffer = theRequestBuf.ToString
             theCommand.MessageCommand = "12"
             theCommand.MessageOption = "17"
             theCommand.RecordSize = BUFFERSIZE
