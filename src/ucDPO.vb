@@ -146,8 +146,7 @@ Public Class ucDPO
                     currContName = "qtbCode" & i.ToString
                     If Me.Controls.ContainsKey(currContName) Then
                         Dim currTELTANORTextBox As TELTANORTextBox = CType(Me.Controls(currContName), TELTANORTextBox)
-                        Dim currVal As String = values(i - 1)
-                        currTELTANORTextBox.Text = currVal
+                        currTELTANORTextBox.Text = values(i - 1)
                         ' Only code type 0 gets numeric formatting. Entries beyond ten have no box
                         ' and are skipped.
                         If CurrCodeDef.Type = 0 Then

@@ -108,8 +108,7 @@ Public Class ucEthnicCode
                 Dim strKey As String = "qtbCode" & i.ToString
                 If Controls.ContainsKey(strKey) Then
                     Dim currTxtBox As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls(strKey), TELTANORSystem.GUI.Controls.TELTANORTextBox)
-                    Dim value = values(i - 1)
-                    currTxtBox.Text = value
+                    currTxtBox.Text = values(i - 1)
                     If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then FormatNumericTextBox(currTxtBox)
                 End If
             Next i

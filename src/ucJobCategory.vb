@@ -106,8 +106,7 @@ Public Class ucJobCategory
                     Dim aKey As String = "qtbCode" & i.ToString
                     If Me.Controls.ContainsKey(aKey) Then
                         Dim aTextBox As QSSTextBox = Me.Controls.Item(aKey)
-                        Dim aValue As String = values(i - 1)
-                        aTextBox.Text = aValue
+                        aTextBox.Text = values(i - 1)
                         If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                             FormatNumericTextBox(aTextBox)
                         End If

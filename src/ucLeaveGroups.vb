@@ -99,8 +99,7 @@ Public Class ucLeaveGroups
                 Dim qtb As String = "qtbCode" & i.ToString
                 If Me.Controls.ContainsKey(qtb) Then
                     Dim txtb As TELTANORTextBox = DirectCast(Me.Controls.Item(qtb), TELTANORTextBox)
-                    Dim value As String = values(i - 1)
-                    txtb.Text = value
+                    txtb.Text = values(i - 1)
                     If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then FormatNumericTextBox(txtb)
                 End If
             Next

@@ -107,8 +107,7 @@ Public Class ucPayLocation
                 If Me.Controls.ContainsKey(ctlName) Then
                     ctl = Me.Controls.Item(ctlName)
                     Dim qbox As TELTANORSystem.GUI.Controls.TELTANORTextBox = ctl
-                    Dim value = values(i - 1)
-                    qbox.Text = value
+                    qbox.Text = values(i - 1)
                     If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then modGlobal.FormatNumericTextBox(qbox)
                 End If
             Next

@@ -103,8 +103,7 @@ Public Class ucPaySchedule
                 Dim strCtlName As String = "qtbCode" & i.ToString
                 If Me.Controls.ContainsKey(strCtlName) Then
                     Dim txt As TELTANORSystem.GUI.Controls.TELTANORTextBox = Me.Controls.Item(strCtlName)
-                    Dim tmpVal As String = values(i - 1)
-                    txt.Text = tmpVal
+                    txt.Text = values(i - 1)
                     If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                         FormatNumericTextBox(txt)
                     End If

@@ -104,9 +104,8 @@ Public Class ucRace
                     If Controls.ContainsKey(ctlName) Then
 
                         Dim ctl As TELTANORTextBox = DirectCast(Controls(ctlName), TELTANORTextBox)
-                        Dim strText As String = values(i - 1)
 
-                        ctl.Text = strText
+                        ctl.Text = values(i - 1)
 
                         If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                             modGlobal.FormatNumericTextBox(ctl)

@@ -96,8 +96,7 @@ Public Class ucRaceEthnic
                 Dim name As String = "qtbCode" & i.ToString
                 If Me.Controls.ContainsKey(name) Then
                     Dim tb = DirectCast(Me.Controls(name), TELTANORTextBox)
-                    Dim value As String = values(i - 1)
-                    tb.Text = value
+                    tb.Text = values(i - 1)
                     If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                         FormatNumericTextBox(tb)
                     End If

@@ -111,8 +111,7 @@ Public Class ucTerminationReason
                 If Not MyBase.Controls.ContainsKey(cntrlName) Then Continue For
                 Dim tb As TELTANORSystem.GUI.Controls.TELTANORTextBox
                 tb = DirectCast(MyBase.Controls.Item(cntrlName), TELTANORSystem.GUI.Controls.TELTANORTextBox)
-                Dim val As String = values(i - 1)
-                tb.Text = val
+                tb.Text = values(i - 1)
                 If Me.CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                     FormatNumericTextBox(tb)
                 End If

@@ -258,8 +258,7 @@ Public Class ucVolDed
                     ' boxes.
                     If Me.Controls.ContainsKey(ctlName) Then
                         Dim txt As TELTANORSystem.GUI.Controls.TELTANORTextBox = CType(Me.Controls(ctlName), TELTANORSystem.GUI.Controls.TELTANORTextBox)
-                        Dim newVal As String = values(i - 1)
-                        txt.Text = newVal
+                        txt.Text = values(i - 1)
                         FormatNumericTextBox(txt)
                     End If
                 Next

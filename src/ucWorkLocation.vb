@@ -110,8 +110,7 @@ Public Class ucWorkLocation
                     Else
                         Continue For
                     End If
-                    Dim theValue As String = values(i - 1)
-                    TB.Text = theValue
+                    TB.Text = values(i - 1)
 
                     If CurrCodeDef.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric Then
                         FormatNumericTextBox(TB)
