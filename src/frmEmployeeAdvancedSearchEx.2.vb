@@ -1,5 +1,0 @@
-Partial Class frmEmployeeAdvancedSearchEx
-
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class frmOP05Maint
-    Inherits System.Windows.Forms.Form
-
-End Class
