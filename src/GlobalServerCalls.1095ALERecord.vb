@@ -521,7 +521,7 @@ Partial Public NotInheritable Class GlobalServerCalls
 		End Enum
 	End Class
 	Public Class AddChangeDeleteInfo
-		' Declared in full in GlobalServerCalls.10.vb (that one is built): Property Succeeded As Boolean
+		' Declared in full in GlobalServerCalls.CodeMasterfileData.vb (that one is built): Property Succeeded As Boolean
 		' Property ServerResponse As String
 		' Property UpdatedInfo As Object
 	End Class

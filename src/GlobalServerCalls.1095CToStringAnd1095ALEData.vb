@@ -212,7 +212,7 @@ Partial Public NotInheritable Class GlobalServerCalls
         ''' The1095ALEData.ToString writes these modes as a letter in column 18: Add is "A", Change
         ''' is "U" and Delete is "D".
         ''' </summary>
-        ' Declared again in GlobalServerCalls.7.vb (that one is built): Enum UploadMode
+        ' Declared again in GlobalServerCalls.CoveredUploadAnd1095CData.vb (that one is built): Enum UploadMode
         '     Add = 0
         '     Change = 1
         '     Delete = 2

@@ -325,7 +325,7 @@ Partial Public Class frmEmployeeAdvancedSearch
     Private Enum SortMode
         ByCode
         ByName
-        Code = ByCode ' the spelling frmEmployeeAdvancedSearch.4.vb compares with
+        Code = ByCode ' the spelling frmEmployeeAdvancedSearch.MasterFileFiltering.vb compares with
     End Enum
     ''' <summary>
     ''' The order matters. The sort mode is set before the lists are rebuilt so they load in the new

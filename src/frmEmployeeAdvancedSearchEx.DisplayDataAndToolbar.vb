@@ -2,7 +2,7 @@ Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 Imports TELTANORSystem.GUI.Controls
 
 ' The advanced search's toolbar and menu handlers, which the first commit joined to nothing (the
-' older frmEmployeeAdvancedSearch.8.vb holds their pattern), and the DisplayData members: DisplayDataEx
+' older frmEmployeeAdvancedSearch.DisplayDataAndToolbar.vb holds their pattern), and the DisplayData members: DisplayDataEx
 ' fills the fields from a search spec, the reverse of GetDataEx.
 Partial Public Class frmEmployeeAdvancedSearchEx
 

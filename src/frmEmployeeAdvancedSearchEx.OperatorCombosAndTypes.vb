@@ -178,7 +178,7 @@ Partial Public Class frmEmployeeAdvancedSearchEx
         Unspecified = -1
         ByCode = 0
         ByName
-        Code = ByCode ' the spelling frmEmployeeAdvancedSearchEx.6.vb compares with
+        Code = ByCode ' the spelling frmEmployeeAdvancedSearchEx.MasterFileLoading.vb compares with
     End Enum
     ''' <summary>
     ''' The members start at 1, so a default-initialised POSCTL_MODE holds 0, which matches neither

@@ -6,7 +6,7 @@ Partial Public Class frmMasterFileSelect
 
 #Region "Declarations"
     'This table is used to store data
-    ' CurrDataTable and CurrSortMode: the full copies (backing fields _currDataTable, _currSortMode) are in frmMasterFileSelect.6.vb.
+    ' CurrDataTable and CurrSortMode: the full copies (backing fields _currDataTable, _currSortMode) are in frmMasterFileSelect.SortAndSubmit.vb.
     'Public Property CurrDataTable As DataTable
 
     'Private currentSortModeValue As SortMode

@@ -16,11 +16,11 @@ Partial Public Class frmOP09
 
 #Region "Properties"
 
-    ' Declared in full in frmOP09.2.vb: Public Property CurrReferenceLinkNode As LinkNode
+    ' Declared in full in frmOP09.FormGridAndToolbarEvents.vb: Public Property CurrReferenceLinkNode As LinkNode
 
-    ' Declared in full in frmOP09.2.vb: Public Property Mode() As TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE
+    ' Declared in full in frmOP09.FormGridAndToolbarEvents.vb: Public Property Mode() As TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE
 
-    ' Declared in full in frmOP09.2.vb: Public Property IsDirty As Boolean
+    ' Declared in full in frmOP09.FormGridAndToolbarEvents.vb: Public Property IsDirty As Boolean
 
 
 #End Region

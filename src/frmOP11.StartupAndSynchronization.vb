@@ -19,7 +19,7 @@ Partial Public Class frmOP11
     Private _currFY As String = UserYear
 #End Region
 #Region "Properties"
-    ' Duplicates of the full properties in frmOP11.3.vb (their fields in frmOP11.vb / above): kept out.
+    ' Duplicates of the full properties in frmOP11.PopulateListsAndSubmitJob.vb (their fields in frmOP11.vb / above): kept out.
     'Public Property ControlsRepresentingDistDepedentFiles() As Control()
     'Public Property SelectedDist As String
     'Public Property EmployeeTypesDictionaryCurr() As New Dictionary(Of String, TELTANORSystem.TELTANORNetBase.IMasterfileRetriever)

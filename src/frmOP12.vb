@@ -31,7 +31,7 @@ Partial Public Class frmOP12
     ''' <summary>
     ''' Starts as Normal on every open and is not saved between sessions.
     ''' </summary>
-    ' Declared in full (with its values) in frmOP12.9.vb:
+    ' Declared in full (with its values) in frmOP12.MenusAndToolbar.vb:
     'Private Enum ImportMode
     '    Normal
     '    Covered
