@@ -243,8 +243,7 @@ Public Class DataManager
     ' All other messages should be ignored (not processed)
     If MH.strCmd = _MessageCommand AndAlso MH.strOption = _MessageOption Then
 
-      ' The Finally block ends the wait for any matching reply, including a status that is neither
-      ' pass nor fail.
+      ' Only a pass or fail reply, or an error reading it, ends the wait; any other status keeps it.
       Try
         Dim records() As String
 
@@ -268,17 +267,18 @@ Public Class DataManager
               _DataRecords = records
             End If
             _Error = False
+            _IsProcessing = False
           Case _MessageStatusFail
             RemoveHandler _SCB.NotifyReceiveComplete,
                           New MySocketCallBack.NotifyReceiveCompleteEventHandler(AddressOf ProcessData)
             RemoveHandler _SCB.NotifyServerTimeout,
                           New MySocketCallBack.NotifyServerTimeoutEventHandler(AddressOf HandleTimeout)
             _Error = True
+            _IsProcessing = False
         End Select
       Catch ex As Exception
         ' Any exception while reading the reply counts as a failed request.
         _Error = True
-      Finally
         _IsProcessing = False
       End Try
     End If
@@ -343,15 +343,16 @@ Public Class DataManager
             RemoveHandler _SCB.NotifyServerTimeout, New MySocketCallBack.NotifyServerTimeoutEventHandler(AddressOf HandleTimeout)
 
             _Error = False
+            _IsProcessing = False
           Case _MessageStatusFail
             RemoveHandler _SCB.NotifyReceiveComplete, New MySocketCallBack.NotifyReceiveCompleteEventHandler(AddressOf ProcessStatus)
             RemoveHandler _SCB.NotifyServerTimeout, New MySocketCallBack.NotifyServerTimeoutEventHandler(AddressOf HandleTimeout)
 
             _Error = True
+            _IsProcessing = False
         End Select
       Catch ex As Exception
         _Error = True
-      Finally
         _IsProcessing = False
       End Try
 
