@@ -464,7 +464,7 @@ Partial Public NotInheritable Class GlobalServerCalls
                 ' Stops at the first row with no value object, and rows after it are left
                 ' unchanged.
                 If r.CurrEIDCodeValue Is Nothing Then Return
-                r.CurrEIDCodeValue.EIDCode = Nothing
+                r.CurrEIDCodeValue = New EIDCodeValue(r.ID, Nothing)
             Next
         End Sub
 
