@@ -53,6 +53,10 @@ Partial Public NotInheritable Class GlobalServerCalls
     Public Shared Function Get1095ALEData(ByRef holdData As The1095ALEData, ByVal District As String, ByVal Year As String) As Boolean
         Dim sCommand As String
 
+        While _IsProcessing
+            Application.DoEvents()
+        End While
+
         _holdDBError = ""
         _hadDBError = False
         _holdThe1095ALEData = holdData
@@ -73,10 +77,6 @@ Partial Public NotInheritable Class GlobalServerCalls
         Catch ex As Exception
 
         End Try
-
-        While _IsProcessing
-            Application.DoEvents()
-        End While
 
         ' This must be set after the first wait and before SendCommand. Otherwise the wait below
         ' could see False and return before any reply arrives.
@@ -326,13 +326,13 @@ Partial Public NotInheritable Class GlobalServerCalls
     ''' </summary>
     Public Shared Function Update1095ALEData(ByRef holdData As The1095ALEData) As Boolean
 
-        _holdDBError = ""
-        _hadDBError = False
-
-
         While _IsProcessing
             Application.DoEvents()
         End While
+
+        _holdDBError = ""
+        _hadDBError = False
+
 
         _IsProcessing = True
 
@@ -428,12 +428,12 @@ Partial Public NotInheritable Class GlobalServerCalls
     ''' </summary>
     Public Shared Function GetTransInfoData(ByRef holdData As TransInfoData) As Boolean
 
-        _holdDBError = ""
-        _hadDBError = False
-
         While _IsProcessing
             Application.DoEvents()
         End While
+
+        _holdDBError = ""
+        _hadDBError = False
 
 
         _holdTransInfoData = holdData
@@ -564,6 +564,10 @@ Partial Public NotInheritable Class GlobalServerCalls
     Friend Shared Function GetClassCodeMasterfile(ByRef holdData As ClassCodeData) As Boolean
         Dim oDataColumn As DataColumn
 
+        While _IsProcessing
+            Application.DoEvents()
+        End While
+
         _holdClassCodeData = holdData
 
         _holdDBError = ""
@@ -630,10 +634,6 @@ Partial Public NotInheritable Class GlobalServerCalls
         End Try
 
         _numOfRecsReturned = -1
-
-        While _IsProcessing
-            Application.DoEvents()
-        End While
 
         _IsProcessing = True
 

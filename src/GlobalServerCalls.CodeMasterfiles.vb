@@ -93,6 +93,14 @@ Partial Public NotInheritable Class GlobalServerCalls
         End If
     End Sub
     Friend Shared Function UpdateClassCodeMasterfile(ByRef holdData As ClassCodeData) As Boolean
+        ' A single shared busy flag serves every request in this class, so this waits for any
+        ' earlier request to finish before the shared _SCB settings and held data are reused.
+        ' DoEvents keeps the message loop running so the earlier request's callbacks can still
+        ' arrive.
+        While _IsProcessing
+            Application.DoEvents()
+        End While
+
         ' The request works on a shared copy, and the result is written back into the ByRef
         ' argument at the end.
         _holdClassCodeData = holdData
@@ -102,13 +110,6 @@ Partial Public NotInheritable Class GlobalServerCalls
 
         Dim ServCmdInfo As ServerCommandInfo
 
-        ' A single shared busy flag serves every request in this class, so this waits for any
-        ' earlier request to finish before the shared _SCB settings and held data are reused.
-        ' DoEvents keeps the message loop running so the earlier request's callbacks can still
-        ' arrive.
-        While _IsProcessing
-            Application.DoEvents()
-        End While
         _IsProcessing = True
         ' An update expects only status replies, so no records are cached. The get requests use
         ' CACHE_RECORDS instead so _SCB.Records holds the returned rows.
@@ -188,6 +189,10 @@ Partial Public NotInheritable Class GlobalServerCalls
 
 #Region "Safe Harbor Masterfile"
     Friend Shared Function GetSafeHarborMasterfile(ByRef holdData As SafeHarborData) As Boolean
+        While _IsProcessing
+            Application.DoEvents()
+        End While
+
         _holdSafeHarborData = holdData
         _holdDBError = ""
         _hadDBError = False
@@ -252,9 +257,6 @@ Partial Public NotInheritable Class GlobalServerCalls
 
         _numOfRecsReturned = -1
 
-        While _IsProcessing
-            Application.DoEvents()
-        End While
         _IsProcessing = True
         ' Records are cached so that ProcessGetSafeHarborMasterfile can read the complete reply
         ' from _SCB.Records once NotifyReceiveComplete fires.
@@ -400,15 +402,16 @@ Partial Public NotInheritable Class GlobalServerCalls
     End Sub
 
     Friend Shared Function UpdateSafeHarborMasterfile(ByRef holdData As SafeHarborData) As Boolean
+        While _IsProcessing
+            Application.DoEvents()
+        End While
+
         _holdSafeHarborData = holdData
         _holdDBError = ""
         _hadDBError = False
 
         Dim ServCmdInfo As ServerCommandInfo
 
-        While _IsProcessing
-            Application.DoEvents()
-        End While
         _IsProcessing = True
         ' No records are expected from an update, only status replies.
         _SCB.Caching = MySocketCallBack.CACHING_MODE.NO_CACHING
@@ -488,6 +491,10 @@ Partial Public NotInheritable Class GlobalServerCalls
 
 #Region "Offer Of Cov Masterfile"
     Friend Shared Function GetOfferOfCovMasterfile(ByRef holdData As OfferOfCovData) As Boolean
+        While _IsProcessing
+            Application.DoEvents()
+        End While
+
         _holdOfferOfCovData = holdData
         _holdDBError = ""
         _hadDBError = False
@@ -550,9 +557,6 @@ Partial Public NotInheritable Class GlobalServerCalls
 
         _numOfRecsReturned = -1
 
-        While _IsProcessing
-            Application.DoEvents()
-        End While
         _IsProcessing = True
         ' Records are cached for ProcessGetOfferOfCovMasterfile to read through _SCB.Records.
         _SCB.Caching = MySocketCallBack.CACHING_MODE.CACHE_RECORDS

@@ -11,19 +11,19 @@ Partial Public NotInheritable Class GlobalServerCalls
 
     Friend Shared Function UpdateOfferOfCovMasterfile(ByRef holdData As OfferOfCovData) As Boolean
 
-        _holdOfferOfCovData = holdData
-
-        ' Reset the error fields, because they are shared and may still hold a previous call's
-        ' result.
-        _holdDBError = ""
-        _hadDBError = False
-
         ' The shared fields hold one call's state, so wait for any call already in progress.
         ' DoEvents keeps the form responsive, which means UI code can run, and even start another
         ' call, during either wait.
         Do While _IsProcessing
             System.Windows.Forms.Application.DoEvents()
         Loop
+
+        _holdOfferOfCovData = holdData
+
+        ' Reset the error fields, because they are shared and may still hold a previous call's
+        ' result.
+        _holdDBError = ""
+        _hadDBError = False
 
         ' Set this before sending, so a reply that arrives fast is not lost by the wait below.
         _IsProcessing = True

@@ -107,14 +107,14 @@ Partial Public NotInheritable Class GlobalServerCalls
 
     Private Shared Function UpdateRetUpdateData(ByRef holdData As String) As Boolean
 
-        _holdDBError = ""
-        _hadDBError = False
-
         ' All calls share one socket, one callback and these shared fields. This loop waits until
         ' any earlier call has finished before the state is reset for this one.
         While _IsProcessing
             System.Windows.Forms.Application.DoEvents()
         End While
+
+        _holdDBError = ""
+        _hadDBError = False
 
         _IsProcessing = True
 
@@ -320,12 +320,12 @@ Partial Public NotInheritable Class GlobalServerCalls
 
     Private Shared Function UpdateCoveredUpdateData(ByRef holdData As String) As Boolean
 
-        _holdDBError = ""
-        _hadDBError = False
-
         While _IsProcessing
             System.Windows.Forms.Application.DoEvents()
         End While
+
+        _holdDBError = ""
+        _hadDBError = False
 
         _IsProcessing = True
 
@@ -427,6 +427,10 @@ Partial Public NotInheritable Class GlobalServerCalls
                              District As String,
                              EmpSSN As String,
                              Year As String) As Boolean
+        While _IsProcessing
+            System.Windows.Forms.Application.DoEvents()
+        End While
+
         _holdDBError = ""
         _hadDBError = False
         _holdThe1095CData = holdData
@@ -442,10 +446,6 @@ Partial Public NotInheritable Class GlobalServerCalls
             Mid(theData, 16, 4) = Year.PadRight(4, CChar(" "))
         Catch ex As Exception
         End Try
-
-        While _IsProcessing
-            System.Windows.Forms.Application.DoEvents()
-        End While
 
         _IsProcessing = True
 
@@ -540,11 +540,12 @@ Partial Public NotInheritable Class GlobalServerCalls
     End Sub
 
     Public Shared Function Update1095CData(ByRef holdData As The1095CData) As Boolean
-        _holdDBError = ""
-        _hadDBError = False
         While _IsProcessing
             System.Windows.Forms.Application.DoEvents()
         End While
+
+        _holdDBError = ""
+        _hadDBError = False
 
         _IsProcessing = True
 
