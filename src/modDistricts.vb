@@ -56,8 +56,8 @@ Public Module modDistricts
 
                     'set the primary key
                     ReDim ColumnToBePrimaryKey(0)
-                    ' With FieldMnemonic as the key, adding a row with a duplicate mnemonic
-                    ' throws. The empty Catch then leaves only the rows added before it.
+                    ' With FieldMnemonic as the key, a field whose mnemonic is already in the
+                    ' table is not added again.
                     ColumnToBePrimaryKey(0) = .Columns("FieldMnemonic")
                     .PrimaryKey = ColumnToBePrimaryKey
 
@@ -103,7 +103,7 @@ Public Module modDistricts
                                         ' " give "ABC - Hours".
                                         rDataRow("Description") = tblRecord.FieldMnemonic & " - " & _
                                                                                Trim(tblRecord.FieldName)
-                                        .Rows.Add(rDataRow)
+                                        If .Rows.Find(tblRecord.FieldMnemonic) Is Nothing Then .Rows.Add(rDataRow)
                                         Exit For
                                     End If
                                 Next
@@ -112,7 +112,9 @@ Public Module modDistricts
                     End If
                 End With
             Catch ex As Exception
-
+                ' A fill that failed, e.g. on a district record without field ids, is done again
+                ' on the next call.
+                _FieldMasterDictionary = New Dictionary(Of String, IMasterfileRetriever)
             End Try
         End If
         ' Lets the UI handle pending messages after a possibly long load.
