@@ -278,8 +278,14 @@ Partial Public Class frmOP05Maint
             'have to wait for the first time masterfile synchronization
             'to finish because on slower machine the user can select anything
             'before the thread gets the chance to finish
+            Dim startTime As Date = Now
             While Not _MasterfilesReceived
                 Application.DoEvents()
+                'Check for Timeout of 2 minutes; release the lock so later synchronizations can run.
+                If (Now - startTime).TotalSeconds >= 120 Then
+                    __XDSBusy = False
+                    Throw New TimeoutException("Request timed out after 2 minutes.")
+                End If
             End While
             DisplayStatus("Filtering masterfiles, please wait...")
             ' Filtering has to finish before LoadMasterFileDataEx binds the tables to the
