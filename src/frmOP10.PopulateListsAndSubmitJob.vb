@@ -385,7 +385,7 @@ Partial Public Class frmOP10
 
     Private Sub SynchronizeMasterFilesEx()
         ' Only one master file fetch may run at a time. This loop pumps messages until
-        ' _XDSCB_DoneGettingMFEx clears __XDSBusy.
+        ' _XDSCB_DoneGettingMFEx, or a startup wait that timed out, clears __XDSBusy.
         While __XDSBusy
             Application.DoEvents()
         End While

@@ -86,9 +86,16 @@ Partial Public Class frmOP10
             DisplayStatus("Synchronizing masterfiles for first time run, please wait...")
             Call SynchronizeMasterFilesEx()
             ' This blocks until _MasterfilesReceived becomes True, which it was set not to be just
-            ' before the request. DoEvents keeps the form processing messages while it waits.
+            ' before the request, or for 2 minutes at most. DoEvents keeps the form processing
+            ' messages while it waits.
+            Dim startTime As Date = Now
             Do Until _MasterfilesReceived = True
                 Application.DoEvents()
+                'Check for Timeout of 2 minutes; release the lock so later synchronizations can run.
+                If (Now - startTime).TotalSeconds >= 120 Then
+                    __XDSBusy = False
+                    Throw New TimeoutException("Request timed out after 2 minutes.")
+                End If
             Loop
 
             Dim theDist As DISTRICT = Nothing
