@@ -267,8 +267,8 @@ Partial Public Class frmOP11
             Application.DoEvents()
         End While
 
-        ' This is set before any request is queued. Only _XDSCB_DoneGettingMFEx clears it, so a
-        ' completion that never arrives leaves later calls waiting here.
+        ' This is set before any request is queued. _XDSCB_DoneGettingMFEx clears it, or the startup
+        ' wait in doStartUpSynchronization when no completion arrives within 2 minutes.
         __XDSBusy = True
 
         TELTANORSystem.TELTANORNetBase.TELTANORGlobal.RegisterXDSCallBack(_XDSCB)

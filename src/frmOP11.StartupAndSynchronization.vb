@@ -89,11 +89,17 @@ Partial Public Class frmOP11
             DisplayStatus("Synchronizing masterfiles for first time run, please wait...")
             SynchronizeMasterFilesEx()   'Demand all masterfiles from the server
 
-            ' The loop ends only when _MasterfilesReceived turns True. DoEvents keeps the message
-            ' queue running meanwhile so the DoneGettingMF callback can be delivered on this same
-            ' thread.
+            ' The loop ends when _MasterfilesReceived turns True, or after 2 minutes. DoEvents keeps
+            ' the message queue running meanwhile so the DoneGettingMF callback can be delivered on
+            ' this same thread.
+            Dim startTime As Date = Now
             While _MasterfilesReceived = False
                 Application.DoEvents()  'allow the receipt of the masterdata
+                'Check for Timeout of 2 minutes; release the lock so later synchronizations can run.
+                If (Now - startTime).TotalSeconds >= 120 Then
+                    __XDSBusy = False
+                    Throw New TimeoutException("Request timed out after 2 minutes.")
+                End If
             End While
             'create districts array
             Dim distrec As New TELTANORSystem.Databases.PERPAY.DISTRICT
