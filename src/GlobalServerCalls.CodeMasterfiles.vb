@@ -13,9 +13,10 @@ Partial Public NotInheritable Class GlobalServerCalls
         ' here. Any other message leaves _IsProcessing untouched.
         If MH.strCmd = "08" And MH.strOption = "01" Then
             Dim RecArray() As String = _SCB.Records
-            ' If no records were cached, the first entry is Nothing. The wait ends with no rows
-            ' added and no DB error set, so the caller sees success with an empty table.
-            If RecArray(LBound(RecArray)) Is Nothing Then
+            ' If a success reply cached no records, the first entry is Nothing. The wait ends with
+            ' no rows added and no DB error set, so the caller sees success with an empty table.
+            ' Any other status goes on to the Select Case below, which stores the error.
+            If RecArray(LBound(RecArray)) Is Nothing AndAlso MH.strStatus = STR_03 Then
                 _IsProcessing = False
                 Exit Sub
             End If
@@ -326,7 +327,7 @@ Partial Public NotInheritable Class GlobalServerCalls
         ' flag alone.
         If MH.strCmd = "08" And MH.strOption = "05" Then
             Dim RecArray() As String = _SCB.Records
-            If RecArray(LBound(RecArray)) Is Nothing Then
+            If RecArray(LBound(RecArray)) Is Nothing AndAlso MH.strStatus = STR_03 Then
                 _IsProcessing = False
                 Exit Sub
             End If
@@ -625,8 +626,9 @@ Partial Public NotInheritable Class GlobalServerCalls
         ' GetOfferOfCovMasterfile.
         If MH.strCmd = "08" And MH.strOption = STR_03 Then
             Dim RecArray() As String = _SCB.Records
-            ' An empty cache ends the wait with no rows and no error, so the get reports success.
-            If RecArray(LBound(RecArray)) Is Nothing Then
+            ' An empty cache on a success reply ends the wait with no rows and no error, so the get
+            ' reports success. An error reply goes on to store its text below.
+            If RecArray(LBound(RecArray)) Is Nothing AndAlso MH.strStatus = STR_03 Then
                 _IsProcessing = False
                 Exit Sub
             End If
