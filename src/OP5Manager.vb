@@ -903,7 +903,8 @@ Public Class OP5Manager
                         _ACABenTableDetailResult = ACA_BEN_TABLE.Parse(records(0))
                     End If
                 Case "04"
-                    _ACABenTableSelectionInfoResult = New ACABenTableSelectionInfo(Nothing, Trim(strInfo))
+                    ' ACA_BEN_TABLE carries no error text, so a refused read returns Nothing.
+                    _ACABenTableDetailResult = Nothing
             End Select
         Catch ex As Exception
         End Try
