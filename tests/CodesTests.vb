@@ -36,6 +36,8 @@ Public Class CodesTests
                  Assert.StartsWith("ACA Benefit Tables (2026/Update)", f.Text)
                  Assert.Equal({"BT01"}, Cells(f.grdMain, "colTableID"))
                  Assert.Equal({"105.00", "0.00"}, {Cells(f.grdMain, "colEEPays")(0), Cells(f.grdMain, "colProrateBase")(0)})
+                 ' A table the server does not have reads back as Nothing, not as a blank table.
+                 Assert.Null(OP5Manager.GetACABenTableDetail(New OP5Manager.ACABenTableDetailRequestParms("001", "2026", "BT99")))
                  f.Close()
              End Sub)
     End Sub
