@@ -518,10 +518,10 @@ Partial Public NotInheritable Class GlobalServerCalls
                         NewRow("OctUpdateFlag") = "X"
                         NewRow("NovUpdateFlag") = "X"
                         NewRow("DecUpdateFlag") = "X"
-                        ' CInt throws on an empty or non-numeric month, and the outer catch then
-                        ' ends the call, so no row is added for this line. Months are 1-based and
-                        ' the range is inclusive: 3 to 5 fills Mar, Apr and May. A start after the
-                        ' end fills nothing, but the row is still added with every flag at "X".
+                        ' CInt throws on an empty or non-numeric month, and the outer catch passes
+                        ' that on to the caller, so no row is added for this line. Months are 1-based
+                        ' and the range is inclusive: 3 to 5 fills Mar, Apr and May. A start after
+                        ' the end fills nothing, but the row is still added with every flag at "X".
                         Dim iStart As Integer = CInt(holdLine.StartMonth.Trim)
                         Dim iEnd As Integer = CInt(holdLine.EndMonth.Trim)
                         Dim m As Integer
@@ -571,7 +571,7 @@ Partial Public NotInheritable Class GlobalServerCalls
                     ' This line belongs to an employee already in the table. Months in its range
                     ' are overwritten, other months keep what earlier lines wrote, and District
                     ' and PlanStart stay as the first line set them. The same CInt rule applies: a
-                    ' bad month leaves the row unchanged.
+                    ' bad month leaves the row unchanged and the error goes to the caller.
                     Dim iStart As Integer = CInt(holdLine.StartMonth.Trim)
                     Dim iEnd As Integer = CInt(holdLine.EndMonth.Trim)
                     Dim m As Integer
@@ -606,7 +606,7 @@ Partial Public NotInheritable Class GlobalServerCalls
                     RetDetailTable.AcceptChanges()
                 End If
             Catch ex As Exception
-
+                Throw
             End Try
         End Sub
         ''' <summary>
