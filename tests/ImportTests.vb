@@ -20,6 +20,13 @@ Public Class ImportTests
                      frm.tsbVerify.PerformClick()
                      Assert.Equal({"Verified", "Verified", "Unknown offer of coverage code 9Z for Jan"}, Statuses(frm))
                      Assert.False(frm.tsbSave.Enabled)
+                     ' A start month that is not a number stops the verify: no row is Verified and Save stays off.
+                     frm.tsbClearGrid.PerformClick()
+                     ImportFile(frm.tsbBulkImport, head, "900-00-0004,1,1,6,1E,95.50,2C,", "104,1,ab,12,1A,,2A,")
+                     frm.tsbVerify.PerformClick()
+                     Assert.DoesNotContain("Verified", Statuses(frm))
+                     Assert.False(frm.tsbSave.Enabled)
+                     Assert.ThrowsAny(Of InvalidCastException)(Sub() Call New RetUploadData().AddNarrowLineToDataTable(New RetUploadData.NarrowDataLine With {.EmpID = "104", .StartMonth = "", .EndMonth = "12"}))
 
                      frm.tsbClearGrid.PerformClick()
                      ImportFile(frm.tsbBulkImport, head, "900-00-0004,1,1,6,1E,95.50,2C,", "104,1,7,12,1A,,2A,")
