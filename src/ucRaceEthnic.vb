@@ -249,7 +249,7 @@ Public Class ucRaceEthnic
                 If Me.Controls.ContainsKey(name) Then
                     Dim tb = DirectCast(Me.Controls(name), TELTANORTextBox)
                     tb.TextAlign = IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, HorizontalAlignment.Left, HorizontalAlignment.Right)
-                    tb.ContentSpec = IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.Integers, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.Integers)
+                    tb.ContentSpec = IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.Alphanumeric, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.Integers)
                     ' MaxLength follows the code definition, replacing the designer value of 2.
                     tb.MaxLength = def.Length
                 End If
