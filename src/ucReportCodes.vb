@@ -54,7 +54,7 @@ Public Class ucReportCodes
                 If Me.Controls.ContainsKey(controlName) Then
                     With DirectCast(Me.Controls(controlName), TELTANORTextBox)
                         .TextAlign = IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, HorizontalAlignment.Left, HorizontalAlignment.Right)
-                        .ContentSpec = IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.OnlyValidMoneyFormat, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.OnlyValidMoneyFormat)
+                        .ContentSpec = IIf(def.Type = frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.Alphanumeric, TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.TELTANORTextSpec.OnlyValidMoneyFormat)
                         .MaxLength = def.Length
                     End With
                 End If
