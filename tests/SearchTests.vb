@@ -127,6 +127,17 @@ Public Class SearchTests
                  f.cmbTerminated.SelectedIndex = 2
                  f.tsbPerformSearch.PerformClick()
                  Assert.Equal({"CHEN, LINDA R"}, Listed())
+
+                 ' A letter typed into an alphanumeric code box is kept (race/ethnic codes are alphanumeric).
+                 f = Advanced()
+                 f.ucRepCode.CurrCodeDef = New frmEmployeeAdvancedSearchEx.MasterfileCodeDef(frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, 2)
+                 Dim press = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                 For Each box In {f.ucRaceEthnic.qtbCode1, f.ucRepCode.qtbCode1}
+                     press.Invoke(box, {New KeyPressEventArgs("A"c)})
+                     Assert.Equal("A", box.Text)
+                 Next
+                 f.ucRepCode.CurrCodeDef = New frmEmployeeAdvancedSearchEx.MasterfileCodeDef(frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric, 2)
+                 f.tsbExit.PerformClick()
              End Sub)
     End Sub
 
