@@ -148,6 +148,14 @@ Public Module Harness
         File.Delete(name)
     End Sub
 
+    ' Key presses into a control, one character at a time, as typing sends them.
+    Public Sub KeyIn(ctl As Control, text As String)
+        Dim press = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For Each c In text
+            press.Invoke(ctl, {New KeyPressEventArgs(c)})
+        Next
+    End Sub
+
     Public Function Strips(c As Control) As IEnumerable(Of ToolStrip)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) If(TypeOf x Is ToolStrip, {CType(x, ToolStrip)}, Strips(x)))
     End Function

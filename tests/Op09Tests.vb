@@ -13,14 +13,6 @@ Public Class Op09Tests
         Return Open(Of frmOP09)("OP09")
     End Function
 
-    ' Key presses into a control, one character at a time, as typing sends them.
-    Private Shared Sub KeyIn(ctl As Control, text As String)
-        Dim press = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        For Each c In text
-            press.Invoke(ctl, {New KeyPressEventArgs(c)})
-        Next
-    End Sub
-
     ' Types over a month cell and leaves it.
     Private Shared Sub TypeCell(f As frmOP09, row As Integer, col As Integer, text As String)
         f.grdMain.CurrentCell = f.grdMain.Rows(row).Cells(col)

@@ -131,9 +131,8 @@ Public Class SearchTests
                  ' A letter typed into an alphanumeric code box is kept (race/ethnic codes are alphanumeric).
                  f = Advanced()
                  f.ucRepCode.CurrCodeDef = New frmEmployeeAdvancedSearchEx.MasterfileCodeDef(frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Alphanumeric, 2)
-                 Dim press = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                  For Each box In {f.ucRaceEthnic.qtbCode1, f.ucRepCode.qtbCode1}
-                     press.Invoke(box, {New KeyPressEventArgs("A"c)})
+                     KeyIn(box, "A")
                      Assert.Equal("A", box.Text)
                  Next
                  f.ucRepCode.CurrCodeDef = New frmEmployeeAdvancedSearchEx.MasterfileCodeDef(frmEmployeeAdvancedSearchEx.MasterfileCodeDef.CodeType.Numeric, 2)
